@@ -1727,7 +1727,7 @@ L0:
             Exit Sub
         End If
 
-        BngHa = Trim(MSFlexGrid1.get_TextArray(faIndex(1, 2)))
+        BngHa = Trim(MSFlexGrid1.get_TextArray(faIndex(1, 6)))
         If BngHa = "" Then
             MsgBox("The Sty in the measure 001 cannot be empty. Please enter some valid value here.", MsgBoxStyle.Critical)
             MSFlexGrid1.Row = 1

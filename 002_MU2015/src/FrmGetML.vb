@@ -360,7 +360,7 @@ L0:
 
         ' Arguments are read by position: track, beats, KeyDelt, TempoN, TransN (the Tempo box),
         ' x2 flag, TrType, intro, ending, volume, sum, handle, then the flag appended below.
-        TrStr = "GetMelo.exe" + TrackN + FnX + KeyDelt + TempoN + TransN + TimeSignN + TrType + FlMesSum + QuMesSum + PaMesSum + QMesSum + NhMesSum
+        TrStr = "GetMelo.exe " + TrackN + FnX + KeyDelt + TempoN + TransN + TimeSignN + TrType + FlMesSum + QuMesSum + PaMesSum + QMesSum + NhMesSum
 
         ' Tag "1" is set only by CmdAutoMusic, right before this call, and Activated resets it to
         ' "0" on every showing.
@@ -608,7 +608,6 @@ L0:
         ' Shows up to 120 characters of Error4.msg. When nothing is read, a generic message is
         ' shown instead.
         hFile = lopen(Fname, 0) ' open to read only.
-        InMess = ""
         LLen = lread(hFile, InMess, 120) ' read size.
         lclose(hFile)
         If LLen > 0 Then

@@ -19,8 +19,6 @@ Partial Friend Class FrmMain
         End Set
     End Property
 #End Region
-    Private BngKh() As String
-    Private StrTime As String
 
     Private Function GetStrStyle(ByRef sFileName As String, ByRef pStrStyle As String) As Boolean
         Dim i As Integer

@@ -4,10 +4,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class FrmMain
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' OLE colour with equal red, green and blue parts. It is the grey used for an LED that is off.
-    ''' </summary>
-    Const LedOfColor As Integer = &H808080
 
     Private Sub CmdMakeAco_Click()
         ' MessNo stays nonzero while a helper run is pending, and CmdMessage_KeyUp sets it back to
@@ -118,6 +114,13 @@ L2:     MsgBox("Cannot start MakeAco.exe", MsgBoxStyle.Critical)
     End Sub
 
     Private Sub CmdLoadSet_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdLoadSet.Click
+        Dim OpenFileDialog1 As New OpenFileDialog
+        OpenFileDialog1.Filter = "Style Setting files (*.set)|*.set"
+        OpenFileDialog1.Multiselect = False
+        OpenFileDialog1.RestoreDirectory = True
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            FrmSaveSetting.DefInstance.LoadStySetting(OpenFileDialog1.FileName, GetNameWithoutPath(OpenFileDialog1.FileName))
+        End If
     End Sub
 
     Private Sub CmdMake_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdMake.Click

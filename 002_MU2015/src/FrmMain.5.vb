@@ -3,7 +3,6 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Friend Class FrmMain
 	Inherits System.Windows.Forms.Form
-	Private Const LedOfColor As Integer = 8421504
 
 	Public Sub CmdTestOut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdTestOut.Click
         If [GLOBAL].IsBusy0 Or [GLOBAL].IsBusy1 Or [GLOBAL].IsBusy2 Or [GLOBAL].IsBusy3 Then Exit Sub

@@ -6,10 +6,6 @@ Imports Microsoft.Win32
 Partial Friend Class FrmMain
 	Inherits System.Windows.Forms.Form
 
-	''' <summary>
-	''' This is the unlit LED colour that every reset path uses.
-	''' </summary>
-	Private Const LedOfColor As Integer = &H808080
 
 
 	Private Sub MMControl1_StatusUpdate(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MMControl1.StatusUpdate

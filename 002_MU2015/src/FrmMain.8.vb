@@ -501,9 +501,9 @@ SaveErr2:  ' No mo output file
 		zr = FrmChord.DefInstance.MSFlexGrid1.Row
 		' OffSet 0 reads the cell at faIndex(zr, 2); any other value reads faIndex(zr, 3).
 		If OffSet = 0 Then
-            NoteNameRead = FrmChord.DefInstance.MSFlexGrid1.TextArray(FrmChord.DefInstance.faIndex(zr, 2))
+            NoteNameRead = FrmChord.DefInstance.MSFlexGrid1.get_TextArray(FrmChord.DefInstance.faIndex(zr, 2))
 		Else
-            NoteNameRead = FrmChord.DefInstance.MSFlexGrid1.TextArray(FrmChord.DefInstance.faIndex(zr, 3))
+            NoteNameRead = FrmChord.DefInstance.MSFlexGrid1.get_TextArray(FrmChord.DefInstance.faIndex(zr, 3))
 		End If
 		NoteNam = Microsoft.VisualBasic.Left(NoteNameRead, 1)
 		Select Case NoteNam

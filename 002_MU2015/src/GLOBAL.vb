@@ -7,7 +7,7 @@ Module [GLOBAL]
     ''' <summary>
     ''' HtmlHelpA takes ANSI strings; the HH_ command numbers below are passed as uCommand.
     ''' </summary>
-    Public Declare Function HtmlHelp Lib "HHCtrl.ocx" Alias "HtmlHelpA" (ByVal hwndCaller As Integer, ByVal pszFile As String, ByVal uCommand As Integer, ByRef dwData As String) As Integer
+    Public Declare Function HtmlHelp Lib "HHCtrl.ocx" Alias "HtmlHelpA" (ByVal hwndCaller As Integer, ByVal pszFile As String, ByVal uCommand As Integer, ByVal dwData As String) As Integer
     Public Declare Function GetFocus Lib "user32" () As Integer
     Public Declare Function GetCapture Lib "user32" () As Integer
     ''' <summary>
@@ -30,19 +30,74 @@ Module [GLOBAL]
     ''' <summary>
     ''' These file calls return -1 on failure, so test handles and counts against -1, not 0.
     ''' </summary>
-    Public Declare Function lopen Lib "kernel32" Alias "_lopen" (ByVal lpPathName As String, ByVal iReadWrite As Integer) As Integer
-    Public Declare Function lclose Lib "kernel32" Alias "_lclose" (ByVal hFile As Integer) As Integer
-    Public Declare Function lcreat Lib "kernel32" Alias "_lcreat" (ByVal lpPathName As String, ByVal iAttribute As Integer) As Integer
+    Public Function lopen(ByVal lpPathName As String, ByVal iReadWrite As Integer) As Integer
+        ' OF_READ 0, OF_WRITE 1, OF_READWRITE 2 in the low bits; the share bits above are ignored.
+        Dim acc As IO.FileAccess = If((iReadWrite And 3) = 0, IO.FileAccess.Read, If((iReadWrite And 3) = 1, IO.FileAccess.Write, IO.FileAccess.ReadWrite))
+        Try
+            Return lAddFile(New IO.FileStream(lpPathName, IO.FileMode.Open, acc, IO.FileShare.ReadWrite))
+        Catch
+            Return -1
+        End Try
+    End Function
+    Public Function lclose(ByVal hFile As Integer) As Integer
+        If Not lFiles.ContainsKey(hFile) Then Return -1
+        lFiles(hFile).Close()
+        lFiles.Remove(hFile)
+        Return 0
+    End Function
+    Public Function lcreat(ByVal lpPathName As String, ByVal iAttribute As Integer) As Integer
+        Try
+            Return lAddFile(New IO.FileStream(lpPathName, IO.FileMode.Create, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite))
+        Catch
+            Return -1
+        End Try
+    End Function
     ''' <summary>
     ''' iOrigin 0, 1 and 2 seek from the start, the current position and the end.
     ''' </summary>
-    Public Declare Function llseek Lib "kernel32" Alias "_llseek" (ByVal hFile As Integer, ByVal lOffset As Integer, ByVal iOrigin As Integer) As Integer
+    Public Function llseek(ByVal hFile As Integer, ByVal lOffset As Integer, ByVal iOrigin As Integer) As Integer
+        If Not lFiles.ContainsKey(hFile) Then Return -1
+        Return CInt(lFiles(hFile).Seek(lOffset, CType(iOrigin, IO.SeekOrigin)))
+    End Function
     ''' <summary>
     ''' The buffer string must already hold at least wBytes characters; the return is the count
     ''' read, 0 at end of file.
     ''' </summary>
-    Public Declare Function lread Lib "kernel32" Alias "_lread" (ByVal hFile As Integer, ByVal lpBuffer As String, ByVal wBytes As Integer) As Integer
-    Public Declare Function lwrite Lib "kernel32" Alias "_lwrite" (ByVal hFile As Integer, ByVal lpBuffer As String, ByVal wBytes As Integer) As Integer
+    Public Function lread(ByVal hFile As Integer, ByRef lpBuffer As String, ByVal wBytes As Integer) As Integer
+        If Not lFiles.ContainsKey(hFile) Then Return -1
+        Dim b(wBytes - 1) As Byte
+        Dim n As Integer = lFiles(hFile).Read(b, 0, wBytes)
+        Dim s As New System.Text.StringBuilder(n)
+        For i As Integer = 0 To n - 1
+            s.Append(Chr(b(i)))
+        Next
+        ' As the Declare did, the characters after the bytes read keep their old values.
+        If lpBuffer IsNot Nothing AndAlso lpBuffer.Length > n Then s.Append(lpBuffer.Substring(n))
+        lpBuffer = s.ToString()
+        Return n
+    End Function
+    Public Function lwrite(ByVal hFile As Integer, ByVal lpBuffer As String, ByVal wBytes As Integer) As Integer
+        If Not lFiles.ContainsKey(hFile) Then Return -1
+        Dim b(wBytes - 1) As Byte
+        For i As Integer = 0 To wBytes - 1
+            b(i) = CByte(Asc(lpBuffer.Chars(i)))
+        Next
+        lFiles(hFile).Write(b, 0, wBytes)
+        Return wBytes
+    End Function
+    ''' <summary>
+    ''' The files open through the six functions above, by handle. They stand for the kernel32 calls
+    ''' _lopen, _lcreat, _lread, _lwrite, _llseek and _lclose, one char per byte as the ANSI Declares
+    ''' carried them (Chr/Asc in the ANSI code page).
+    ''' </summary>
+    Private lFiles As New Collections.Generic.Dictionary(Of Integer, IO.FileStream)
+    Private lNextHandle As Integer = 3
+
+    Private Function lAddFile(ByVal f As IO.FileStream) As Integer
+        lNextHandle = lNextHandle + 1
+        lFiles(lNextHandle) = f
+        Return lNextHandle
+    End Function
     Public Declare Function AddFontResource Lib "gdi32" Alias "AddFontResourceA" (ByVal lpFileName As String) As Integer
     ''' <summary>
     ''' lpBuffer must be pre-filled to nSize characters; the return is the length written without

@@ -1,0 +1,34 @@
+' One main program per test process: a temp working folder with the styles installed and
+' MUmain.exe stamped, the current directory set to it, FrmMain shown on the UI thread.
+Imports MU2015
+
+Public Class AppFixture
+    Public ReadOnly Dir As String
+    Public ReadOnly MidiLog As String
+
+    Public Sub New()
+        Dir = NewWorkFolder()
+        MidiLog = Path.Combine(Dir, "midi.log")
+        Environment.SetEnvironmentVariable("MU_MIDI_LOG", MidiLog)
+        Directory.SetCurrentDirectory(Dir)
+        Try
+            DeleteSetting("MuX6V10Light 3438")
+        Catch
+        End Try
+        Ui.Invoke(Sub() FrmMain.DefInstance.Show())
+        Ui.WaitFor(Function() FrmMain.DefInstance.Visible AndAlso FrmAbout.DefInstance.Text <> "Loading, Please wait ...")
+    End Sub
+
+    ''' <summary>Writes song.mid in the working folder and loads it with Browse's box and 1.Load In.</summary>
+    Public Sub LoadSong(ByVal name As String)
+        Ui.Do(Sub()
+                  FrmMain.DefInstance.TxtInName.Text = Path.Combine(Dir, name)
+                  FrmMain.DefInstance.CmdLoadIn.PerformClick()
+              End Sub)
+    End Sub
+End Class
+
+<CollectionDefinition("App")>
+Public Class AppCollection
+    Implements ICollectionFixture(Of AppFixture)
+End Class

@@ -1,0 +1,56 @@
+' M1 start, M17 About, M19 Exit and Minimize.
+Imports MU2015
+
+<Collection("App")>
+Public Class StartTests
+    Private ReadOnly App As AppFixture
+
+    Public Sub New(ByVal app As AppFixture)
+        Me.App = app
+    End Sub
+
+    <Fact> Public Sub StartShowsMainWindowWithInstalledStylesOnFiveSections()
+        Dim styles As Integer = Directory.GetFiles(App.Dir, "??????.sty").Length
+        Assert.True(styles > 0)
+        Assert.Equal(styles, Ui.Get(Function() FrmSections.DefInstance.LstStyIdx.Items.Count))
+        Ui.Invoke(Sub()
+                      Assert.True(FrmMain.DefInstance.Visible)
+                      Assert.Equal("Midi Utility X6Light", FrmMain.DefInstance.Text)
+                      ' All five sections start on one style.
+                      Assert.False(String.IsNullOrEmpty(Sect1StySele))
+                      Assert.Equal({Sect1StySele, Sect1StySele, Sect1StySele, Sect1StySele}, {Sect2StySele, Sect3StySele, Sect4StySele, Sect5StySele})
+                  End Sub)
+    End Sub
+
+    <Fact> Public Sub UnstampedMainProgramEnds()
+        Dim dir As String = NewWorkFolder(withStyles:=True, stamped:=False)
+        Dim p As Process = StartMono(dir, "MUmain.exe", "")
+        Assert.True(p.WaitForExit(30000), "MUmain.exe without its serial kept running")
+    End Sub
+
+    <Fact> Public Sub AboutShowsVersionAndSerialAndOkHidesIt()
+        ' With no window manager here the About window of the start stays up: the user closes it with Ok.
+        Ui.Invoke(Sub() FrmAbout.DefInstance.CmdOk.PerformClick())
+        Ui.Invoke(Sub() Click(FrmMain.DefInstance.CmdAbout))
+        Ui.Invoke(Sub()
+                      Assert.True(FrmAbout.DefInstance.Visible)
+                      Assert.Contains("3438", FrmAbout.DefInstance.LblVersion.Text)
+                      Assert.Contains("000258", FrmAbout.DefInstance.LblSerial.Text)
+                      FrmAbout.DefInstance.CmdOk.PerformClick()
+                      Assert.False(FrmAbout.DefInstance.Visible)
+                  End Sub)
+    End Sub
+
+    <Fact> Public Sub ExitPictureSavesSettingsDeletesTempFilesAndEnds()
+        Dim dir As String = NewWorkFolder()
+        Dim temps As String() = {"Notes.aco", "Error1.msg", "InPut.bin", "vPara.dat", "x.sti"}
+        For Each f As String In temps : File.WriteAllText(Path.Combine(dir, f), "x") : Next
+        Dim home As String = Path.Combine(dir, "home")
+        Dim p As Process = StartMono(dir, Reflection.Assembly.GetExecutingAssembly().Location, "exit """ & dir & """", New Dictionary(Of String, String) From {{"HOME", home}})
+        Assert.True(p.WaitForExit(60000), "the program did not end")
+        Assert.Equal("started", p.StandardOutput.ReadToEnd().Trim())
+        For Each f As String In temps : Assert.False(File.Exists(Path.Combine(dir, f)), f) : Next
+        Dim settings As String = String.Join("", Directory.GetFiles(Path.Combine(home, ".mono"), "values.xml", SearchOption.AllDirectories).Select(Function(f) File.ReadAllText(f)))
+        Assert.Matches("(?s)StFName"".*?\d{6}\.sty", settings)
+    End Sub
+End Class
