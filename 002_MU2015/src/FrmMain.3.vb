@@ -352,6 +352,8 @@ Partial Friend Class FrmMain
             MyAuth0 = CType(Val(MyAuth), Short)
             FrmConnect.DefInstance.Tag = "Comp"
             FrmConnect.DefInstance.ShowDialog()
+            ' Mono enables the forms that ShowDialog disabled again only when the dialog closes, and this one hides.
+            For Each OpenF As Form In Application.OpenForms : OpenF.Enabled = True : Next
             MyAuth = GetSetting([GLOBAL].MyAppStr, "RegMakeCnt", "Cnt", "00")
             MyAuth1 = CType(Val(MyAuth), Short)
             If MyAuth1 <= MyAuth0 Then

@@ -63,6 +63,8 @@ Partial Friend Class FrmMain
         ' Cleared first so an OK from an earlier showing of the Keys form is not counted again.
         FrmKeysOkClicked = False
         LblInName.Text = "" : FrmKeys.DefInstance.ShowDialog() '<- this Keys window for assign Keys for Major and Minor.
+        ' Mono enables the forms that ShowDialog disabled again only when the dialog closes, and this one hides.
+        For Each OpenF As Form In Application.OpenForms : OpenF.Enabled = True : Next
         If Not FrmKeysOkClicked Then LblInName.Text = "<Proceed> command aborted." : Exit Sub
         Dim Dostr As String
         ' The helper gets AccMode, the window handle of CmdMessage, 3438 and the section index.
@@ -417,6 +419,8 @@ L5:     MsgBox("Cannot get data from selected midi file.", MsgBoxStyle.Critical)
     Private Sub CmdStyle_Click()
         InIdx = StyIdx
         FrmSections.DefInstance.ShowDialog()
+        ' Mono enables the forms that ShowDialog disabled again only when the dialog closes, and this one hides.
+        For Each OpenF As Form In Application.OpenForms : OpenF.Enabled = True : Next
     End Sub
 
     Private Sub CmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSave.Click
