@@ -180,6 +180,7 @@ Err_Shell:
             Case &HBFs
                 KeyDetectEr = -1
                 LblKeyFindInfo.Text = "Sorry. Key not detected."
+                EnableMyControls()
             Case &H2Es
                 KeyDetectEr = 0
                 LblKeyFindInfo.Text = "Key detection completed."
