@@ -17,6 +17,8 @@ Module Flows
     ''' <summary>The chord the Proceed issue's song has in each of its 8 measures.</summary>
     Public ReadOnly ChordSongChords As String() = {"C", "C", "F", "F", "G", "G", "C", "C"}
 
+    Private ReadOnly Failures As New List(Of Exception)
+
     ''' <summary>The main window's status line.</summary>
     Public Function Status() As String
         Return Ui.Get(Function() FrmMain.DefInstance.LblInName.Text)
@@ -58,7 +60,14 @@ Module Flows
                                                    If Form.ActiveForm IsNot f Then Raise(f, "Activated", EventArgs.Empty)
                                                    Return False
                                                End If
-                                               Return act(DirectCast(f, T))
+                                               Try
+                                                   Return act(DirectCast(f, T))
+                                               Catch ex As Exception
+                                                   ' Kept for RunWith; the dialog is hidden so that the program goes on.
+                                                   SyncLock Failures : Failures.Add(ex) : End SyncLock
+                                                   f.Hide()
+                                                   Return True
+                                               End Try
                                            End Function
         Ui.FormHandlers.Add(h)
         Return h
@@ -67,12 +76,16 @@ Module Flows
     ''' <summary>Runs a user action that opens modal forms answered by the given handlers, waits
     ''' for the helper it starts, and drops whichever handler was not used.</summary>
     Public Function RunWith(ByVal action As Action, ParamArray handlers As Func(Of Form, Boolean)()) As String
+        SyncLock Failures : Failures.Clear() : End SyncLock
         Try
             Ui.Do(action)
             WaitHelper()
         Finally
             For Each h In handlers : Ui.FormHandlers.Remove(h) : Next
         End Try
+        SyncLock Failures
+            If Failures.Count > 0 Then Throw New AggregateException("a dialog handler failed", Failures.ToArray())
+        End SyncLock
         Return Status()
     End Function
 
@@ -80,9 +93,14 @@ Module Flows
     Public Function DetectAndSave() As Func(Of FrmKeys, Boolean)
         Dim started As Boolean = False
         Return Function(k)
-                   If Not started Then started = True : k.CmdKeyDetect.PerformClick() : Return False
+                   If Not started Then
+                       started = True : k.CmdKeyDetect.PerformClick()
+                       If k.LblKeyFindInfo.Text <> "KeyFinder started..." Then Throw New InvalidOperationException("Auto Detect Keys did not start KeyFindr: " & k.LblKeyFindInfo.Text)
+                       Return False
+                   End If
                    If Not k.CmdOk.Enabled Then Return False
                    k.CmdOk.PerformClick()
+                   If k.Visible Then Throw New InvalidOperationException("Save left the Key Manager open: " & k.LblKeyFindInfo.Text)
                    Return True
                End Function
     End Function
@@ -92,20 +110,22 @@ Module Flows
         Return RunWith(Sub() FrmMain.DefInstance.CmdProceed.PerformClick(), OnForm(If(keys, DetectAndSave())))
     End Function
 
-    ''' <summary>Clicks 3.Make; the trial dialog (when it shows) is answered with Continue trial.</summary>
-    Public Function Make() As String
-        Return RunWith(Sub() FrmMain.DefInstance.CmdMake.PerformClick(),
-                       OnForm(Of FrmConnect)(Function(c)
-                                                 c.CmdCancel.PerformClick()
-                                                 Return True
-                                             End Function))
+    ''' <summary>Trial dialog: Continue trial.</summary>
+    Public Function ContinueTrial(ByVal c As FrmConnect) As Boolean
+        c.CmdCancel.PerformClick()
+        Return True
     End Function
 
-    ''' <summary>Style Manager: puts the style whose list entry is styleName ("4/4 Pop Beat") into
+    ''' <summary>Clicks 3.Make; the trial dialog, when it shows, is answered by trial (default: Continue trial).</summary>
+    Public Function Make(Optional ByVal trial As Func(Of FrmConnect, Boolean) = Nothing) As String
+        Return RunWith(Sub() FrmMain.DefInstance.CmdMake.PerformClick(), OnForm(If(trial, New Func(Of FrmConnect, Boolean)(AddressOf ContinueTrial))))
+    End Function
+
+    ''' <summary>Style Manager: puts the style whose list entry is styleName ("4/4 Pop Beat", without the list's leading space) into
     ''' section 1-5 and clicks Ok.</summary>
     Public Sub PutStyle(ByVal section As Integer, ByVal styleName As String)
         Dim h = OnForm(Of FrmSections)(Function(s)
-                                           s.LstStyles.SelectedIndex = s.LstStyles.Items.IndexOf(styleName)
+                                           s.LstStyles.SelectedIndex = s.LstStyles.Items.Cast(Of Object)().ToList().FindIndex(Function(x) CStr(x).Trim() = styleName)
                                            CType(CallByName(s, "CmdGetSty" & section, CallType.Get), Button).PerformClick()
                                            s.CmdOk.PerformClick()
                                            Return True

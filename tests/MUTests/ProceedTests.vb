@@ -113,10 +113,10 @@ Public Class ProceedTests
         Dim errors As New List(Of Exception)
         Dim info As String = Nothing, usable As Boolean
         Dim started As Boolean = False
-        SyncLock Ui.Seen : Ui.Seen.Clear() : End SyncLock
+        Dim seenBefore As Integer = Ui.Seen.Count
         Assert.Equal("<Proceed> command error.", Proceed(Function(k)
                                                              If Not started Then started = True : k.CmdKeyDetect.PerformClick() : Return False
-                                                             If k.LblKeyFindInfo.Text <> "Sorry. Key not detected." Then Return False
+                                                             If k.LblKeyFindInfo.Text = "KeyFinder started..." Then Return False
                                                              info = k.LblKeyFindInfo.Text
                                                              usable = k.CmdAddLine.Enabled AndAlso k.CmdOk.Enabled AndAlso k.CmdCancel.Enabled AndAlso k.CmdKeyDetect.Enabled
                                                              If Not usable Then k.Hide() : Return True
@@ -126,7 +126,7 @@ Public Class ProceedTests
                                                          End Function))
         Assert.Equal("Sorry. Key not detected.", info)
         Assert.True(usable, "the Key Manager's buttons stay disabled after a failed detection")
-        Assert.Contains(Ui.Seen, Function(m) m.StartsWith("No notes found in InPut.bin."))
+        Assert.Contains(Ui.Seen.Skip(seenBefore), Function(m) m.StartsWith("No notes found in InPut.bin."))
         Assert.Equal(0, Ui.Get(Function() FrmMain.DefInstance.LstHa.Items.Count))
         Assert.Equal(0, CInt(Ok2))
     End Sub

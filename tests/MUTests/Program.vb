@@ -12,6 +12,17 @@ Public Module Program
         Select Case args(0)
             Case "exit"
                 Ui.Post(Sub() Click(FrmMain.DefInstance._PictExit_0))
+            Case "trial"
+                ' M18: 30 trial runs used; Proceed makes it 31, then Make's trial dialog is closed.
+                SaveSetting(MyAppStr, "RegMakeCnt", "Cnt", "30")
+                WriteChordSong("trial.mid")
+                LoadSong("trial.mid")
+                Proceed()
+                Ui.Invoke(Sub() FrmMain.DefInstance.CmdChords.PerformClick())
+                Say("count " & TrialCount() & ", chord list shown " & Ui.Get(Function() FrmMain.DefInstance.LstHa.Visible) & ", Chords window shown " & Ui.Get(Function() FrmChord.DefInstance.Visible))
+                Ui.Post(Sub() FrmMain.DefInstance.CmdMake.PerformClick())
+                If Ui.WaitFor(Function() FrmConnect.DefInstance.Visible) Then Say("trial dialog shown")
+                If WaitUntil(Function() XClose("Trial"), 10000) Then Say("closed")
         End Select
         Threading.Thread.Sleep(60000)
         Say("still running")
