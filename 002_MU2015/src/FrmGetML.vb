@@ -42,6 +42,7 @@ Friend Class FrmGetML
     End Sub
 
     Private Sub CmdAutoMusic_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdAutoMusic.Click
+        CmdClickedID = 4 ' GetMelo.exe, as CmdLoadIn
         FrmGetML.DefInstance.Tag = "1"
         AutoIntMs = 0
         Me.Hide()
@@ -116,8 +117,7 @@ L0:
         End If
         Select Case KeyVal
             Case 191
-                ' CmdClickedID tells which helper the error belongs to. CmdAutoMusic leaves it
-                ' unchanged.
+                ' CmdClickedID tells which helper the error belongs to.
                 If CmdClickedID = 4 Then ' CmdLoadIn
                     FrmMain.DefInstance.LblInName.Text = "<GetMelody> command error."
                     IsReLoad = 0
@@ -143,6 +143,7 @@ L0:
                 On Error GoTo 0
             Case 51 ' &H33
                 FrmMain.DefInstance.LblInName.Text = "<GetMelody> command complete."
+                CmdClickedID = 1 ' LoadMidi.exe next, as FrmMain.CmdLoadIn
                 FrmMain.DefInstance.CmdGetNote_Click()
         End Select
     End Sub
