@@ -63,6 +63,8 @@ Partial Friend Class FrmMain
         ' Cleared first so an OK from an earlier showing of the Keys form is not counted again.
         FrmKeysOkClicked = False
         LblInName.Text = "" : FrmKeys.DefInstance.ShowDialog() '<- this Keys window for assign Keys for Major and Minor.
+        ' FrmKeys ends by Hide, after which Mono leaves every other form disabled.
+        For Each OpenForm As Form In Application.OpenForms : OpenForm.Enabled = True : Next
         If Not FrmKeysOkClicked Then LblInName.Text = "<Proceed> command aborted." : Exit Sub
         Dim Dostr As String
         ' The helper gets AccMode, the window handle of CmdMessage, 3438 and the section index.
