@@ -95,7 +95,8 @@ Friend Class FrmDrFill
 		Me.Hide()
 	End Sub
 	
-	Private Sub FrmDrFill_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+	' Also on VisibleChanged: under Mono without a window manager a shown form is never activated.
+	Private Sub FrmDrFill_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated, MyBase.VisibleChanged
 		Dim CalledByCode As String
 		Dim sRow As String
 		Dim sCol As String
