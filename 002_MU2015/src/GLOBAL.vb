@@ -47,6 +47,8 @@ Module [GLOBAL]
     End Function
     Public Function lcreat(ByVal lpPathName As String, ByVal iAttribute As Integer) As Integer
         Try
+            ' As _lcreat, a read-only file is refused (root could still open it for writing here).
+            If IO.File.Exists(lpPathName) AndAlso (IO.File.GetAttributes(lpPathName) And IO.FileAttributes.ReadOnly) <> 0 Then Return -1
             Return lAddFile(New IO.FileStream(lpPathName, IO.FileMode.Create, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite))
         Catch
             Return -1
