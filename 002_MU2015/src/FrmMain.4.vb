@@ -420,8 +420,8 @@ L5:     MsgBox("Cannot get data from selected midi file.", MsgBoxStyle.Critical)
     End Sub
 
     Private Sub CmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSave.Click
-        ' A blank output name takes the NoBrowse = False path.
-        If Trim(TxtOutName.Text) <> "" Then CmdOut_Click(True) Else CmdOut_Click(False)
+        ' A blank output name gets CmdOut_Click's no-name message (its NoBrowse = False path does nothing).
+        CmdOut_Click(True)
     End Sub
 
     Private Sub CmdSaveAs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSaveAs.Click
