@@ -715,8 +715,8 @@ Loi2:
 		
 		For i = Len(sPathName) To 1 Step - 1
 			StrTest = Mid(sPathName, i, 1)
-            ' The loop stops at the last ":" or "\", or at the first character.
-            If (StrTest = ":") Or (StrTest = "\") Or (i = 1) Then Exit For
+            ' The loop stops at the last ":", "\" or "/" (Mono's paths), or at the first character.
+            If (StrTest = ":") Or (StrTest = "\") Or (StrTest = "/") Or (i = 1) Then Exit For
         Next i
 
         If (i > 1) Then
