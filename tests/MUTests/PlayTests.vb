@@ -53,6 +53,23 @@ Public Class PlayTests
         Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso OutPutOk <> 0), "Make: " & Ui.LastMessage())
     End Sub
 
+    ''' <summary>Puts styles into sections 1, 2... (Nothing leaves one) with the Styles window, then Ok.</summary>
+    Friend Shared Sub PutStyles(ParamArray styles As String())
+        Ui.FormHandlers.Add(Function(f)
+                                If f IsNot FrmSections.DefInstance Then Return False
+                                Dim s As FrmSections = FrmSections.DefInstance
+                                For i As Integer = 0 To styles.Length - 1
+                                    If styles(i) Is Nothing Then Continue For
+                                    s.LstStyles.SelectedIndex = s.LstStyles.Items.Cast(Of Object)().ToList().FindIndex(Function(x) CStr(x).EndsWith(styles(i)))
+                                    CType(CallByName(s, "CmdGetSty" & (i + 1), CallType.Get), Button).PerformClick()
+                                Next
+                                s.CmdOk.PerformClick()
+                                Return True
+                            End Function)
+        Ui.Do(Sub() FrmMain.DefInstance.CmdStyles.PerformClick())
+        Reenable()
+    End Sub
+
     ''' <summary>Under Mono a modal dialog that ends by Hide (FrmKeys, FrmConnect, FrmSections) leaves
     ''' the forms its ShowDialog disabled disabled (only FormClosed enables them again); the
     ''' Proceed/Make flows own that mend, this stands in for it until then.</summary>
@@ -78,6 +95,7 @@ Public Class PlayTests
     <Fact> Public Sub TestOutOpensOutputPlaysFollowingMeasuresAndEnds()
         Dim main As FrmMain = Ui.Get(Function() FrmMain.DefInstance)
         Dim mci = main.MMControl1
+        PutStyles("Swing Jazz", "Swing Jazz")
         LoadSong(App, "play.mid")
         Ui.Do(Sub() main.CmdTestOut.PerformClick())
         Assert.StartsWith("No Output to Test.", Ui.LastMessage())
@@ -111,7 +129,7 @@ Public Class PlayTests
         Assert.True(Ui.WaitFor(Function() Lit(main._LblLed_0, RGB(255, 255, 0)), 5000), "beat LED 1")
         Assert.True(Ui.WaitFor(Function() Lit(main._LblLed_2, RGB(0, 255, 0)), 5000), "beat LED 3")
         Assert.True(Ui.WaitFor(Function() main._CanGatOut_1.Value = 8 AndAlso main.LstHa.SelectedIndex = 8 AndAlso main.LstSections.SelectedIndex = 1, 5000), "measure 9")
-        Assert.EndsWith("2- Swing Jazz", Ui.Get(Function() main.LblInName.Text))
+        Assert.Equal("play: 2- Swing Jazz", Ui.Get(Function() main.LblInName.Text))
         Assert.True(Ui.WaitFor(Function() Lit(main._LblStyLeds_1, 65280), 3000), "section 2 LED")
         ' At the end of the song playback starts again from the first measure.
         Assert.True(Ui.WaitFor(Function() mci.Mode = 526 AndAlso mci.Position < 32 AndAlso main.LstSections.SelectedIndex = 0 AndAlso main._CanGatOut_1.Value = 0, 8000), "no restart")
