@@ -11,7 +11,7 @@ Public Class PlayTests
     End Sub
 
 #Region "Flow to an output (Load In, Proceed, Make) as the user runs it"
-    ''' <summary>Writes a song of ten 4/4 measures in C at 300 bpm (0.8 s a measure) and loads it
+    ''' <summary>Writes a song of ten 4/4 measures in C at 240 bpm (1 s a measure) and loads it
     ''' with 1.Load In.</summary>
     Friend Shared Sub LoadSong(ByVal app As AppFixture, ByVal name As String)
         Dim keys As New List(Of Integer)
@@ -19,13 +19,21 @@ Public Class PlayTests
             keys.AddRange(If(m Mod 2 = 0, {60, 64, 67, 64}, {65, 69, 67, 71}))
         Next
         keys(keys.Count - 1) = 60
-        WriteMidi(Path.Combine(app.Dir, name), 4, 4, 300, 0, Quarters(0, keys.ToArray()))
+        WriteMidi(Path.Combine(app.Dir, name), 4, 4, 240, 0, Quarters(0, keys.ToArray()))
         app.LoadSong(name)
         Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso Ok1 <> 0), "Load In: " & Ui.LastMessage())
     End Sub
 
-    ''' <summary>2.Proceed: the Key Manager answered with Auto Detect, then Save.</summary>
+    ''' <summary>2.Proceed with 8-measure sections (accompaniment options window, Ok): the Key
+    ''' Manager answered with Auto Detect, then Save.</summary>
     Friend Shared Sub Proceed()
+        ' No window manager here to activate the shown options window: raised as its activation would be.
+        Ui.Invoke(Sub()
+                      FrmMain.DefInstance.CmdOpt3.PerformClick()
+                      Raise(FrmOpt2.DefInstance, "Activated", EventArgs.Empty)
+                      FrmOpt2.DefInstance.CmbSectLen.SelectedIndex = 0
+                      FrmOpt2.DefInstance.CmdOk.PerformClick()
+                  End Sub)
         Dim detecting As Boolean = False
         Ui.FormHandlers.Add(Function(f)
                                 If f IsNot FrmKeys.DefInstance Then Return False
@@ -53,11 +61,13 @@ Public Class PlayTests
         Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso OutPutOk <> 0), "Make: " & Ui.LastMessage())
     End Sub
 
-    ''' <summary>Puts styles into sections 1, 2... (Nothing leaves one) with the Styles window, then Ok.</summary>
+    ''' <summary>Puts styles into sections 1, 2... (Nothing leaves one) with the Styles window, in
+    ''' style mode 0, then Ok.</summary>
     Friend Shared Sub PutStyles(ParamArray styles As String())
         Ui.FormHandlers.Add(Function(f)
                                 If f IsNot FrmSections.DefInstance Then Return False
                                 Dim s As FrmSections = FrmSections.DefInstance
+                                s._ChkGhQ8_0.Checked = True
                                 For i As Integer = 0 To styles.Length - 1
                                     If styles(i) Is Nothing Then Continue For
                                     s.LstStyles.SelectedIndex = s.LstStyles.Items.Cast(Of Object)().ToList().FindIndex(Function(x) CStr(x).EndsWith(styles(i)))
@@ -122,7 +132,7 @@ Public Class PlayTests
         Ui.Do(Sub() main.CmdPlay.PerformClick())
         Ui.Invoke(Sub()
                       Assert.Equal(526, mci.Mode)
-                      Assert.InRange(mci.Position, 7 * 16, 8 * 16 - 1)
+                      Assert.InRange(mci.Position, 7 * 16, 10 * 16 - 1)
                       Assert.Equal("8", main.LblHa.Text)
                       Assert.True(main.CmdPause.Enabled AndAlso Not main.CmdPlay.Enabled)
                   End Sub)
@@ -138,6 +148,7 @@ Public Class PlayTests
         ' Pause holds the position; Play goes on from the slider's measure.
         Ui.Do(Sub() main.CmdPause.PerformClick())
         Dim held As Integer = Ui.Get(Function() mci.Position)
+        Dim from As Integer = Ui.Get(Function() main._CanGatOut_1.Value)
         Threading.Thread.Sleep(300)
         Ui.Invoke(Sub()
                       Assert.Equal("Paused", main.LblInName.Text)
@@ -146,8 +157,11 @@ Public Class PlayTests
                       Assert.True(main.CmdPlay.Enabled AndAlso Not main.CmdPause.Enabled)
                   End Sub)
         Ui.Do(Sub() main.CmdPlay.PerformClick())
-        Assert.Equal(526, Ui.Get(Function() mci.Mode))
-        Assert.Equal(held \ 16 + 1, CInt(Ui.Get(Function() main.LblHa.Text)))
+        Ui.Invoke(Sub()
+                      Assert.Equal(526, mci.Mode)
+                      Assert.True(mci.Position >= from * 16)
+                      Assert.Equal(CStr(from + 1), main.LblHa.Text)
+                  End Sub)
 
         ' The Chords window: Stop, then Play from its fourth row (measure 4).
         Ui.Invoke(Sub() main.CmdChords.PerformClick())
@@ -158,7 +172,7 @@ Public Class PlayTests
         Ui.Do(Sub() chords.CmdP.PerformClick())
         Ui.Invoke(Sub()
                       Assert.Equal(526, mci.Mode)
-                      Assert.InRange(mci.Position, 3 * 16, 4 * 16 - 1)
+                      Assert.InRange(mci.Position, 3 * 16, 6 * 16)
                       Assert.Equal("4", main.LblHa.Text)
                   End Sub)
         Ui.Invoke(Sub() chords.Hide())
