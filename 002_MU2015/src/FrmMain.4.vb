@@ -417,6 +417,8 @@ L5:     MsgBox("Cannot get data from selected midi file.", MsgBoxStyle.Critical)
     Private Sub CmdStyle_Click()
         InIdx = StyIdx
         FrmSections.DefInstance.ShowDialog()
+        ' Under Mono a dialog that ends by hiding itself leaves the other windows disabled.
+        For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms : f.Enabled = True : Next
     End Sub
 
     Private Sub CmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSave.Click
