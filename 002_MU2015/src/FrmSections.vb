@@ -419,6 +419,27 @@ Partial Friend Class FrmSections
         ' Only a real Ok click saves the five slots and indexes. Otherwise control jumps to the
         ' exit, which is reached before GlSectNo is put back, so it stays at 4.
         If RealOkClick = True Then
+            If LstSectStylesOld.Items.Count > 4 Then
+                tbOld = LstSectStylesOld.Items.Item(0)
+                tbNew = LstSectStyles.Items.Item(0)
+                If (tbOld <> tbNew) Then UserStyleLoad = ""
+
+                tbOld = LstSectStylesOld.Items.Item(1)
+                tbNew = LstSectStyles.Items.Item(1)
+                If (tbOld <> tbNew) Then UserStyleLoad = ""
+
+                tbOld = LstSectStylesOld.Items.Item(2)
+                tbNew = LstSectStyles.Items.Item(2)
+                If (tbOld <> tbNew) Then UserStyleLoad = ""
+
+                tbOld = LstSectStylesOld.Items.Item(3)
+                tbNew = LstSectStyles.Items.Item(3)
+                If (tbOld <> tbNew) Then UserStyleLoad = ""
+
+                tbOld = LstSectStylesOld.Items.Item(4)
+                tbNew = LstSectStyles.Items.Item(4)
+                If (tbOld <> tbNew) Then UserStyleLoad = ""
+            End If
             LstSectStylesOld.Items.Clear()
             LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(0))
             LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(1))
@@ -434,30 +455,6 @@ Partial Friend Class FrmSections
             LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(4))
         Else
             GoTo CmdOK_Click_Exit
-        End If
-
-        If LstSectStylesOld.Items.Count > 4 Then
-            tbOld = LstSectStylesOld.Items.Item(0)
-            tbNew = LstSectStyles.Items.Item(0)
-            If (tbOld <> tbNew) Then UserStyleLoad = ""
-
-            tbOld = LstSectStylesOld.Items.Item(1)
-            tbNew = LstSectStyles.Items.Item(1)
-            If (tbOld <> tbNew) Then UserStyleLoad = ""
-
-            tbOld = LstSectStylesOld.Items.Item(2)
-            tbNew = LstSectStyles.Items.Item(2)
-            If (tbOld <> tbNew) Then UserStyleLoad = ""
-
-            tbOld = LstSectStylesOld.Items.Item(3)
-            tbNew = LstSectStyles.Items.Item(3)
-            If (tbOld <> tbNew) Then UserStyleLoad = ""
-
-            tbOld = LstSectStylesOld.Items.Item(4)
-            tbNew = LstSectStyles.Items.Item(4)
-            If (tbOld <> tbNew) Then UserStyleLoad = ""
-        Else
-            MsgBox("Error: LstSectStylesOld.Items.Count <= 4")
         End If
 
         GlSectNo = GlSectNoOld
