@@ -42,7 +42,7 @@ Public Class SectionTests
                       Assert.Equal({50, 1, 60}, {M._CanGatVol_1.Value, M._CanGatVol_3.Value, M._CanGatVol_5.Value})
                       Assert.Equal(Mid(FrmSections.DefInstance.LstSectStyles.Items(1), 5), M.LblViewStyName.Text)
                       ' Reset V: this section's parts back to 0 (the style's volume) and accompaniment 80.
-                      M.CmdResetV.PerformClick()
+                      Click(M.CmdResetV)
                       Assert.Equal({0, 0, 80}, {M._CanGatVol_1.Value, M._CanGatVol_3.Value, M._CanGatVol_5.Value})
                       Assert.Equal(New Short() {0, 80, 20, 90}, {BngVol(1, 1), GlAccVol(1), BngVol(0, 1), GlAccVol(0)})
                   End Sub)
@@ -50,7 +50,7 @@ Public Class SectionTests
 
     <Fact> Public Sub ProgramClickOpensTheInstrumentListWhoseOkSetsTheProgram()
         PickSection(1)
-        Ui.Invoke(Sub() M.CmdResetI.PerformClick())
+        Ui.Invoke(Sub() Click(M.CmdResetI))
         PickSection(3)
         ChooseProgram(M._LblProgNum_1, "Instrument List:", "034: Bass Electric (finger)", Sub(l) l.CmdOk.PerformClick())
         Ui.Invoke(Sub() Assert.Equal({"34", "34"}, {M._LblProgNum_1.Text, CStr(ProgNum(2, 1))}))
@@ -65,7 +65,7 @@ Public Class SectionTests
         Ui.Invoke(Sub()
                       Assert.Equal({"34", "25"}, {M._LblProgNum_1.Text, M._LblProgNum_4.Text})
                       ' Reset I: the style's own programs (0) for this section.
-                      M.CmdResetI.PerformClick()
+                      Click(M.CmdResetI)
                       Assert.Equal({"0", "0"}, {M._LblProgNum_1.Text, M._LblProgNum_4.Text})
                       Assert.Equal(New Short() {0, 0}, {ProgNum(2, 1), ProgNum(2, 4)})
                   End Sub)
@@ -86,7 +86,7 @@ Public Class SectionTests
 
     <Fact> Public Sub ModeClickOpensThePlayModeDialogForParts1To4AndTogglesPart5()
         PickSection(4)
-        Ui.Invoke(Sub() M.CmdResetM.PerformClick())
+        Ui.Invoke(Sub() Click(M.CmdResetM))
         ChooseMode(M._LblInstM_2, "0,2,0", Sub(o) o.OptMode2.Checked = True)
         ' Mode 0 may be sustained: the part's marker shows.
         ChooseMode(M._LblInstM_0, "0,0,0", Sub(o) o.ChkSustained.Checked = True)
@@ -109,7 +109,7 @@ Public Class SectionTests
                       Assert.Equal({"0", "2", "1"}, {M._LblInstM_0.Text, M._LblInstM_2.Text, M._LblInstM_4.Text})
                       Assert.True(M._LineMode_0.Visible)
                       ' Reset M: this section's default modes.
-                      M.CmdResetM.PerformClick()
+                      Click(M.CmdResetM)
                       Assert.Equal({"0", "0", "0"}, {M._LblInstM_0.Text, M._LblInstM_2.Text, M._LblInstM_4.Text})
                       Assert.False(M._LineMode_0.Visible)
                       Assert.Equal(New Short() {0, 0, 0}, {InstM(3, 2), InstS(3, 0), InstM(3, 4)})
@@ -177,9 +177,33 @@ Public Class SectionTests
                       Assert.Equal("Normal", M.LblMix.Text)
                       Assert.Equal({2, 3}, {CInt(AccMode), CInt(nSectLenIdx)})
                   End Sub)
-        ' The dialog shows the settings in force next time.
+        ' The dialog shows the settings in force next time; 8 measures a section this time.
         OpenActivated(o, Sub() Click(M.CmdOpt3))
         Assert.True(Ui.WaitFor(Function() o.Visible AndAlso o.OptNormal2.Checked AndAlso o.CmbSectLen.SelectedIndex = 3, 10000))
-        Ui.Invoke(Sub() o.CmdCancel.PerformClick())
+        Ui.Invoke(Sub()
+                      o.CmbSectLen.SelectedIndex = 0
+                      o.CmdOk.PerformClick()
+                  End Sub)
+        ' Load In and Proceed (its key dialog answered): the chord list switches style every 8 measures.
+        WriteMidi(Path.Combine(App.Dir, "sect.mid"), 4, 4, 120, 0, Quarters(0, Enumerable.Repeat({60, 64, 67, 72}, 20).SelectMany(Function(x) x).ToArray()))
+        Ui.Do(Sub()
+                  M.TxtInName.Text = Path.Combine(App.Dir, "sect.mid")
+                  Click(M.CmdLoadIn)
+              End Sub)
+        Assert.True(Ui.WaitFor(Function() Ok1 <> 0), "Load In did not finish: " & Ui.LastMessage())
+        File.WriteAllText(Path.Combine(App.Dir, "KeysData.Aco"), "001:00;C  Major" & vbCrLf)
+        Ui.FormHandlers.Add(Function(f)
+                                If f IsNot FrmKeys.DefInstance Then Return False
+                                Raise(f, "Activated", EventArgs.Empty)
+                                FrmKeys.DefInstance.CmdOk.PerformClick()
+                                Return True
+                            End Function)
+        Ui.Do(Sub() Click(M.CmdProceed))
+        Assert.True(Ui.WaitFor(Function() Ok2 = 1), "Proceed did not finish: " & Ui.LastMessage())
+        Dim switches As Integer() = Ui.Get(Function()
+                                               Dim g = FrmChord.DefInstance.MSFlexGrid1
+                                               Return Enumerable.Range(1, g.Rows - 1).Where(Function(r) Trim(g.get_TextArray(r * g.Cols + 6)) <> "").ToArray()
+                                           End Function)
+        Assert.Equal({1, 9, 17}, switches)
     End Sub
 End Class

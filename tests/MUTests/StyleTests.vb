@@ -149,7 +149,7 @@ Friend Module StyleFlow
     Public Function OpenStyles() As Threading.ManualResetEvent
         Dim closed As New Threading.ManualResetEvent(False)
         Ui.Post(Sub()
-                    FrmMain.DefInstance.CmdStyles.PerformClick()
+                    Click(FrmMain.DefInstance.CmdStyles)
                     closed.Set()
                 End Sub)
         Assert.True(Ui.WaitFor(Function() FrmSections.DefInstance.Visible, 10000), "the Style Manager did not open")
