@@ -18,14 +18,6 @@ Public Class AppFixture
         Ui.Invoke(Sub() FrmMain.DefInstance.Show())
         Ui.WaitFor(Function() FrmMain.DefInstance.Visible AndAlso FrmAbout.DefInstance.Text <> "Loading, Please wait ...")
     End Sub
-
-    ''' <summary>Writes song.mid in the working folder and loads it with Browse's box and 1.Load In.</summary>
-    Public Sub LoadSong(ByVal name As String)
-        Ui.Do(Sub()
-                  FrmMain.DefInstance.TxtInName.Text = Path.Combine(Dir, name)
-                  FrmMain.DefInstance.CmdLoadIn.PerformClick()
-              End Sub)
-    End Sub
 End Class
 
 <CollectionDefinition("App")>

@@ -20,21 +20,11 @@ Public Class ChordTests
     ' Loads an 8-measure C major song, runs 2.Proceed (Key Manager: Auto Detect Keys, Save) and opens
     ' the Chords window with the main window's Chords button. MakeAco gives C F G C F G C C.
     Private Sub OpenChords()
-        WriteMidi(Path.Combine(App.Dir, "chords.mid"), 4, 4, 120, 0,
+        WriteMidi("chords.mid", 4, 4, 120, 0,
                   Quarters(0, 60, 64, 67, 72, 65, 69, 72, 77, 67, 71, 74, 79, 60, 64, 67, 72, 65, 69, 72, 69, 67, 71, 74, 71, 64, 67, 72, 67, 60, 64, 67, 60))
-        App.LoadSong("chords.mid")
-        Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso FrmMain.DefInstance.CmdProceed.Enabled))
-        Dim detecting As Boolean = False
-        Ui.FormHandlers.Add(Function(f)
-                                If Not TypeOf f Is FrmKeys Then Return False
-                                Dim k As FrmKeys = CType(f, FrmKeys)
-                                If Not detecting Then detecting = True : k.CmdKeyDetect.PerformClick() : Return False
-                                If k.LstKeyChPoints.Items.Count = 0 OrElse Not k.CmdOk.Enabled Then Return False
-                                k.CmdOk.PerformClick()
-                                Return True
-                            End Function)
-        Ui.Do(Sub() FrmMain.DefInstance.CmdProceed.PerformClick())
-        Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso ListMsCnt = 8 AndAlso Frm.LstTemp.Items.Count = 8), "no chord list: " & Ui.LastMessage())
+        Assert.Equal("<Load In> command complete.", LoadSong("chords.mid"))
+        Assert.Equal("<Proceed> command complete.", Proceed())
+        Assert.True(Ui.Get(Function() ListMsCnt = 8 AndAlso Frm.LstTemp.Items.Count = 8), "no chord list: " & Ui.LastMessage())
         Ui.Invoke(Sub() FrmMain.DefInstance.CmdChords.PerformClick())
         Assert.True(Ui.Get(Function() Frm.Visible AndAlso Frm.Enabled))
         Assert.Equal("C", Cell(1, 2))

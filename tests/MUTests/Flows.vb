@@ -1,7 +1,9 @@
 ' The main program's steps driven as a user drives them, for any test to reuse: 1.Load In from the
-' input box, 2.Proceed through the Key Manager, 3.Make through the trial dialog, and a style put
-' into a section with the Style Manager. Each returns once the UI thread is free again and the
-' helper's reply (or its time-out) has been handled; each returns the status line LblInName.
+' input box, 2.Proceed through the Key Manager, 3.Make through the trial dialog (these return the
+' status line LblInName), styles put into sections with the Style Manager, the section length, and
+' Mono's file dialog. Each returns once the UI thread is free again and the helper's reply (or its
+' time-out) has been handled.
+Imports System.Reflection
 Imports MU2015
 
 Module Flows
@@ -12,6 +14,13 @@ Module Flows
         Dim keys As Integer() = Enumerable.Range(0, 8).SelectMany(Function(m) bars(m \ 2)).ToArray()
         Dim notes As Integer()() = Quarters(0, keys).Select(Function(n) New Integer() {n(0), n(1), n(2), channel}).ToArray()
         WriteMidi(file, 4, 4, 120, 0, notes)
+    End Sub
+
+    ''' <summary>Ten 4/4 measures in C at 240 bpm (1 s a measure): C E G E and F A G B by turns, ending on C.</summary>
+    Public Sub WriteTenMeasureSong(ByVal file As String)
+        Dim keys As Integer() = Enumerable.Range(0, 10).SelectMany(Function(m) If(m Mod 2 = 0, {60, 64, 67, 64}, {65, 69, 67, 71})).ToArray()
+        keys(keys.Length - 1) = 60
+        WriteMidi(file, 4, 4, 240, 0, Quarters(0, keys))
     End Sub
 
     ''' <summary>The chord the Proceed issue's song has in each of its 8 measures.</summary>
@@ -34,10 +43,10 @@ Module Flows
         Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso Not FrmMain.DefInstance.TimerMess.Enabled, 60000), "the helper's reply was not handled")
     End Sub
 
-    ''' <summary>Puts the file's full path into the input box and clicks 1.Load In.</summary>
+    ''' <summary>Puts the file's full path (or "") into the input box and clicks 1.Load In.</summary>
     Public Function LoadSong(ByVal file As String) As String
         Ui.Do(Sub()
-                  FrmMain.DefInstance.TxtInName.Text = Path.GetFullPath(file)
+                  FrmMain.DefInstance.TxtInName.Text = If(file = "", "", Path.GetFullPath(file))
                   FrmMain.DefInstance.CmdLoadIn.PerformClick()
               End Sub)
         WaitHelper()
@@ -121,15 +130,52 @@ Module Flows
         Return RunWith(Sub() FrmMain.DefInstance.CmdMake.PerformClick(), OnForm(If(trial, New Func(Of FrmConnect, Boolean)(AddressOf ContinueTrial))))
     End Function
 
-    ''' <summary>Style Manager: puts the style whose list entry is styleName ("4/4 Pop Beat", without the list's leading space) into
-    ''' section 1-5 and clicks Ok.</summary>
-    Public Sub PutStyle(ByVal section As Integer, ByVal styleName As String)
+    ''' <summary>Style Manager: in style mode 0, puts the styles named as the list has them without its
+    ''' leading space ("4/4 Pop Beat"; Nothing leaves one) into sections 1, 2..., and clicks Ok.</summary>
+    Public Sub PutStyles(ParamArray styleNames As String())
         Dim h = OnForm(Of FrmSections)(Function(s)
-                                           s.LstStyles.SelectedIndex = s.LstStyles.Items.Cast(Of Object)().ToList().FindIndex(Function(x) CStr(x).Trim() = styleName)
-                                           CType(CallByName(s, "CmdGetSty" & section, CallType.Get), Button).PerformClick()
+                                           s._ChkGhQ8_0.Checked = True
+                                           For i As Integer = 0 To styleNames.Length - 1
+                                               If styleNames(i) Is Nothing Then Continue For
+                                               Dim name As String = styleNames(i)
+                                               s.LstStyles.SelectedIndex = s.LstStyles.Items.Cast(Of Object)().ToList().FindIndex(Function(x) CStr(x).Trim() = name)
+                                               CType(CallByName(s, "CmdGetSty" & (i + 1), CallType.Get), Button).PerformClick()
+                                           Next
                                            s.CmdOk.PerformClick()
                                            Return True
                                        End Function)
         RunWith(Sub() FrmMain.DefInstance.CmdStyles.PerformClick(), h)
     End Sub
+
+    ''' <summary>The accompaniment options window (third option button): sections of the given length
+    ''' (8, 16... measures), then Ok.</summary>
+    Public Sub SectionLength(ByVal measures As Integer)
+        ' No window manager here to activate the shown window: raised as its activation would be.
+        Ui.Invoke(Sub()
+                      FrmMain.DefInstance.CmdOpt3.PerformClick()
+                      Raise(FrmOpt2.DefInstance, "Activated", EventArgs.Empty)
+                      FrmOpt2.DefInstance.CmbSectLen.SelectedIndex = measures \ 8 - 1
+                      FrmOpt2.DefInstance.CmdOk.PerformClick()
+                  End Sub)
+    End Sub
+
+    ''' <summary>Answers Mono's Open/Save file dialog: types the name and clicks Open/Save, or clicks
+    ''' Cancel (name Nothing). Returns the handler, for RunWith.</summary>
+    Public Function AnswerFileDialog(ByVal name As String) As Func(Of Form, Boolean)
+        Dim h As Func(Of Form, Boolean) = Function(f)
+                                               If f.GetType().Name <> "DialogForm" Then Return False
+                                               Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+                                               Dim dlg As Object = f.GetType().GetField("owner", fl).GetValue(f)
+                                               Dim field = Function(n As String) GetType(FileDialog).GetField(n, fl).GetValue(dlg)
+                                               If name Is Nothing Then
+                                                   CType(field("cancelButton"), Button).PerformClick()
+                                               Else
+                                                   CType(field("fileNameComboBox"), ComboBox).Text = name
+                                                   CType(field("openSaveButton"), Button).PerformClick()
+                                               End If
+                                               Return True
+                                           End Function
+        Ui.FormHandlers.Add(h)
+        Return h
+    End Function
 End Module

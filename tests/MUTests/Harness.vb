@@ -17,10 +17,21 @@ Public Module Harness
         Throw New InvalidOperationException("run/ not found: run build.sh first.")
     End Function
 
-    ''' <summary>A temp copy of the working folder; the styles installed by Styles.exe /Y.</summary>
+    Private ReadOnly Made As New List(Of String)
+
+    ''' <summary>A temp copy of the working folder; the styles installed by Styles.exe /Y. Deleted when
+    ''' the tests end.</summary>
     Public Function NewWorkFolder(Optional ByVal withStyles As Boolean = True, Optional ByVal stamped As Boolean = True) As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "mu-" & Guid.NewGuid().ToString("N").Substring(0, 8))
         Directory.CreateDirectory(dir)
+        SyncLock Made
+            If Made.Count = 0 Then
+                ' xunit runs the tests in an AppDomain of their own, unloaded at the end.
+                AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf DeleteWorkFolders
+                AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf DeleteWorkFolders
+            End If
+            Made.Add(dir)
+        End SyncLock
         For Each f As String In Directory.GetFiles(RunFolder())
             If Not f.EndsWith(".pdb") Then File.Copy(f, Path.Combine(dir, Path.GetFileName(f)))
         Next
@@ -36,6 +47,29 @@ Public Module Harness
         Return dir
     End Function
 
+    Private Declare Function readlink Lib "libc" (ByVal path As String, ByVal buf As Byte(), ByVal size As Integer) As Integer
+
+    ''' <summary>Deletes the folders NewWorkFolder made, but not one that another process still running
+    ''' (a child left behind) works in.</summary>
+    Private Sub DeleteWorkFolders(ByVal sender As Object, ByVal e As EventArgs)
+        Dim inUse As New List(Of String)
+        Dim buf(4095) As Byte
+        For Each p As String In Directory.GetDirectories("/proc")
+            If Path.GetFileName(p) = CStr(Process.GetCurrentProcess().Id) Then Continue For
+            Dim n As Integer = readlink(Path.Combine(p, "cwd"), buf, buf.Length)
+            If n > 0 Then inUse.Add(Text.Encoding.UTF8.GetString(buf, 0, n) & "/")
+        Next
+        SyncLock Made
+            For Each d As String In Made.ToList()
+                If inUse.Any(Function(c) c.StartsWith(d & "/")) Then Continue For
+                Try
+                    Directory.Delete(d, True) : Made.Remove(d)
+                Catch
+                End Try
+            Next
+        End SyncLock
+    End Sub
+
     Public Function StartMono(ByVal dir As String, ByVal exe As String, ByVal args As String, Optional ByVal env As Dictionary(Of String, String) = Nothing) As Process
         Dim psi As New ProcessStartInfo("mono", """" & exe & """ " & args)
         psi.WorkingDirectory = dir
@@ -49,12 +83,23 @@ Public Module Harness
         Return Process.Start(psi)
     End Function
 
-    ''' <summary>Runs a scenario of Scenarios.vb in a child process ("mono MUTests.exe name dir").</summary>
+    ''' <summary>Runs a scenario of Program.vb in a child process ("mono MUTests.exe name dir", HOME
+    ''' in dir); its standard output, or Nothing when it did not end in time (it is killed then).</summary>
     Public Function RunScenario(ByVal name As String, ByVal dir As String, Optional ByVal timeoutMs As Integer = 120000) As String
-        Dim p As Process = StartMono(dir, Assembly.GetExecutingAssembly().Location, name & " """ & dir & """")
-        Dim outText As String = p.StandardOutput.ReadToEnd()
-        If Not p.WaitForExit(timeoutMs) Then p.Kill()
-        Return outText
+        Dim p As Process = StartMono(dir, Assembly.GetExecutingAssembly().Location, name & " """ & dir & """", HomeIn(dir))
+        If p.WaitForExit(timeoutMs) Then Return p.StandardOutput.ReadToEnd()
+        p.Kill()
+        Return Nothing
+    End Function
+
+    ''' <summary>The environment of a child with its own settings: HOME in dir.</summary>
+    Public Function HomeIn(ByVal dir As String) As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String) From {{"HOME", Path.Combine(dir, "home")}}
+    End Function
+
+    ''' <summary>The settings saved by children run with HomeIn(dir) (Mono's values.xml files).</summary>
+    Public Function MonoSettings(ByVal dir As String) As String
+        Return String.Join("", Directory.GetFiles(Path.Combine(dir, "home", ".mono"), "values.xml", SearchOption.AllDirectories).Select(Function(f) File.ReadAllText(f)))
     End Function
 
     Public Function WaitUntil(ByVal cond As Func(Of Boolean), Optional ByVal timeoutMs As Integer = 20000) As Boolean

@@ -52,7 +52,7 @@ Public Class ImporterTests
                   Quarters(0, 62, 64, 66, 67, 69, 71, 69, 67, 66, 64, 64, 62),
                   Quarters(0, 74, 73, 71, 69, 67, 66, 64, 66, 67, 69, 71, 73, 74, 73, 71, 69, 67, 69))
         Dim n As Integer = Ui.Seen.Count
-        LoadTests.LoadIn(p)
+        LoadSong(p)
         ' LoadMidi's "!" error is not shown: it opens the importer on the song.
         Assert.True(Ui.WaitFor(Function() Importer.Visible), "the melody importer did not open")
         Assert.Equal(n, Ui.Seen.Count)
@@ -70,26 +70,8 @@ Public Class ImporterTests
         Assert.Equal("D  Major, Tempo=96, 3/4", Ui.Get(Function() MainForm.LblMusicType.Text))
 
         ' 2.Proceed: the Key Manager's Auto Detect, then Save; the chord list has 2 + 4 + 1 measures.
-        Dim detecting As Boolean = False
-        Ui.FormHandlers.Add(Function(f As Form)
-                                Dim k As FrmKeys = TryCast(f, FrmKeys)
-                                If k Is Nothing Then Return False
-                                If Not detecting Then detecting = True : k.CmdKeyDetect.PerformClick() : Return False
-                                If k.LblKeyFindInfo.Text <> "Key detection completed." Then Return False
-                                k.CmdOk.PerformClick()
-                                Return True
-                            End Function)
-        Try
-            Ui.Do(Sub() MainForm.CmdProceed.PerformClick())
-            Assert.True(Ui.WaitFor(Function() MainForm.LblInName.Text = "<Proceed> command complete."), "proceed: " & Ui.Get(Function() MainForm.LblInName.Text))
-            Assert.Equal("007", Ui.Get(Function() MainForm.LblTotalMCnt.Text))
-        Finally
-            ' Mono leaves the other forms disabled when a modal form ends by hiding itself (FrmKeys):
-            ' not this test's job; they are enabled again for the tests that follow.
-            Ui.Invoke(Sub()
-                          For Each f As Form In Application.OpenForms : f.Enabled = True : Next
-                      End Sub)
-        End Try
+        Assert.Equal("<Proceed> command complete.", Proceed())
+        Assert.Equal("007", Ui.Get(Function() MainForm.LblTotalMCnt.Text))
     End Sub
 
     <Fact> Public Sub GenerateMusicLoadsAMelodyInTheChosenKeyTimeAndTempo()
@@ -126,7 +108,7 @@ Public Class ImporterTests
     <Fact> Public Sub DetectKeySetsTheKeyBoxFromKeyCodeDat()
         Dim p As String = Path.Combine(App.Dir, "bflat.mid")
         WriteMidi(p, 4, 4, 120, -2, Quarters(0, 70, 72, 74, 75, 77, 74, 70, 65, 67, 69, 72, 70))
-        LoadTests.LoadIn(p)
+        LoadSong(p)
         OpenImporter(p)
         Ui.Do(Sub()
                   Importer.CmbKey.SelectedIndex = 0

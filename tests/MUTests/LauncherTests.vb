@@ -1,9 +1,5 @@
 ' L1, L2: the launcher run as a process in a fresh working folder, as a user starts it.
 Public Class LauncherTests
-    Private Shared Function Env(ByVal home As String) As Dictionary(Of String, String)
-        Return New Dictionary(Of String, String) From {{"HOME", home}}
-    End Function
-
     ''' <summary>The mono processes started in that folder running MUmain.exe.</summary>
     Private Shared Function MainProcesses(ByVal dir As String) As List(Of Integer)
         Dim res As New List(Of Integer)
@@ -27,10 +23,9 @@ Public Class LauncherTests
 
     <Fact> Public Sub FirstRunStampsInstallsStylesWaitsForReadMeThenStartsMain_SecondRunStartsAtOnce()
         Dim dir As String = NewWorkFolder(withStyles:=False, stamped:=False)
-        Dim home As String = Path.Combine(dir, "home")
         File.WriteAllText(Path.Combine(dir, Path.GetFileName(dir) & ".id"), "")
         Dim size As Long = New FileInfo(Path.Combine(dir, "MUmain.exe")).Length
-        Dim launcher As Process = StartMono(dir, "MidiUtil.exe", "", Env(home))
+        Dim launcher As Process = StartMono(dir, "MidiUtil.exe", "", HomeIn(dir))
         Try
             ' L1: the Read Me window waits for StReadMe.txt, which Styles.exe /Y writes after the styles.
             Assert.True(WaitUntil(Function() XWindows().ContainsValue("Read Me First"), 30000), "no Read Me window")
@@ -45,13 +40,12 @@ Public Class LauncherTests
                                       Return launcher.WaitForExit(2500)
                                   End Function, 30000), "launcher did not end")
             Assert.True(WaitUntil(Function() MainProcesses(dir).Count > 0, 10000), "MUmain.exe not started")
-            Dim settings As String = String.Join("", Directory.GetFiles(Path.Combine(home, ".mono"), "values.xml", SearchOption.AllDirectories).Select(Function(f) File.ReadAllText(f)))
-            Assert.Matches("(?s)StrTestCnt"".*?>0<", settings)
+            Assert.Matches("(?s)StrTestCnt"".*?>0<", MonoSettings(dir))
             For Each pid As Integer In MainProcesses(dir) : Process.GetProcessById(pid).Kill() : Next
             WaitUntil(Function() MainProcesses(dir).Count = 0, 10000)
 
             ' L2: stamped now, so MUmain.exe starts at once with no Read Me window.
-            Dim second As Process = StartMono(dir, "MidiUtil.exe", "", Env(home))
+            Dim second As Process = StartMono(dir, "MidiUtil.exe", "", HomeIn(dir))
             Assert.True(second.WaitForExit(20000), "second launcher run did not end")
             Assert.True(WaitUntil(Function() MainProcesses(dir).Count > 0, 10000), "MUmain.exe not started on the second run")
             Assert.Equal(size + 2, New FileInfo(Path.Combine(dir, "MUmain.exe")).Length)

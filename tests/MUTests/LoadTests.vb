@@ -1,5 +1,4 @@
 ' M2 Browse, M3 1.Load In of a .mid (LoadMidi.exe) and its errors, the StrTestCnt check number.
-Imports System.Reflection
 Imports MU2015
 
 <Collection("App")>
@@ -10,32 +9,6 @@ Public Class LoadTests
         Me.App = app
     End Sub
 
-    ''' <summary>Types the name into the input box, clicks 1.Load In and waits for LoadMidi's reply.</summary>
-    Public Shared Sub LoadIn(ByVal name As String)
-        Ui.Do(Sub()
-                  FrmMain.DefInstance.TxtInName.Text = name
-                  FrmMain.DefInstance.CmdLoadIn.PerformClick()
-              End Sub)
-        Assert.True(Ui.WaitFor(Function() [GLOBAL].MessNo = 0), "no reply from LoadMidi.exe")
-    End Sub
-
-    ''' <summary>Answers Mono's file dialog form: types the name and clicks Open, or clicks Cancel (name Nothing).</summary>
-    Public Shared Function AnswerFileDialog(ByVal name As String) As Func(Of Form, Boolean)
-        Return Function(f As Form)
-                   If f.GetType().Name <> "DialogForm" Then Return False
-                   Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-                   Dim dlg As Object = f.GetType().GetField("owner", fl).GetValue(f)
-                   Dim field = Function(n As String) GetType(FileDialog).GetField(n, fl).GetValue(dlg)
-                   If name Is Nothing Then
-                       CType(field("cancelButton"), Button).PerformClick()
-                   Else
-                       CType(field("fileNameComboBox"), ComboBox).Text = name
-                       CType(field("openSaveButton"), Button).PerformClick()
-                   End If
-                   Return True
-               End Function
-    End Function
-
     Private Function Song(ByVal name As String, ByVal sharps As Integer, ParamArray keys As Integer()) As String
         Dim p As String = Path.Combine(App.Dir, name)
         WriteMidi(p, 3, 4, 96, sharps, Quarters(0, keys))
@@ -44,39 +17,37 @@ Public Class LoadTests
 
     <Fact> Public Sub BrowsePutsTheChosenSongInTheInputBoxAndCancelEmptiesIt()
         Dim p As String = Song("browse.mid", 1, 64, 67, 64)
-        Ui.FormHandlers.Add(AnswerFileDialog(p))
-        Ui.Do(Sub() FrmMain.DefInstance.CmdBrowse.PerformClick())
+        RunWith(Sub() FrmMain.DefInstance.CmdBrowse.PerformClick(), AnswerFileDialog(p))
         Assert.Equal(p, Ui.Get(Function() FrmMain.DefInstance.TxtInName.Text))
-        Ui.FormHandlers.Add(AnswerFileDialog(Nothing))
-        Ui.Do(Sub() FrmMain.DefInstance.CmdBrowse.PerformClick())
+        RunWith(Sub() FrmMain.DefInstance.CmdBrowse.PerformClick(), AnswerFileDialog(Nothing))
         Assert.Equal("", Ui.Get(Function() FrmMain.DefInstance.TxtInName.Text))
     End Sub
 
     <Fact> Public Sub LoadInShowsKeyTempoAndTimeFromTheSignatureAndLastNote()
-        LoadIn(Song("minor.mid", 1, 64, 66, 67, 71, 69, 67, 66, 64))
+        LoadSong(Song("minor.mid", 1, 64, 66, 67, 71, 69, 67, 66, 64))
         Assert.Equal("<Load In> command complete.", Ui.Get(Function() FrmMain.DefInstance.LblInName.Text))
         Assert.Equal("E  Minor, Tempo=96, 3/4", Ui.Get(Function() FrmMain.DefInstance.LblMusicType.Text))
         Assert.Equal(1, Ui.Get(Function() CInt([GLOBAL].Ok1)))
-        LoadIn(Song("major.mid", 1, 67, 71, 74, 72, 71, 69, 66, 67))
+        LoadSong(Song("major.mid", 1, 67, 71, 74, 72, 71, 69, 66, 67))
         Assert.Equal("G  Major, Tempo=96, 3/4", Ui.Get(Function() FrmMain.DefInstance.LblMusicType.Text))
     End Sub
 
     <Fact> Public Sub LoadInErrorsGiveTheirMessages()
         Dim n As Integer = Ui.Seen.Count
-        LoadIn("")
+        LoadSong("")
         Assert.StartsWith("No Input File Name to load.", Ui.LastMessage())
         Dim missing As String = Path.Combine(App.Dir, "missing.mid")
-        LoadIn(missing)
+        LoadSong(missing)
         Assert.Equal("Input file not found <" & missing & ">.", Ui.LastMessage())
         ' Ends on A with one sharp: neither G major's nor E minor's tonic.
-        LoadIn(Song("offkey.mid", 1, 67, 71, 74, 69))
+        LoadSong(Song("offkey.mid", 1, 67, 71, 74, 69))
         Assert.StartsWith("Cannot understand the Key of the Music.", Ui.LastMessage())
         Assert.Equal("", Ui.Get(Function() FrmMain.DefInstance.LblMusicType.Text))
         Assert.Equal(0, Ui.Get(Function() CInt([GLOBAL].Ok1)))
         ' LoadMidi's own failure (0xBF): its Error1.msg text is shown.
         Dim bad As String = Path.Combine(App.Dir, "bad.mid")
         File.WriteAllText(bad, "not a song")
-        LoadIn(bad)
+        LoadSong(bad)
         Assert.Contains("Not a standard MIDI file.", Ui.LastMessage())
         Assert.Equal(n + 4, Ui.Seen.Count)
     End Sub
@@ -87,16 +58,16 @@ Public Class LoadTests
         Dim p As String = Song("check.mid", 0, 60, 64, 67, 60)
         SaveSetting(app, "RegTsCntStr", "StrTestCnt", "0")
         Try
-            LoadIn(p)
+            LoadSong(p)
             Dim stored As String = GetSetting(app, "RegTsCntStr", "StrTestCnt", "0")
             Assert.NotEqual("0", stored)
-            LoadIn(p)
+            LoadSong(p)
             Assert.Equal(stored, GetSetting(app, "RegTsCntStr", "StrTestCnt", "0"))
             Assert.Equal(0, Ui.Get(Function() CInt([GLOBAL].ExeBiSua)))
             ' A different helper (another check number than the stored one) is marked.
             SaveSetting(app, "RegTsCntStr", "StrTestCnt", stored & "1")
             Ui.Invoke(Sub() [GLOBAL].LicenOk = -1)
-            LoadIn(p)
+            LoadSong(p)
             Assert.Equal(-1, Ui.Get(Function() CInt([GLOBAL].ExeBiSua)))
             Assert.Equal(0, Ui.Get(Function() CInt([GLOBAL].LicenOk)))
             SaveSetting(app, "RegTsCntStr", "StrTestCnt", stored)

@@ -60,7 +60,7 @@ Public Class MakeTests
 
     <Fact> Public Sub MakeComposesTheChordsWithTheSectionStylesAfterContinueTrial()
         LoadAndProceed("make.mid")
-        PutStyle(1, "4/4 Pop Beat")
+        PutStyles("4/4 Pop Beat")
         Ui.Invoke(Sub() FrmMain.DefInstance.OptSty1.Checked = True)
         Dim count As Integer = TrialCount()
         Dim trialText As String = Nothing
@@ -121,25 +121,21 @@ Public Class MakeTests
         Assert.Equal("<Proceed> command complete.", Proceed())
         Dim count As Integer = TrialCount()
         Try
-            PutStyle(1, "3/4 Vienna Waltz")
+            PutStyles("3/4 Vienna Waltz")
             Ui.Do(Sub() FrmMain.DefInstance.CmdMake.PerformClick())
             Assert.StartsWith("Cannot Make Style < 3/4 Vienna Waltz> for Song <4/4>", Ui.LastMessage())
             Assert.Equal(count, TrialCount())
         Finally
-            PutStyle(1, "4/4 Pop Beat")
+            PutStyles("4/4 Pop Beat")
         End Try
     End Sub
 
     <Fact> Public Sub TrialDialogClosedWithoutContinueEndsTheProgram_PastThirtyTheChordListHides()
         Dim dir As String = NewWorkFolder()
-        Dim home As String = Path.Combine(dir, "home")
-        Dim p As Process = StartMono(dir, Reflection.Assembly.GetExecutingAssembly().Location, "trial """ & dir & """", New Dictionary(Of String, String) From {{"HOME", home}})
-        Dim ended As Boolean = p.WaitForExit(90000)
-        If Not ended Then p.Kill()
-        Assert.True(ended, "the program did not end")
-        Dim said As String() = p.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.Trim()).Where(Function(s) Not Text.RegularExpressions.Regex.IsMatch(s, "^\d{3}:")).ToArray()
+        Dim output As String = RunScenario("trial", dir, 90000)
+        Assert.True(output IsNot Nothing, "the program did not end")
+        Dim said As String() = output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.Trim()).Where(Function(s) Not Text.RegularExpressions.Regex.IsMatch(s, "^\d{3}:")).ToArray()
         Assert.Equal({"started", "count 31, chord list shown False, Chords window shown False", "trial dialog shown", "closed"}, said)
-        Dim settings As String = String.Join("", Directory.GetFiles(Path.Combine(home, ".mono"), "values.xml", SearchOption.AllDirectories).Select(Function(f) File.ReadAllText(f)))
-        Assert.Matches("(?s)""Cnt"".*?>31<", settings)
+        Assert.Matches("(?s)""Cnt"".*?>31<", MonoSettings(dir))
     End Sub
 End Class

@@ -10,93 +10,11 @@ Public Class PlayTests
         Me.App = app
     End Sub
 
-#Region "Flow to an output (Load In, Proceed, Make) as the user runs it"
-    ''' <summary>Writes a song of ten 4/4 measures in C at 240 bpm (1 s a measure) and loads it
-    ''' with 1.Load In.</summary>
-    Friend Shared Sub LoadSong(ByVal app As AppFixture, ByVal name As String)
-        Dim keys As New List(Of Integer)
-        For m As Integer = 0 To 9
-            keys.AddRange(If(m Mod 2 = 0, {60, 64, 67, 64}, {65, 69, 67, 71}))
-        Next
-        keys(keys.Count - 1) = 60
-        WriteMidi(Path.Combine(app.Dir, name), 4, 4, 240, 0, Quarters(0, keys.ToArray()))
-        app.LoadSong(name)
-        Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso Ok1 <> 0), "Load In: " & Ui.LastMessage())
-    End Sub
-
-    ''' <summary>2.Proceed with 8-measure sections (accompaniment options window, Ok): the Key
-    ''' Manager answered with Auto Detect, then Save.</summary>
-    Friend Shared Sub Proceed()
-        ' No window manager here to activate the shown options window: raised as its activation would be.
-        Ui.Invoke(Sub()
-                      FrmMain.DefInstance.CmdOpt3.PerformClick()
-                      Raise(FrmOpt2.DefInstance, "Activated", EventArgs.Empty)
-                      FrmOpt2.DefInstance.CmbSectLen.SelectedIndex = 0
-                      FrmOpt2.DefInstance.CmdOk.PerformClick()
-                  End Sub)
-        Dim detecting As Boolean = False
-        Ui.FormHandlers.Add(Function(f)
-                                If f IsNot FrmKeys.DefInstance Then Return False
-                                If FrmKeys.DefInstance.LstKeyChPoints.Items.Count > 0 AndAlso FrmKeys.DefInstance.CmdOk.Enabled Then
-                                    FrmKeys.DefInstance.CmdOk.PerformClick()
-                                    Return True
-                                End If
-                                If Not detecting Then detecting = True : FrmKeys.DefInstance.CmdKeyDetect.PerformClick()
-                                Return False
-                            End Function)
-        Ui.Do(Sub() FrmMain.DefInstance.CmdProceed.PerformClick())
-        Reenable()
-        Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso Ok2 <> 0), "Proceed: " & Ui.LastMessage())
-    End Sub
-
-    ''' <summary>3.Make: the trial dialog answered with Continue trial.</summary>
-    Friend Shared Sub Make()
-        Ui.FormHandlers.Add(Function(f)
-                                If f IsNot FrmConnect.DefInstance Then Return False
-                                FrmConnect.DefInstance.CmdCancel.PerformClick()
-                                Return True
-                            End Function)
-        Ui.Do(Sub() FrmMain.DefInstance.CmdMake.PerformClick())
-        Reenable()
-        Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso OutPutOk <> 0), "Make: " & Ui.LastMessage())
-    End Sub
-
-    ''' <summary>Puts styles into sections 1, 2... (Nothing leaves one) with the Styles window, in
-    ''' style mode 0, then Ok.</summary>
-    Friend Shared Sub PutStyles(ParamArray styles As String())
-        Ui.FormHandlers.Add(Function(f)
-                                If f IsNot FrmSections.DefInstance Then Return False
-                                Dim s As FrmSections = FrmSections.DefInstance
-                                s._ChkGhQ8_0.Checked = True
-                                For i As Integer = 0 To styles.Length - 1
-                                    If styles(i) Is Nothing Then Continue For
-                                    s.LstStyles.SelectedIndex = s.LstStyles.Items.Cast(Of Object)().ToList().FindIndex(Function(x) CStr(x).EndsWith(styles(i)))
-                                    CType(CallByName(s, "CmdGetSty" & (i + 1), CallType.Get), Button).PerformClick()
-                                Next
-                                s.CmdOk.PerformClick()
-                                Return True
-                            End Function)
-        Ui.Do(Sub() FrmMain.DefInstance.CmdStyles.PerformClick())
-        Reenable()
-    End Sub
-
-    ''' <summary>Under Mono a modal dialog that ends by Hide (FrmKeys, FrmConnect, FrmSections) leaves
-    ''' the forms its ShowDialog disabled disabled (only FormClosed enables them again); the
-    ''' Proceed/Make flows own that mend, this stands in for it until then.</summary>
-    Friend Shared Sub Reenable()
-        Ui.Invoke(Sub()
-                      For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                          f.Enabled = True
-                      Next
-                  End Sub)
-    End Sub
-
     ''' <summary>The lines the MIDI-out stand-in logged after the first skip of them.</summary>
-    Friend Shared Function LogLines(ByVal app As AppFixture, Optional ByVal skip As Integer = 0) As String()
-        If Not File.Exists(app.MidiLog) Then Return {}
-        Return File.ReadAllLines(app.MidiLog).Skip(skip).ToArray()
+    Private Function LogLines(Optional ByVal skip As Integer = 0) As String()
+        If Not File.Exists(App.MidiLog) Then Return {}
+        Return File.ReadAllLines(App.MidiLog).Skip(skip).ToArray()
     End Function
-#End Region
 
     Private Shared Function Lit(ByVal c As Control, ByVal rgb As Integer) As Boolean
         Return ColorTranslator.ToOle(c.BackColor) = rgb
@@ -105,12 +23,14 @@ Public Class PlayTests
     <Fact> Public Sub TestOutOpensOutputPlaysFollowingMeasuresAndEnds()
         Dim main As FrmMain = Ui.Get(Function() FrmMain.DefInstance)
         Dim mci = main.MMControl1
-        PutStyles("Swing Jazz", "Swing Jazz")
-        LoadSong(App, "play.mid")
+        PutStyles("4/4 Swing Jazz", "4/4 Swing Jazz")
+        WriteTenMeasureSong("play.mid")
+        Assert.Equal("<Load In> command complete.", LoadSong("play.mid"))
         Ui.Do(Sub() main.CmdTestOut.PerformClick())
         Assert.StartsWith("No Output to Test.", Ui.LastMessage())
-        Proceed()
-        Make()
+        SectionLength(8)
+        Assert.Equal("<Proceed> command complete.", Proceed())
+        Assert.Equal("<Make> command complete.", Make())
 
         ' Test Out: the output written to the .sti file, opened, its measures checked.
         Ui.Do(Sub() main.CmdTestOut.PerformClick())
@@ -212,7 +132,7 @@ Public Class PlayTests
 
         ' Held: program, pan, sustain, volume and note on, on channel 2 (part 2), then a note every
         ' 200 ms up the scale, then all notes off.
-        Dim skip As Integer = LogLines(App).Length
+        Dim skip As Integer = LogLines().Length
         Ui.Invoke(Sub() Raise(label, "MouseDown", right))
         Dim expected As New List(Of String) From {"000018C2", "00400AB2", "003C40B2", (&H7B2 + vol * &H10000).ToString("X8"), "00783C92"}
         Dim scale As Integer() = {60, 62, 64, 65, 67, 69, 71, 72}
@@ -221,24 +141,24 @@ Public Class PlayTests
             expected.Add((&H780092 + scale(i + 1) * &H100).ToString("X8"))
         Next
         expected.AddRange({"00007BB1", "00007BB2", "00007BB3", "00007BB4", "00007BB9"})
-        Assert.True(WaitUntil(Function() LogLines(App, skip).Length >= expected.Count, 10000), String.Join(" ", LogLines(App, skip)))
+        Assert.True(WaitUntil(Function() LogLines(skip).Length >= expected.Count, 10000), String.Join(" ", LogLines(skip)))
         Assert.True(Ui.WaitFor(Function() Not main.TimerMidi.Enabled, 2000))
-        Assert.Equal(expected, LogLines(App, skip))
+        Assert.Equal(expected, LogLines(skip))
 
         ' Released after the first step: all notes off at once, then nothing more.
-        skip = LogLines(App).Length
+        skip = LogLines().Length
         Ui.Invoke(Sub() Raise(label, "MouseDown", right))
-        Assert.True(WaitUntil(Function() LogLines(App, skip).Length >= 7, 3000))
+        Assert.True(WaitUntil(Function() LogLines(skip).Length >= 7, 3000))
         Ui.Invoke(Sub() Raise(label, "MouseUp", right))
-        Dim released As Integer = LogLines(App, skip).Length
+        Dim released As Integer = LogLines(skip).Length
         Threading.Thread.Sleep(500)
-        Assert.Equal({"00007BB1", "00007BB2", "00007BB3", "00007BB4", "00007BB9"}, LogLines(App, skip).Skip(released - 5))
-        Assert.Equal(released, LogLines(App, skip).Length)
+        Assert.Equal({"00007BB1", "00007BB2", "00007BB3", "00007BB4", "00007BB9"}, LogLines(skip).Skip(released - 5))
+        Assert.Equal(released, LogLines(skip).Length)
     End Sub
 
     <Fact> Public Sub HelpAsksHtmlHelpForTheExamplePage()
-        Dim skip As Integer = LogLines(App).Length
+        Dim skip As Integer = LogLines().Length
         Ui.Invoke(Sub() FrmMain.DefInstance.CmdHelp.PerformClick())
-        Assert.Equal({"HtmlHelpA 0 MidiUtil.chm Html/MidiUtilEg.htm"}, LogLines(App, skip))
+        Assert.Equal({"HtmlHelpA 0 MidiUtil.chm Html/MidiUtilEg.htm"}, LogLines(skip))
     End Sub
 End Class

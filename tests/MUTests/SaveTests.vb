@@ -9,32 +9,20 @@ Public Class SaveTests
         Me.App = app
     End Sub
 
-    ''' <summary>Answers Mono's file dialog form: the name typed into its file name box, then its
-    ''' Open/Save button.</summary>
-    Private Shared Sub AnswerFileDialog(ByVal file As String)
-        Ui.FormHandlers.Add(Function(f)
-                                Dim ok As Button = TryCast(f.AcceptButton, Button)
-                                Dim box As ComboBox = f.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                If ok Is Nothing OrElse box Is Nothing Then Return False
-                                box.Text = file
-                                ok.PerformClick()
-                                Return True
-                            End Function)
-    End Sub
-
     <Fact> Public Sub SaveAsMidWritesTheDecodedOutputAndSaveMusThePackage()
         Dim main As FrmMain = Ui.Get(Function() FrmMain.DefInstance)
-        PlayTests.LoadSong(App, "save.mid")
+        WriteTenMeasureSong("save.mid")
+        Assert.Equal("<Load In> command complete.", LoadSong("save.mid"))
         Ui.Invoke(Sub() main.TxtOutName.Text = Path.Combine(App.Dir, "early.mid"))
         Ui.Do(Sub() main.CmdSave.PerformClick())
         Assert.StartsWith("No Output to Save.", Ui.LastMessage())
         Assert.False(File.Exists(Path.Combine(App.Dir, "early.mid")))
-        PlayTests.Proceed()
-        PlayTests.Make()
+        SectionLength(8)
+        Assert.Equal("<Proceed> command complete.", Proceed())
+        Assert.Equal("<Make> command complete.", Make())
 
         Dim mid As String = Path.Combine(App.Dir, "out.mid")
-        AnswerFileDialog(mid)
-        Ui.Do(Sub() main.CmdSaveAs.PerformClick())
+        RunWith(Sub() main.CmdSaveAs.PerformClick(), AnswerFileDialog(mid))
         Assert.Equal(mid, Ui.Get(Function() main.TxtOutName.Text))
         Dim buff As Byte() = MidiBuff.Take(MidiBuffSize).ToArray()
         Assert.Equal(buff, File.ReadAllBytes(mid))
@@ -80,10 +68,12 @@ Public Class SaveTests
 
     <Fact> Public Sub LoadInOfASavedMusRestoresSongChordsAndSectionsWithoutProceedThenMakes()
         Dim main As FrmMain = Ui.Get(Function() FrmMain.DefInstance)
-        PlayTests.LoadSong(App, "pack.mid")
-        PlayTests.Proceed()
-        PlayTests.Make()
-        PlayTests.PutStyles("Swing Jazz", "Pop Beat")
+        WriteTenMeasureSong("pack.mid")
+        Assert.Equal("<Load In> command complete.", LoadSong("pack.mid"))
+        SectionLength(8)
+        Assert.Equal("<Proceed> command complete.", Proceed())
+        Assert.Equal("<Make> command complete.", Make())
+        PutStyles("4/4 Swing Jazz", "4/4 Pop Beat")
         Ui.Invoke(Sub()
                       main._CanGatVol_0.Value = 90
                       main._CanGatVol_5.Value = 60
@@ -99,17 +89,13 @@ Public Class SaveTests
         Dim song As Byte() = b.Skip(12).Take(CInt(b(10)) * 256 + b(11)).ToArray()
 
         ' Other settings, then the package loaded back: no Key Manager, no MakeAco.
-        PlayTests.PutStyles(Nothing, "Slow Rock")
+        PutStyles(Nothing, "4/4 Slow Rock")
         Ui.Invoke(Sub()
                       main.CmdResetV.PerformClick()
                       main.CmdResetI.PerformClick()
                   End Sub)
         File.Delete(Path.Combine(App.Dir, "Data.aco"))
-        Ui.Do(Sub()
-                  main.TxtInName.Text = mus
-                  main.CmdLoadIn.PerformClick()
-              End Sub)
-        Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso main.LblInName.Text = "MUs-Data load completed."), "Load In .mus: " & Ui.LastMessage())
+        Assert.Equal("MUs-Data load completed.", LoadSong(mus))
         Assert.Equal(song, File.ReadAllBytes(Path.Combine(App.Dir, "InPut.bin")))
         Assert.Equal(aco, File.ReadAllBytes(Path.Combine(App.Dir, "Data.aco")))
         Ui.Invoke(Sub()
@@ -126,13 +112,14 @@ Public Class SaveTests
                   End Sub)
         Assert.False(FrmKeys.DefInstance.Visible)
 
-        PlayTests.Make()
+        Assert.Equal("<Make> command complete.", Make())
+        Assert.Equal(-1, CInt(OutPutOk))
         Assert.Equal({"001: 1- Swing Jazz", "009: 2- Pop Beat"}, Ui.Get(Function() main.LstSections.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToArray()))
     End Sub
 
     <Fact> Public Sub SaveSetWritesThe32LineSetAndLoadSetBringsSectionsBack()
         Dim main As FrmMain = Ui.Get(Function() FrmMain.DefInstance)
-        PlayTests.PutStyles(Nothing, Nothing, "Bossa Nova")
+        PutStyles(Nothing, Nothing, "4/4 Bossa Nova")
         Ui.Invoke(Sub()
                       main._CanGatVol_1.Value = 77
                       main._CanGatVol_5.Value = 55
@@ -151,11 +138,10 @@ Public Class SaveTests
         Assert.EndsWith(",55", lines(sect))
         Assert.EndsWith(",77,0", lines(sect * 5 + 6))
 
-        PlayTests.PutStyles(Nothing, Nothing, "Slow Rock")
+        PutStyles(Nothing, Nothing, "4/4 Slow Rock")
         Ui.Invoke(Sub() main.CmdResetV.PerformClick())
         Assert.Equal(0, Ui.Get(Function() main._CanGatVol_1.Value))
-        AnswerFileDialog(setFile)
-        Ui.Do(Sub() main.CmdLoadSet.PerformClick())
+        RunWith(Sub() main.CmdLoadSet.PerformClick(), AnswerFileDialog(setFile))
         Ui.Invoke(Sub()
                       Assert.EndsWith("Bossa Nova", main._LblStyle_2.Text)
                       Assert.EndsWith("Bossa Nova", Sect3StySele)
@@ -167,13 +153,12 @@ Public Class SaveTests
                       Assert.Equal(setFile, FrmSaveSetting.DefInstance.TxtSettingPathName.Text)
                       Assert.Equal("user1", UserStyleLoad)
                   End Sub)
-        PlayTests.PutStyles(Nothing, Nothing, "Slow Rock")
+        PutStyles(Nothing, Nothing, "4/4 Slow Rock")
 
         ' A file of any other length is refused and changes nothing.
         Dim bad As String = Path.Combine(App.Dir, "bad.set")
         File.WriteAllLines(bad, lines.Take(31))
-        AnswerFileDialog(bad)
-        Ui.Do(Sub() main.CmdLoadSet.PerformClick())
+        RunWith(Sub() main.CmdLoadSet.PerformClick(), AnswerFileDialog(bad))
         Assert.Equal("The data in <" & bad & "> is invalid: Bad LineCnt (31)", Ui.LastMessage())
         Assert.EndsWith("Slow Rock", Ui.Get(Function() main._LblStyle_2.Text))
     End Sub

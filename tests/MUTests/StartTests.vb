@@ -45,12 +45,10 @@ Public Class StartTests
         Dim dir As String = NewWorkFolder()
         Dim temps As String() = {"Notes.aco", "Error1.msg", "InPut.bin", "vPara.dat", "x.sti"}
         For Each f As String In temps : File.WriteAllText(Path.Combine(dir, f), "x") : Next
-        Dim home As String = Path.Combine(dir, "home")
-        Dim p As Process = StartMono(dir, Reflection.Assembly.GetExecutingAssembly().Location, "exit """ & dir & """", New Dictionary(Of String, String) From {{"HOME", home}})
-        Assert.True(p.WaitForExit(60000), "the program did not end")
-        Assert.Equal("started", p.StandardOutput.ReadToEnd().Trim())
+        Dim output As String = RunScenario("exit", dir, 60000)
+        Assert.True(output IsNot Nothing, "the program did not end")
+        Assert.Equal("started", output.Trim())
         For Each f As String In temps : Assert.False(File.Exists(Path.Combine(dir, f)), f) : Next
-        Dim settings As String = String.Join("", Directory.GetFiles(Path.Combine(home, ".mono"), "values.xml", SearchOption.AllDirectories).Select(Function(f) File.ReadAllText(f)))
-        Assert.Matches("(?s)StFName"".*?\d{6}\.sty", settings)
+        Assert.Matches("(?s)StFName"".*?\d{6}\.sty", MonoSettings(dir))
     End Sub
 End Class
