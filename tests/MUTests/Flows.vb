@@ -1,8 +1,8 @@
 ' The main program's steps driven as a user drives them, for any test to reuse: 1.Load In from the
 ' input box, 2.Proceed through the Key Manager, 3.Make through the trial dialog (these return the
-' status line LblInName), styles put into sections with the Style Manager, the section length, and
-' Mono's file dialog. Each returns once the UI thread is free again and the helper's reply (or its
-' time-out) has been handled.
+' status line LblInName), styles put into sections with the Style Manager, the section length, the
+' section buttons, a part's program, and Mono's file dialog. Each returns once the UI thread is
+' free again and the helper's reply (or its time-out) has been handled.
 Imports System.Reflection
 Imports MU2015
 
@@ -16,15 +16,15 @@ Module Flows
         WriteMidi(file, 4, 4, 120, 0, notes)
     End Sub
 
+    ''' <summary>The chord the Proceed issue's song has in each of its 8 measures.</summary>
+    Public ReadOnly ChordSongChords As String() = {"C", "C", "F", "F", "G", "G", "C", "C"}
+
     ''' <summary>Ten 4/4 measures in C at 240 bpm (1 s a measure): C E G E and F A G B by turns, ending on C.</summary>
     Public Sub WriteTenMeasureSong(ByVal file As String)
         Dim keys As Integer() = Enumerable.Range(0, 10).SelectMany(Function(m) If(m Mod 2 = 0, {60, 64, 67, 64}, {65, 69, 67, 71})).ToArray()
         keys(keys.Length - 1) = 60
         WriteMidi(file, 4, 4, 240, 0, Quarters(0, keys))
     End Sub
-
-    ''' <summary>The chord the Proceed issue's song has in each of its 8 measures.</summary>
-    Public ReadOnly ChordSongChords As String() = {"C", "C", "F", "F", "G", "G", "C", "C"}
 
     Private ReadOnly Failures As New List(Of Exception)
 
@@ -150,12 +150,44 @@ Module Flows
     ''' <summary>The accompaniment options window (third option button): sections of the given length
     ''' (8, 16... measures), then Ok.</summary>
     Public Sub SectionLength(ByVal measures As Integer)
-        ' No window manager here to activate the shown window: raised as its activation would be.
+        Dim o As FrmOpt2 = Ui.Get(Function() FrmOpt2.DefInstance)
+        OpenActivated(o, Sub() FrmMain.DefInstance.CmdOpt3.PerformClick())
         Ui.Invoke(Sub()
-                      FrmMain.DefInstance.CmdOpt3.PerformClick()
-                      Raise(FrmOpt2.DefInstance, "Activated", EventArgs.Empty)
-                      FrmOpt2.DefInstance.CmbSectLen.SelectedIndex = measures \ 8 - 1
-                      FrmOpt2.DefInstance.CmdOk.PerformClick()
+                      o.CmbSectLen.SelectedIndex = measures \ 8 - 1
+                      o.CmdOk.PerformClick()
+                  End Sub)
+    End Sub
+
+    ''' <summary>Opens a modeless dialog from the main window; no window manager runs here to activate
+    ''' it, so its Activated is raised as the activation would (FrmOpt1-3 and FrmInstList read their
+    ''' input then).</summary>
+    Public Sub OpenActivated(ByVal f As Form, ByVal open As Action)
+        Ui.Invoke(open)
+        Assert.True(Ui.WaitFor(Function() f.Visible, 10000), f.Name & " did not open")
+        Ui.Invoke(Sub() Raise(f, "Activated", EventArgs.Empty))
+    End Sub
+
+    ''' <summary>Clicks section button 1-5 of the main window (another one first when it is already down).</summary>
+    Public Sub PickSection(ByVal n As Integer)
+        Ui.Invoke(Sub()
+                      Dim m As FrmMain = FrmMain.DefInstance
+                      Dim b As RadioButton() = {m.OptSty1, m.OptSty2, m.OptSty3, m.OptSty4, m.OptSty5}
+                      If b(n - 1).Checked Then Click(b(If(n = 1, 1, 0)))
+                      Click(b(n - 1))
+                      Assert.True(b(n - 1).Checked)
+                  End Sub)
+    End Sub
+
+    ''' <summary>Left-clicks a program number, checks the list that opens, picks the item and closes the list.</summary>
+    Public Sub ChooseProgram(ByVal label As Label, ByVal title As String, ByVal item As String, ByVal close As Action(Of FrmInstList))
+        OpenActivated(FrmInstList.DefInstance, Sub() Raise(label, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)))
+        Assert.True(Ui.WaitFor(Function() FrmInstList.DefInstance.Text = title AndAlso FrmInstList.DefInstance.LstInst.Items.Count = 129, 10000), "no " & title)
+        Ui.Invoke(Sub()
+                      Dim l As FrmInstList = FrmInstList.DefInstance
+                      Assert.Equal(CInt(label.Text), l.LstInst.SelectedIndex)
+                      l.LstInst.SelectedItem = item
+                      close(l)
+                      Assert.False(l.Visible)
                   End Sub)
     End Sub
 

@@ -24,8 +24,7 @@ Public Class LoadTests
     End Sub
 
     <Fact> Public Sub LoadInShowsKeyTempoAndTimeFromTheSignatureAndLastNote()
-        LoadSong(Song("minor.mid", 1, 64, 66, 67, 71, 69, 67, 66, 64))
-        Assert.Equal("<Load In> command complete.", Ui.Get(Function() FrmMain.DefInstance.LblInName.Text))
+        Assert.Equal("<Load In> command complete.", LoadSong(Song("minor.mid", 1, 64, 66, 67, 71, 69, 67, 66, 64)))
         Assert.Equal("E  Minor, Tempo=96, 3/4", Ui.Get(Function() FrmMain.DefInstance.LblMusicType.Text))
         Assert.Equal(1, Ui.Get(Function() CInt([GLOBAL].Ok1)))
         LoadSong(Song("major.mid", 1, 67, 71, 74, 72, 71, 69, 66, 67))

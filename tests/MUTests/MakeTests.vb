@@ -11,13 +11,6 @@ Public Class MakeTests
         Me.App = app
     End Sub
 
-    Private Sub LoadAndProceed(ByVal name As String)
-        Dim file As String = Path.Combine(App.Dir, name)
-        WriteChordSong(file)
-        Assert.Equal("<Load In> command complete.", LoadSong(file))
-        Assert.Equal("<Proceed> command complete.", Proceed())
-    End Sub
-
     ''' <summary>The tracks of a standard MIDI file, each a list of {tick, status, data1, data2}
     ''' (meta events: {tick, &HFF, type, 0}).</summary>
     Private Shared Function ReadTracks(ByVal b As Byte(), ByRef division As Integer) As List(Of List(Of Integer()))
@@ -59,7 +52,9 @@ Public Class MakeTests
     End Function
 
     <Fact> Public Sub MakeComposesTheChordsWithTheSectionStylesAfterContinueTrial()
-        LoadAndProceed("make.mid")
+        WriteChordSong("make.mid")
+        Assert.Equal("<Load In> command complete.", LoadSong("make.mid"))
+        Assert.Equal("<Proceed> command complete.", Proceed())
         PutStyles("4/4 Pop Beat")
         Ui.Invoke(Sub() FrmMain.DefInstance.OptSty1.Checked = True)
         Dim count As Integer = TrialCount()

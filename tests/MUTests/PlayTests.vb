@@ -118,14 +118,7 @@ Public Class PlayTests
         Dim main As FrmMain = Ui.Get(Function() FrmMain.DefInstance)
         Dim label As Label = main._LblProgNum_1
         ' Program 25 for part 2 from the instrument list (left button).
-        Ui.Invoke(Sub() Raise(label, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)))
-        ' No window manager here to activate the shown list: raised as its activation would be.
-        Ui.Invoke(Sub() Raise(FrmInstList.DefInstance, "Activated", EventArgs.Empty))
-        Assert.Equal(129, Ui.Get(Function() FrmInstList.DefInstance.LstInst.Items.Count))
-        Ui.Invoke(Sub()
-                      FrmInstList.DefInstance.LstInst.SelectedIndex = 25
-                      FrmInstList.DefInstance.CmdOk.PerformClick()
-                  End Sub)
+        ChooseProgram(label, "Instrument List:", "025: Guitar Acoustic (nylon)", Sub(l) l.CmdOk.PerformClick())
         Assert.Equal("25", Ui.Get(Function() label.Text))
         Dim vol As Integer = Ui.Get(Function() main._CanGatVol_1.Value)
         Dim right As New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0)

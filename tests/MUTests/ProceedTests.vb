@@ -10,12 +10,10 @@ Public Class ProceedTests
         Me.App = app
     End Sub
 
-    Private Function Song(ByVal name As String, Optional ByVal channel As Integer = 0) As String
-        Dim file As String = Path.Combine(App.Dir, name)
-        WriteChordSong(file, channel)
-        Assert.Equal("<Load In> command complete.", LoadSong(file))
-        Return file
-    End Function
+    Private Shared Sub Song(ByVal name As String, Optional ByVal channel As Integer = 0)
+        WriteChordSong(name, channel)
+        Assert.Equal("<Load In> command complete.", LoadSong(name))
+    End Sub
 
     ''' <summary>A Key Manager step list run in one go; a failure inside is kept and the form cancelled.</summary>
     Private Shared Function Steps(ByVal errors As List(Of Exception), ByVal act As Action(Of FrmKeys)) As Func(Of FrmKeys, Boolean)

@@ -71,19 +71,6 @@ Public Class SectionTests
                   End Sub)
     End Sub
 
-    ''' <summary>Left-clicks a program number, checks the list that opens, picks the item and closes the list.</summary>
-    Private Sub ChooseProgram(ByVal label As Label, ByVal title As String, ByVal item As String, ByVal close As Action(Of FrmInstList))
-        OpenActivated(FrmInstList.DefInstance, Sub() Raise(label, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)))
-        Assert.True(Ui.WaitFor(Function() FrmInstList.DefInstance.Text = title AndAlso FrmInstList.DefInstance.LstInst.Items.Count = 129, 10000), "no " & title)
-        Ui.Invoke(Sub()
-                      Dim l As FrmInstList = FrmInstList.DefInstance
-                      Assert.Equal(CInt(label.Text), l.LstInst.SelectedIndex)
-                      l.LstInst.SelectedItem = item
-                      close(l)
-                      Assert.False(l.Visible)
-                  End Sub)
-    End Sub
-
     <Fact> Public Sub ModeClickOpensThePlayModeDialogForParts1To4AndTogglesPart5()
         PickSection(4)
         Ui.Invoke(Sub() Click(M.CmdResetM))
@@ -185,21 +172,13 @@ Public Class SectionTests
                       o.CmdOk.PerformClick()
                   End Sub)
         ' Load In and Proceed (its key dialog answered): the chord list switches style every 8 measures.
-        WriteMidi(Path.Combine(App.Dir, "sect.mid"), 4, 4, 120, 0, Quarters(0, Enumerable.Repeat({60, 64, 67, 72}, 20).SelectMany(Function(x) x).ToArray()))
-        Ui.Do(Sub()
-                  M.TxtInName.Text = Path.Combine(App.Dir, "sect.mid")
-                  Click(M.CmdLoadIn)
-              End Sub)
-        Assert.True(Ui.WaitFor(Function() Ok1 <> 0), "Load In did not finish: " & Ui.LastMessage())
-        File.WriteAllText(Path.Combine(App.Dir, "KeysData.Aco"), "001:00;C  Major" & vbCrLf)
-        Ui.FormHandlers.Add(Function(f)
-                                If f IsNot FrmKeys.DefInstance Then Return False
-                                Raise(f, "Activated", EventArgs.Empty)
-                                FrmKeys.DefInstance.CmdOk.PerformClick()
-                                Return True
-                            End Function)
-        Ui.Do(Sub() Click(M.CmdProceed))
-        Assert.True(Ui.WaitFor(Function() Ok2 = 1), "Proceed did not finish: " & Ui.LastMessage())
+        WriteMidi("sect.mid", 4, 4, 120, 0, Quarters(0, Enumerable.Repeat({60, 64, 67, 72}, 20).SelectMany(Function(x) x).ToArray()))
+        Assert.Equal("<Load In> command complete.", LoadSong("sect.mid"))
+        File.WriteAllText("KeysData.Aco", "001:00;C  Major" & vbCrLf)
+        Assert.Equal("<Proceed> command complete.", Proceed(Function(k)
+                                                               k.CmdOk.PerformClick()
+                                                               Return True
+                                                           End Function))
         Dim switches As Integer() = Ui.Get(Function()
                                                Dim g = FrmChord.DefInstance.MSFlexGrid1
                                                Return Enumerable.Range(1, g.Rows - 1).Where(Function(r) Trim(g.get_TextArray(r * g.Cols + 6)) <> "").ToArray()

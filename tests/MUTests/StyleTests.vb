@@ -5,26 +5,33 @@ Imports MU2015
 Public Class StyleTests
     Implements IDisposable
     Private ReadOnly App As AppFixture
-    Private ReadOnly StartRows As Integer()
+    Private ReadOnly StartStyles As String()
 
     Public Sub New(ByVal app As AppFixture)
         Me.App = app
-        StartRows = Ui.Get(Function() FrmSections.DefInstance.LstSectIdx.Items.Cast(Of Object)().Select(Function(x) CInt(x)).ToArray())
+        StartStyles = Ui.Get(Function() FrmSections.DefInstance.LstSectIdx.Items.Cast(Of Object)().Select(Function(x) CStr(FrmSections.DefInstance.LstStyles.Items(CInt(x))).Trim()).ToArray())
     End Sub
 
     ''' <summary>Puts the sections' styles back as the test found them (other tests share the main window).</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Dim closed As Threading.ManualResetEvent = OpenStyles()
-        Ui.Invoke(Sub()
-                      Dim f As FrmSections = FrmSections.DefInstance
-                      Dim put As Button() = {f.CmdGetSty1, f.CmdGetSty2, f.CmdGetSty3, f.CmdGetSty4, f.CmdGetSty5}
-                      For i As Integer = 0 To 4
-                          f.LstStyles.SelectedIndex = StartRows(i)
-                          put(i).PerformClick()
-                      Next
-                      f.CmdOk.PerformClick()
-                  End Sub)
-        closed.WaitOne(10000)
+        PutStyles(StartStyles)
+    End Sub
+
+    ''' <summary>Clicks Styles; the event is set once the Style Manager's ShowDialog has returned.</summary>
+    Private Shared Function OpenStyles() As Threading.ManualResetEvent
+        Dim closed As New Threading.ManualResetEvent(False)
+        Ui.Post(Sub()
+                    Click(FrmMain.DefInstance.CmdStyles)
+                    closed.Set()
+                End Sub)
+        Assert.True(Ui.WaitFor(Function() FrmSections.DefInstance.Visible, 10000), "the Style Manager did not open")
+        Return closed
+    End Function
+
+    ''' <summary>Types the text into the search box and clicks Search (on the UI thread).</summary>
+    Private Shared Sub Search(ByVal text As String)
+        FrmSections.DefInstance.TxtFind.Text = text
+        FrmSections.DefInstance.CmdFind.PerformClick()
     End Sub
 
     <Fact> Public Sub SearchPutIntoSectionsAndOkShowsTheNamesOnTheMainWindow()
@@ -133,43 +140,3 @@ Public Class StyleTests
         Assert.Equal("", UserStyleLoad)
     End Sub
 End Class
-
-''' <summary>Flows shared by the Style Manager and section panel tests.</summary>
-Friend Module StyleFlow
-    ''' <summary>Opens a modeless dialog from the main window; no window manager runs here to activate
-    ''' it, so its Activated is raised as the activation would (FrmOpt1-3 and FrmInstList read their
-    ''' input then).</summary>
-    Public Sub OpenActivated(ByVal f As Form, ByVal open As Action)
-        Ui.Invoke(open)
-        Assert.True(Ui.WaitFor(Function() f.Visible, 10000), f.Name & " did not open")
-        Ui.Invoke(Sub() Raise(f, "Activated", EventArgs.Empty))
-    End Sub
-
-    ''' <summary>Clicks Styles; the event is set once the Style Manager's ShowDialog has returned.</summary>
-    Public Function OpenStyles() As Threading.ManualResetEvent
-        Dim closed As New Threading.ManualResetEvent(False)
-        Ui.Post(Sub()
-                    Click(FrmMain.DefInstance.CmdStyles)
-                    closed.Set()
-                End Sub)
-        Assert.True(Ui.WaitFor(Function() FrmSections.DefInstance.Visible, 10000), "the Style Manager did not open")
-        Return closed
-    End Function
-
-    ''' <summary>Types the text into the search box and clicks Search (on the UI thread).</summary>
-    Public Sub Search(ByVal text As String)
-        FrmSections.DefInstance.TxtFind.Text = text
-        FrmSections.DefInstance.CmdFind.PerformClick()
-    End Sub
-
-    ''' <summary>Clicks section button 1-5 of the main window (another one first when it is already down).</summary>
-    Public Sub PickSection(ByVal n As Integer)
-        Ui.Invoke(Sub()
-                      Dim m As FrmMain = FrmMain.DefInstance
-                      Dim b As RadioButton() = {m.OptSty1, m.OptSty2, m.OptSty3, m.OptSty4, m.OptSty5}
-                      If b(n - 1).Checked Then Click(b(If(n = 1, 1, 0)))
-                      Click(b(n - 1))
-                      Assert.True(b(n - 1).Checked)
-                  End Sub)
-    End Sub
-End Module
