@@ -1,7 +1,9 @@
 ' The main program's steps driven as a user drives them, for any test to reuse: 1.Load In from the
-' input box, 2.Proceed through the Key Manager, 3.Make through the trial dialog, and a style put
-' into a section with the Style Manager. Each returns once the UI thread is free again and the
-' helper's reply (or its time-out) has been handled; each returns the status line LblInName.
+' input box, 2.Proceed through the Key Manager, 3.Make through the trial dialog (these return the
+' status line LblInName), styles put into sections with the Style Manager, the section length, the
+' section buttons, a part's program, and Mono's file dialog. Each returns once the UI thread is
+' free again and the helper's reply (or its time-out) has been handled.
+Imports System.Reflection
 Imports MU2015
 
 Module Flows
@@ -16,6 +18,13 @@ Module Flows
 
     ''' <summary>The chord the Proceed issue's song has in each of its 8 measures.</summary>
     Public ReadOnly ChordSongChords As String() = {"C", "C", "F", "F", "G", "G", "C", "C"}
+
+    ''' <summary>Ten 4/4 measures in C at 240 bpm (1 s a measure): C E G E and F A G B by turns, ending on C.</summary>
+    Public Sub WriteTenMeasureSong(ByVal file As String)
+        Dim keys As Integer() = Enumerable.Range(0, 10).SelectMany(Function(m) If(m Mod 2 = 0, {60, 64, 67, 64}, {65, 69, 67, 71})).ToArray()
+        keys(keys.Length - 1) = 60
+        WriteMidi(file, 4, 4, 240, 0, Quarters(0, keys))
+    End Sub
 
     Private ReadOnly Failures As New List(Of Exception)
 
@@ -34,10 +43,10 @@ Module Flows
         Assert.True(Ui.WaitFor(Function() MessNo = 0 AndAlso Not FrmMain.DefInstance.TimerMess.Enabled, 60000), "the helper's reply was not handled")
     End Sub
 
-    ''' <summary>Puts the file's full path into the input box and clicks 1.Load In.</summary>
+    ''' <summary>Puts the file's full path (or "") into the input box and clicks 1.Load In.</summary>
     Public Function LoadSong(ByVal file As String) As String
         Ui.Do(Sub()
-                  FrmMain.DefInstance.TxtInName.Text = Path.GetFullPath(file)
+                  FrmMain.DefInstance.TxtInName.Text = If(file = "", "", Path.GetFullPath(file))
                   FrmMain.DefInstance.CmdLoadIn.PerformClick()
               End Sub)
         WaitHelper()
@@ -121,15 +130,84 @@ Module Flows
         Return RunWith(Sub() FrmMain.DefInstance.CmdMake.PerformClick(), OnForm(If(trial, New Func(Of FrmConnect, Boolean)(AddressOf ContinueTrial))))
     End Function
 
-    ''' <summary>Style Manager: puts the style whose list entry is styleName ("4/4 Pop Beat", without the list's leading space) into
-    ''' section 1-5 and clicks Ok.</summary>
-    Public Sub PutStyle(ByVal section As Integer, ByVal styleName As String)
+    ''' <summary>Style Manager: in style mode 0, puts the styles named as the list has them without its
+    ''' leading space ("4/4 Pop Beat"; Nothing leaves one) into sections 1, 2..., and clicks Ok.</summary>
+    Public Sub PutStyles(ParamArray styleNames As String())
         Dim h = OnForm(Of FrmSections)(Function(s)
-                                           s.LstStyles.SelectedIndex = s.LstStyles.Items.Cast(Of Object)().ToList().FindIndex(Function(x) CStr(x).Trim() = styleName)
-                                           CType(CallByName(s, "CmdGetSty" & section, CallType.Get), Button).PerformClick()
+                                           s._ChkGhQ8_0.Checked = True
+                                           For i As Integer = 0 To styleNames.Length - 1
+                                               If styleNames(i) Is Nothing Then Continue For
+                                               Dim name As String = styleNames(i)
+                                               s.LstStyles.SelectedIndex = s.LstStyles.Items.Cast(Of Object)().ToList().FindIndex(Function(x) CStr(x).Trim() = name)
+                                               CType(CallByName(s, "CmdGetSty" & (i + 1), CallType.Get), Button).PerformClick()
+                                           Next
                                            s.CmdOk.PerformClick()
                                            Return True
                                        End Function)
         RunWith(Sub() FrmMain.DefInstance.CmdStyles.PerformClick(), h)
     End Sub
+
+    ''' <summary>The accompaniment options window (third option button): sections of the given length
+    ''' (8, 16... measures), then Ok.</summary>
+    Public Sub SectionLength(ByVal measures As Integer)
+        Dim o As FrmOpt2 = Ui.Get(Function() FrmOpt2.DefInstance)
+        OpenActivated(o, Sub() FrmMain.DefInstance.CmdOpt3.PerformClick())
+        Ui.Invoke(Sub()
+                      o.CmbSectLen.SelectedIndex = measures \ 8 - 1
+                      o.CmdOk.PerformClick()
+                  End Sub)
+    End Sub
+
+    ''' <summary>Opens a modeless dialog from the main window; no window manager runs here to activate
+    ''' it, so its Activated is raised as the activation would (FrmOpt1-3 and FrmInstList read their
+    ''' input then).</summary>
+    Public Sub OpenActivated(ByVal f As Form, ByVal open As Action)
+        Ui.Invoke(open)
+        Assert.True(Ui.WaitFor(Function() f.Visible, 10000), f.Name & " did not open")
+        Ui.Invoke(Sub() Raise(f, "Activated", EventArgs.Empty))
+    End Sub
+
+    ''' <summary>Clicks section button 1-5 of the main window (another one first when it is already down).</summary>
+    Public Sub PickSection(ByVal n As Integer)
+        Ui.Invoke(Sub()
+                      Dim m As FrmMain = FrmMain.DefInstance
+                      Dim b As RadioButton() = {m.OptSty1, m.OptSty2, m.OptSty3, m.OptSty4, m.OptSty5}
+                      If b(n - 1).Checked Then Click(b(If(n = 1, 1, 0)))
+                      Click(b(n - 1))
+                      Assert.True(b(n - 1).Checked)
+                  End Sub)
+    End Sub
+
+    ''' <summary>Left-clicks a program number, checks the list that opens, picks the item and closes the list.</summary>
+    Public Sub ChooseProgram(ByVal label As Label, ByVal title As String, ByVal item As String, ByVal close As Action(Of FrmInstList))
+        OpenActivated(FrmInstList.DefInstance, Sub() Raise(label, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)))
+        Assert.True(Ui.WaitFor(Function() FrmInstList.DefInstance.Text = title AndAlso FrmInstList.DefInstance.LstInst.Items.Count = 129, 10000), "no " & title)
+        Ui.Invoke(Sub()
+                      Dim l As FrmInstList = FrmInstList.DefInstance
+                      Assert.Equal(CInt(label.Text), l.LstInst.SelectedIndex)
+                      l.LstInst.SelectedItem = item
+                      close(l)
+                      Assert.False(l.Visible)
+                  End Sub)
+    End Sub
+
+    ''' <summary>Answers Mono's Open/Save file dialog: types the name and clicks Open/Save, or clicks
+    ''' Cancel (name Nothing). Returns the handler, for RunWith.</summary>
+    Public Function AnswerFileDialog(ByVal name As String) As Func(Of Form, Boolean)
+        Dim h As Func(Of Form, Boolean) = Function(f)
+                                               If f.GetType().Name <> "DialogForm" Then Return False
+                                               Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+                                               Dim dlg As Object = f.GetType().GetField("owner", fl).GetValue(f)
+                                               Dim field = Function(n As String) GetType(FileDialog).GetField(n, fl).GetValue(dlg)
+                                               If name Is Nothing Then
+                                                   CType(field("cancelButton"), Button).PerformClick()
+                                               Else
+                                                   CType(field("fileNameComboBox"), ComboBox).Text = name
+                                                   CType(field("openSaveButton"), Button).PerformClick()
+                                               End If
+                                               Return True
+                                           End Function
+        Ui.FormHandlers.Add(h)
+        Return h
+    End Function
 End Module
