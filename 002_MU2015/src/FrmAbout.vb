@@ -30,8 +30,9 @@ Friend Class FrmAbout
 		Me.Hide()
 	End Sub
 
-	' ThisSNo is known only after FrmMain has read the serial, so the labels are filled on each show.
-	Private Sub FrmAbout_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.VisibleChanged, MyBase.Activated
+	' ThisSNo is known only after FrmMain has read the serial, so the labels are filled on each show
+	' and when FrmMain puts the title back after loading.
+	Private Sub FrmAbout_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.VisibleChanged, MyBase.Activated, MyBase.TextChanged
 		LblVersion.Text = "Version " & CStr(ThisVersion)
 		LblSerial.Text = "Serial No: " & ThisSNo
 	End Sub
