@@ -12,6 +12,10 @@ Public Module Program
         Select Case args(0)
             Case "exit"
                 Ui.Post(Sub() Click(FrmMain.DefInstance._PictExit_0))
+            Case "minimize"
+                Ui.Invoke(Sub() Click(FrmMain.DefInstance._PictMini_0))
+                If Ui.WaitFor(Function() FrmMain.DefInstance.WindowState = FormWindowState.Minimized, 10000) Then Say("minimized")
+                Return 0
             Case "trial"
                 ' M18: 30 trial runs used; Proceed makes it 31, then Make's trial dialog is closed.
                 SaveSetting(MyAppStr, "RegMakeCnt", "Cnt", "30")

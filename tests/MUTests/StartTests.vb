@@ -41,6 +41,21 @@ Public Class StartTests
                   End Sub)
     End Sub
 
+    <Fact> Public Sub MinimizePictureMinimizes()
+        ' Only a window manager minimizes a window: the scenario runs on a display of its own with one.
+        Dim dir As String = NewWorkFolder()
+        Dim psi As New ProcessStartInfo("xvfb-run", "-a sh -c ""openbox >/dev/null 2>&1 & exec mono '" & Reflection.Assembly.GetExecutingAssembly().Location & "' minimize '" & dir & "'""")
+        psi.WorkingDirectory = dir
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        For Each kv In HomeIn(dir) : psi.EnvironmentVariables(kv.Key) = kv.Value : Next
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim p As Process = Process.Start(psi)
+        Dim output As String = p.StandardOutput.ReadToEnd()
+        Assert.True(p.WaitForExit(60000))
+        Assert.Contains("minimized", output)
+    End Sub
+
     <Fact> Public Sub ExitPictureSavesSettingsDeletesTempFilesAndEnds()
         Dim dir As String = NewWorkFolder()
         Dim temps As String() = {"Notes.aco", "Error1.msg", "InPut.bin", "vPara.dat", "x.sti"}
