@@ -43,10 +43,10 @@ Namespace AxMSFlexGridLib
 
         Private Const TwipsPerPixel As Integer = 15
         Private Const AlignGeneral As Short = 9
+        Private Const ColCount As Integer = 8       ' the lost OcxState gave the chord grid 8 columns
 
         Private mCells As New List(Of String())     ' one array of Cols texts per row
         Private mAlign As New List(Of Short())      ' CellAlignment per cell, -1 = the column's
-        Private mCols As Integer = 8
         Private mRow As Integer = 1
         Private mCol As Integer = 1
         Private mRowSel As Integer = 1
@@ -114,29 +114,15 @@ Namespace AxMSFlexGridLib
             End Set
         End Property
 
-        Public Property Cols As Integer
+        Public ReadOnly Property Cols As Integer
             Get
-                Return mCols
+                Return ColCount
             End Get
-            Set(ByVal value As Integer)
-                If value < 1 Then Throw New ArgumentException("Invalid Cols value")
-                mCols = value
-                For i As Integer = 0 To mCells.Count - 1
-                    Dim t() As String = mCells(i), a() As Short = mAlign(i)
-                    Dim old As Integer = t.Length
-                    ReDim Preserve t(value - 1) : ReDim Preserve a(value - 1)
-                    For c As Integer = old To value - 1 : t(c) = "" : a(c) = -1 : Next
-                    mCells(i) = t : mAlign(i) = a
-                Next
-                If mCol >= value Then mCol = value - 1
-                If mColSel >= value Then mColSel = value - 1
-                Invalidate()
-            End Set
         End Property
 
         Private Function AppendRow() As String()
-            Dim t(mCols - 1) As String, a(mCols - 1) As Short
-            For c As Integer = 0 To mCols - 1 : t(c) = "" : a(c) = -1 : Next
+            Dim t(ColCount - 1) As String, a(ColCount - 1) As Short
+            For c As Integer = 0 To ColCount - 1 : t(c) = "" : a(c) = -1 : Next
             mCells.Add(t) : mAlign.Add(a)
             Return t
         End Function
@@ -159,30 +145,23 @@ Namespace AxMSFlexGridLib
                 Return mCol
             End Get
             Set(ByVal value As Integer)
-                If value < 0 Or value >= mCols Then Throw New ArgumentException("Invalid Col value")
+                If value < 0 Or value >= ColCount Then Throw New ArgumentException("Invalid Col value")
                 If value <> mCol Then RaiseEvent LeaveCell(Me, EventArgs.Empty)
                 mCol = value : mColSel = value : Invalidate()
             End Set
         End Property
 
-        Public Property RowSel As Integer
+        ' The far corner of the selection, moved by the user (Shift+keys, drag).
+        Public ReadOnly Property RowSel As Integer
             Get
                 Return mRowSel
             End Get
-            Set(ByVal value As Integer)
-                If value < 0 Or value >= Rows Then Throw New ArgumentException("Invalid RowSel value")
-                mRowSel = value : Invalidate()
-            End Set
         End Property
 
-        Public Property ColSel As Integer
+        Public ReadOnly Property ColSel As Integer
             Get
                 Return mColSel
             End Get
-            Set(ByVal value As Integer)
-                If value < 0 Or value >= mCols Then Throw New ArgumentException("Invalid ColSel value")
-                mColSel = value : Invalidate()
-            End Set
         End Property
 
         ' The first scrollable row shown; kept between 1 and the row that fills the last page.
@@ -210,47 +189,32 @@ Namespace AxMSFlexGridLib
         ' index = row * Cols + col
         Public Function get_TextArray(ByVal index As Integer) As String
             CheckIndex(index)
-            Return mCells(index \ mCols)(index Mod mCols)
+            Return mCells(index \ ColCount)(index Mod ColCount)
         End Function
 
         Public Sub set_TextArray(ByVal index As Integer, ByVal value As String)
             CheckIndex(index)
-            mCells(index \ mCols)(index Mod mCols) = If(value, "")
+            mCells(index \ ColCount)(index Mod ColCount) = If(value, "")
             Invalidate()
         End Sub
 
         Private Sub CheckIndex(ByVal index As Integer)
-            If index < 0 Or index >= Rows * mCols Then Throw New ArgumentOutOfRangeException("index", "Subscript out of range")
+            If index < 0 Or index >= Rows * ColCount Then Throw New ArgumentOutOfRangeException("index", "Subscript out of range")
         End Sub
 
         ' Twips; 960 until set.
-        Public Function get_ColWidth(ByVal index As Integer) As Integer
-            If mColWidth.ContainsKey(index) Then Return mColWidth(index)
-            Return 960
-        End Function
-
         Public Sub set_ColWidth(ByVal index As Integer, ByVal value As Integer)
-            If value < 0 Then mColWidth.Remove(index) Else mColWidth(index) = value
-            Invalidate()
+            mColWidth(index) = value : Invalidate()
         End Sub
 
         ' flexAlign: 0-2 left (top, center, bottom), 3-5 center, 6-8 right, 9 general (text left,
         ' numbers right). The default is general.
-        Public Function get_ColAlignment(ByVal index As Integer) As Short
-            If mColAlign.ContainsKey(index) Then Return mColAlign(index)
-            Return AlignGeneral
-        End Function
-
         Public Sub set_ColAlignment(ByVal index As Integer, ByVal value As Short)
             mColAlign(index) = value : Invalidate()
         End Sub
 
-        ' The current cell's own alignment (otherwise its column's); setting it formats only the
-        ' current cell. Clear removes it.
-        Public Property CellAlignment As Short
-            Get
-                Return CellAlign(mRow, mCol)
-            End Get
+        ' Formats only the current cell (otherwise it has its column's alignment). Clear removes it.
+        Public WriteOnly Property CellAlignment As Short
             Set(ByVal value As Short)
                 mAlign(mRow)(mCol) = value : Invalidate()
             End Set
@@ -259,14 +223,15 @@ Namespace AxMSFlexGridLib
         Private Function CellAlign(ByVal r As Integer, ByVal c As Integer) As Short
             Dim a As Short = mAlign(r)(c)
             If a >= 0 Then Return a
-            Return get_ColAlignment(c)
+            If mColAlign.ContainsKey(c) Then Return mColAlign(c)
+            Return AlignGeneral
         End Function
 
         ' Appends a row; tab-separated fields fill columns 0, 1, 2 ...
         Public Sub AddItem(ByVal item As String)
             Dim t() As String = AppendRow()
             Dim parts() As String = If(item, "").Split(ControlChars.Tab)
-            For i As Integer = 0 To Math.Min(parts.Length, mCols) - 1
+            For i As Integer = 0 To Math.Min(parts.Length, ColCount) - 1
                 t(i) = parts(i)
             Next
             UpdateScroll()
@@ -276,7 +241,7 @@ Namespace AxMSFlexGridLib
         ' Empties every cell, the fixed ones included, and drops cell formatting.
         Public Sub Clear()
             For i As Integer = 0 To mCells.Count - 1
-                For c As Integer = 0 To mCols - 1 : mCells(i)(c) = "" : mAlign(i)(c) = -1 : Next
+                For c As Integer = 0 To ColCount - 1 : mCells(i)(c) = "" : mAlign(i)(c) = -1 : Next
             Next
             Invalidate()
         End Sub
@@ -290,7 +255,7 @@ Namespace AxMSFlexGridLib
         End Property
 
         Private Function ColPx(ByVal c As Integer) As Integer
-            Return CInt(get_ColWidth(c) / TwipsPerPixel)
+            Return CInt(If(mColWidth.ContainsKey(c), mColWidth(c), 960) / TwipsPerPixel)
         End Function
 
         ' Whole scrollable rows that fit under the fixed row.
@@ -346,13 +311,13 @@ Namespace AxMSFlexGridLib
             End If
             c = -1
             Dim left As Integer = 1
-            For i As Integer = 0 To mCols - 1
+            For i As Integer = 0 To ColCount - 1
                 Dim w As Integer = ColPx(i)
                 If x >= left And x < left + w Then c = i : Exit For
                 left += w
             Next
             If clamp Then
-                If c < 0 Then c = If(x < 1, 1, mCols - 1)
+                If c < 0 Then c = If(x < 1, 1, ColCount - 1)
                 r = Math.Max(1, r) : c = Math.Max(1, c)
             End If
         End Sub
@@ -374,7 +339,7 @@ Namespace AxMSFlexGridLib
                 Dim r As Integer = 0
                 While r < Rows And y < ClientSize.Height
                     Dim x As Integer = 1
-                    For c As Integer = 0 To mCols - 1
+                    For c As Integer = 0 To ColCount - 1
                         Dim cw As Integer = ColPx(c)
                         If cw > 0 And x < w Then
                             Dim rc As New Rectangle(x, y, cw, h)
@@ -462,9 +427,9 @@ Namespace AxMSFlexGridLib
         ' Moves the current cell (LeaveCell first when it changes) or, with extend, the far corner
         ' of the selection. Never into the fixed row or column.
         Private Sub MoveTo(ByVal r As Integer, ByVal c As Integer, ByVal extend As Boolean)
-            If Rows < 2 Or mCols < 2 Then Return
+            If Rows < 2 Then Return
             r = Math.Max(1, Math.Min(r, Rows - 1))
-            c = Math.Max(1, Math.Min(c, mCols - 1))
+            c = Math.Max(1, Math.Min(c, ColCount - 1))
             If extend Then
                 mRowSel = r : mColSel = c
             Else
@@ -520,15 +485,15 @@ Namespace AxMSFlexGridLib
                 Case Keys.PageUp : MoveTo(r - PageRows(), c, ext) : e.Handled = True
                 Case Keys.PageDown : MoveTo(r + PageRows(), c, ext) : e.Handled = True
                 Case Keys.Home : MoveTo(If(ctl, 1, r), 1, ext) : e.Handled = True
-                Case Keys.End : MoveTo(If(ctl, Rows - 1, r), mCols - 1, ext) : e.Handled = True
+                Case Keys.End : MoveTo(If(ctl, Rows - 1, r), ColCount - 1, ext) : e.Handled = True
                 Case Keys.Tab
                     r = mRow : c = mCol
                     If ext Then
                         c -= 1
-                        If c < 1 And r > 1 Then c = mCols - 1 : r -= 1
+                        If c < 1 And r > 1 Then c = ColCount - 1 : r -= 1
                     Else
                         c += 1
-                        If c > mCols - 1 And r < Rows - 1 Then c = 1 : r += 1
+                        If c > ColCount - 1 And r < Rows - 1 Then c = 1 : r += 1
                     End If
                     MoveTo(r, c, False) : e.Handled = True
             End Select
@@ -563,12 +528,12 @@ Namespace AxMSFlexGridLib
             If e.Button <> MouseButtons.Left Then Return
             Dim r, c As Integer
             HitTest(e.X, e.Y, r, c, False)
-            If r < 0 Or c < 0 Or Rows < 2 Or mCols < 2 Then Return
+            If r < 0 Or c < 0 Or Rows < 2 Then Return
             If r = 0 And c = 0 Then Return
             If r = 0 Then
                 MoveTo(1, c, False) : mRowSel = Rows - 1
             ElseIf c = 0 Then
-                MoveTo(r, 1, False) : mColSel = mCols - 1
+                MoveTo(r, 1, False) : mColSel = ColCount - 1
             ElseIf (ModifierKeys And Keys.Shift) <> 0 Then
                 MoveTo(r, c, True) : mDragging = True
             Else
