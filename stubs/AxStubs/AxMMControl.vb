@@ -45,11 +45,10 @@ Namespace AxMCI
 
         Private WithEvents tmrStatus As New System.Windows.Forms.Timer()
         Private ReadOnly clock As New Diagnostics.Stopwatch()
-        Private mDeviceID, mError, mLength, mPosition, mFrom, mInterval As Integer
+        Private mDeviceID, mError, mLength, mPosition, mInterval As Integer
         Private mMode As Integer = ModeNotOpen
         Private mErrorMessage As String = DoneText
-        Private mCommand As String = ""
-        Private fromSet As Boolean
+        Private mFrom As Integer?                ' the start of the next Play, when From was set
         ' The open song: ticks per quarter note, end tick, tempo map (tick, microseconds per
         ' quarter, in tick order; 500000 before the first), and the song time where Play began.
         Private division As Integer
@@ -101,20 +100,13 @@ Namespace AxMCI
         End Property
 
         ' The start of the next Play only.
-        Public Property From As Integer
-            Get
-                Return mFrom
-            End Get
+        Public WriteOnly Property From As Integer
             Set(ByVal value As Integer)
                 mFrom = value
-                fromSet = True
             End Set
         End Property
 
-        Public Property UpdateInterval As Integer
-            Get
-                Return mInterval
-            End Get
+        Public WriteOnly Property UpdateInterval As Integer
             Set(ByVal value As Integer)
                 mInterval = Math.Max(0, value)
                 ApplyTimer()
@@ -127,19 +119,15 @@ Namespace AxMCI
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
-        Public Property Command As String
-            Get
-                Return mCommand
-            End Get
+        Public WriteOnly Property Command As String
             Set(ByVal value As String)
-                mCommand = If(value, "")
                 SetError(0, DoneText)
-                Select Case UCase(Trim(mCommand))
+                Select Case UCase(Trim(value))
                     Case "OPEN" : DoOpen()
                     Case "CLOSE" : DoClose()
                     Case "PLAY" : DoPlay()
                     Case "STOP" : DoStop()
-                    Case Else : SetError(261, "The driver cannot recognize the command """ & mCommand & """.")
+                    Case Else : SetError(261, "The driver cannot recognize the command """ & value & """.")
                 End Select
             End Set
         End Property
@@ -182,7 +170,7 @@ Namespace AxMCI
             mLength = CInt(Math.Ceiling(endTick * 4.0 / division))
             mPosition = 0
             mMode = ModeStop
-            fromSet = False
+            mFrom = Nothing
             ApplyTimer()
         End Sub
 
@@ -192,7 +180,7 @@ Namespace AxMCI
             mMode = ModeNotOpen
             mLength = 0
             mPosition = 0
-            fromSet = False
+            mFrom = Nothing
             ApplyTimer()
         End Sub
 
@@ -202,8 +190,8 @@ Namespace AxMCI
                 Exit Sub
             End If
             Advance()
-            Dim start As Integer = If(fromSet, mFrom, mPosition)
-            fromSet = False
+            Dim start As Integer = If(mFrom, mPosition)
+            mFrom = Nothing
             If start < 0 Or start > mLength Then
                 SetError(282, "From " & start & " is outside the song (0 to " & mLength & ").")
                 Exit Sub
