@@ -54,6 +54,17 @@ Public Class MidiNote
     Public Velocity As Integer
     Public Start As Integer
     Public Length As Integer
+
+    ''' <summary>Note time of each pitch class (0 = C) inside ticks [a, b); a note of no length
+    ''' counts as one tick.</summary>
+    Public Shared Function PitchTime(ByVal notes As IEnumerable(Of MidiNote), ByVal a As Integer, ByVal b As Integer) As Double()
+        Dim t(11) As Double
+        For Each n As MidiNote In notes
+            Dim d As Integer = Math.Min(b, n.Start + Math.Max(1, n.Length)) - Math.Max(a, n.Start)
+            If d > 0 Then t(n.Key Mod 12) += d
+        Next
+        Return t
+    End Function
 End Class
 
 Public Class MidiTrack

@@ -29,7 +29,7 @@ Module KeyFindr
             Dim firstPc As Integer = notes.First().Key Mod 12
             Dim lastStart As Integer = notes.Max(Function(n) n.Start)
             Dim lastPc As Integer = notes.Where(Function(n) n.Start = lastStart).Min(Function(n) n.Key) Mod 12
-            Dim whole As Integer = BestKey(PcTime(notes, 0, songEnd), firstPc, lastPc, -1, 0)
+            Dim whole As Integer = BestKey(MidiNote.PitchTime(notes, 0, songEnd), firstPc, lastPc, -1, 0)
 
             Dim lines As New List(Of String)
             If mode = 0 Then
@@ -40,7 +40,7 @@ Module KeyFindr
                 Dim cur As Integer = whole
                 For m As Integer = 0 To (songEnd - 1) \ mt Step Phrase
                     If m + 1 > 250 Then Exit For
-                    Dim t As Double() = PcTime(notes, m * mt, (m + Phrase) * mt)
+                    Dim t As Double() = MidiNote.PitchTime(notes, m * mt, (m + Phrase) * mt)
                     Dim fp As Integer = If(m = 0, firstPc, -1)
                     Dim lp As Integer = If((m + Phrase) * mt > lastStart, lastPc, -1)
                     Dim best As Integer = BestKey(t, fp, lp, cur, 0.15 * t.Sum())
@@ -66,16 +66,6 @@ Module KeyFindr
     ''' <summary>"MMM:NN;name", 15 chars, as FrmKeys.LoadKeyChData reads it.</summary>
     Function KeyLine(ByVal measure As Integer, ByVal key As Integer) As String
         Return Format(measure, "000") & ":" & Format(key, "00") & ";" & KeyNames(key)
-    End Function
-
-    ''' <summary>Note time of each pitch class inside [a, b).</summary>
-    Function PcTime(ByVal notes As List(Of MidiNote), ByVal a As Integer, ByVal b As Integer) As Double()
-        Dim t(11) As Double
-        For Each n As MidiNote In notes
-            Dim d As Integer = Math.Min(b, n.Start + n.Length) - Math.Max(a, n.Start)
-            If d > 0 Then t(n.Key Mod 12) += d
-        Next
-        Return t
     End Function
 
     ''' <summary>Time on the scale minus time off it, plus half the tonic's time, plus a quarter of

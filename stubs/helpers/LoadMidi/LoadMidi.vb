@@ -104,11 +104,7 @@ Module LoadMidi
 
     ''' <summary>Pitch classes sounding in [a, b), most note time first, spelled for the signature.</summary>
     Function SlotText(ByVal notes As List(Of MidiNote), ByVal a As Integer, ByVal b As Integer, ByVal sf As Integer) As String
-        Dim t(11) As Integer
-        For Each n As MidiNote In notes
-            Dim d As Integer = Math.Min(b, n.Start + Math.Max(n.Length, 1)) - Math.Max(a, n.Start)
-            If d > 0 Then t(n.Key Mod 12) += d
-        Next
+        Dim t As Double() = MidiNote.PitchTime(notes, a, b)
         Dim pcs As List(Of Integer) = Enumerable.Range(0, 12).Where(Function(p) t(p) > 0).OrderByDescending(Function(p) t(p)).ThenBy(Function(p) p).ToList()
         If pcs.Count = 0 Then Return "-"
         Return String.Join(" ", pcs.Select(Function(p) PitchName(p, sf)))

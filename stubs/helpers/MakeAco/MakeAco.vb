@@ -110,15 +110,10 @@ Module MakeAco
     ''' order, so V7 (AccMode 2-4) wins only when its seventh sounds.
     ''' </summary>
     Private Function BestChord(ByVal notes As List(Of MidiNote), ByVal t0 As Integer, ByVal t1 As Integer, ByVal key As Integer, ByVal accMode As Integer) As String
-        Dim weight(11) As Long
-        Dim any As Boolean = False
-        For Each n As MidiNote In notes
-            Dim a As Integer = Math.Max(t0, n.Start), b As Integer = Math.Min(t1, n.Start + Math.Max(1, n.Length))
-            If b > a Then weight(n.Key Mod 12) += b - a : any = True
-        Next
-        If Not any Then Return ""
+        Dim weight As Double() = MidiNote.PitchTime(notes, t0, t1)
+        If weight.Sum() = 0 Then Return ""
         Dim sc As Integer() = ScaleOf(key)
-        Dim best As String = "", bestScore As Long = -1
+        Dim best As String = "", bestScore As Double = -1
         For Each deg As Integer In New Integer() {0, 4, -1, 3, 5, 1, 2, 6}
             Dim tones As Integer(), quality As String, root As Integer
             If deg < 0 Then
@@ -131,7 +126,7 @@ Module MakeAco
                 Dim third As Integer = (tones(1) - root + 12) Mod 12, fifth As Integer = (tones(2) - root + 12) Mod 12
                 quality = If(third = 3, If(fifth = 6, "o", "m"), "")
             End If
-            Dim score As Long = tones.Sum(Function(t) weight(t))
+            Dim score As Double = tones.Sum(Function(t) weight(t))
             If score > bestScore Then bestScore = score : best = ChordForm(root, KeySharps(key), quality)
         Next
         Return best
