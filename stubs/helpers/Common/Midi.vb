@@ -78,6 +78,11 @@ Public Class MidiTrack
         Events.Add(New MidiEvent(tick, &H90 Or channel, key, velocity))
         Events.Add(New MidiEvent(tick + length, &H80 Or channel, key, 0))
     End Sub
+
+    ''' <summary>The tick of the last event; 0 when there is none.</summary>
+    Public Function EndTick() As Integer
+        Return If(Events.Count = 0, 0, Events.Max(Function(e) e.Tick))
+    End Function
 End Class
 
 Public Class MidiFile
@@ -166,10 +171,7 @@ Public Class MidiFile
             .OrderBy(Function(x) x.E.Tick).ThenBy(Function(x) If(x.E.IsNoteOff, 0, 1)).ThenBy(Function(x) x.I) _
             .Select(Function(x) x.E).ToList()
         Dim last As Integer = 0
-        Dim endTick As Integer = 0
-        For Each e As MidiEvent In trk.Events
-            endTick = Math.Max(endTick, e.Tick)
-        Next
+        Dim endTick As Integer = trk.EndTick()
         For Each e As MidiEvent In evs
             PutVar(body, e.Tick - last) : last = e.Tick
             If e.Status = &HFF Then
@@ -220,6 +222,14 @@ Public Class MidiFile
         Dim num, den As Integer
         TimeSig(num, den)
         Return Division * 4 * num \ den
+    End Function
+
+    ''' <summary>Measures up to the last event of any track (empty measures at the end count), at
+    ''' least 1: the song's length as LoadMidi reports it and MakeAco gives it chords.</summary>
+    Public Function MeasureCount() As Integer
+        Dim mt As Integer = MeasureTicks()
+        Dim last As Integer = Tracks.Select(Function(t) t.EndTick()).DefaultIfEmpty(0).Max()
+        Return Math.Max(1, (last + mt - 1) \ mt)
     End Function
 
     Public Function FirstMeta(ByVal metaType As Integer) As MidiEvent

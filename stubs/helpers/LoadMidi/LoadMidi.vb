@@ -65,11 +65,7 @@ Module LoadMidi
             Dim num, den As Integer
             song.TimeSig(num, den)
             Dim mt As Integer = song.MeasureTicks()
-            Dim songEnd As Integer = notes.Max(Function(n) n.Start + n.Length)
-            For Each trk As MidiTrack In song.Tracks
-                If trk.Events.Count > 0 Then songEnd = Math.Max(songEnd, trk.Events.Max(Function(e) e.Tick))
-            Next
-            Dim measures As Integer = Math.Max(1, (songEnd + mt - 1) \ mt)
+            Dim measures As Integer = song.MeasureCount()
 
             Dim o As New Text.StringBuilder
             o.Append(keyPart & "," & measures & "," & song.Tempo() & "," & num & "/" & den & vbCrLf)

@@ -29,12 +29,7 @@ Module MakeAco
             song.TimeSig(num, den)
             Dim mt As Integer = song.MeasureTicks()
             Dim halfTicks As Integer = HalfSteps(num, den) * song.Division \ 4
-            Dim songEnd As Integer = notes.Max(Function(n) n.Start + Math.Max(1, n.Length))
-            ' Empty measures up to the end of the tracks count too (the importer's ending), as in LoadMidi.
-            For Each trk As MidiTrack In song.Tracks
-                If trk.Events.Count > 0 Then songEnd = Math.Max(songEnd, trk.Events.Max(Function(e) e.Tick))
-            Next
-            Dim count As Integer = (songEnd + mt - 1) \ mt
+            Dim count As Integer = song.MeasureCount()
             If count > 256 Then Throw New ApplicationException("The song has " & count & " measures; at most 256 can get chords.")
 
             Dim keyFrom As List(Of KeyValuePair(Of Integer, Integer)) = ReadKeys(song)
