@@ -40,9 +40,14 @@ Public Module Keys
         Return If(sharps < 0, FlatNames(pc), SharpNames(pc))
     End Function
 
-    ''' <summary>The seven pitch classes of the key's scale (natural minor for minor keys).</summary>
+    ''' <summary>Semitones of the seven degrees of the key's scale above its tonic (natural minor for
+    ''' minor keys).</summary>
+    Public Function ScaleSteps(ByVal idx As Integer) As Integer()
+        Return If(KeyIsMinor(idx), New Integer() {0, 2, 3, 5, 7, 8, 10}, New Integer() {0, 2, 4, 5, 7, 9, 11})
+    End Function
+
+    ''' <summary>The seven pitch classes of the key's scale.</summary>
     Public Function ScaleOf(ByVal idx As Integer) As Integer()
-        Dim steps As Integer() = If(KeyIsMinor(idx), New Integer() {0, 2, 3, 5, 7, 8, 10}, New Integer() {0, 2, 4, 5, 7, 9, 11})
-        Return steps.Select(Function(s) (KeyTonic(idx) + s) Mod 12).ToArray()
+        Return ScaleSteps(idx).Select(Function(s) (KeyTonic(idx) + s) Mod 12).ToArray()
     End Function
 End Module

@@ -38,13 +38,8 @@ Module GetMelo
                 Return Failed(hwnd, "GetMelo: a number is out of range <" & String.Join(" ", args) & ">.")
             End If
             ' The tonic must be the signature's major tonic or its relative minor's.
-            Dim majorPc As Integer = ((sf * 7) Mod 12 + 12) Mod 12
-            Dim minor As Boolean
-            If tonicNote Mod 12 = majorPc Then
-                minor = False
-            ElseIf tonicNote Mod 12 = (majorPc + 9) Mod 12 Then
-                minor = True
-            Else
+            Dim minor As Boolean = tonicNote Mod 12 = KeyTonic(KeyIndex(sf, True))
+            If Not minor AndAlso tonicNote Mod 12 <> KeyTonic(KeyIndex(sf, False)) Then
                 Return Failed(hwnd, "The tonic " & PitchName(tonicNote, sf) & " is neither the major nor the minor tonic of the key signature " & sf & ".")
             End If
 
@@ -124,7 +119,7 @@ Module GetMelo
     ''' tonic held through the last measure. The seed picks the rhythm and the steps.</summary>
     Function Compose(ByVal division As Integer, ByVal beats As Integer, ByVal key As Integer, ByVal tonicNote As Integer, ByVal seed As Integer) As List(Of MidiNote)
         Dim rnd As New Random(seed)
-        Dim steps As Integer() = If(KeyIsMinor(key), New Integer() {0, 2, 3, 5, 7, 8, 10}, New Integer() {0, 2, 4, 5, 7, 9, 11})
+        Dim steps As Integer() = ScaleSteps(key)
         Dim chords As Integer() = {0, 0, 3, 4, 0, 3, 4, 0}
         ' A beat is a quarter (2/4, 3/4, 4/4) or a dotted quarter of three eighths (6/8).
         Dim nBeats As Integer = If(beats = 6, 2, beats)
