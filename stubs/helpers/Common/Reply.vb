@@ -40,12 +40,13 @@ Public Module Reply
         File.WriteAllBytes(fileName, Ansi.GetBytes(text))
     End Sub
 
-    ''' <summary>Writes the failure message and replies 0xBF.</summary>
-    Public Sub Fail(ByVal fileName As String, ByVal hwnd As Long, ByVal text As String)
+    ''' <summary>Writes the failure message and replies 0xBF; gives the helper's exit code, 1.</summary>
+    Public Function Fail(ByVal fileName As String, ByVal hwnd As Long, ByVal text As String) As Integer
         If text.Length > 120 Then text = text.Substring(0, 120)
         WriteMsg(fileName, text)
         PostReply(hwnd, ReplyFailed)
-    End Sub
+        Return 1
+    End Function
 
     ''' <summary>One byte a char, the way the program's Chr/Asc read files.</summary>
     Public ReadOnly Property Ansi As System.Text.Encoding

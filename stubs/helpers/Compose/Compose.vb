@@ -34,20 +34,18 @@ Module Compose
         Public Vel As Integer
     End Class
 
-    Function Main() As Integer
-        Dim args As String() = Environment.GetCommandLineArgs().Skip(1).ToArray()
-        Dim hwnd As Long = 0
-        If args.Length >= 13 Then Long.TryParse(args(12), hwnd)
+    Function Main(ByVal args As String()) As Integer
+        Dim hwnd As Long = HwndArg(args, 12)
         Try
             If File.Exists(OutName) Then File.Delete(OutName)
             If args.Length <> 18 Then Throw New ApplicationException("Compose: 18 arguments expected, " & args.Length & " given.")
-            Dim speed As Integer = Num(args(0), 1, 16, "speed code")
-            Dim echoLv As Integer() = {Num(args(1), 0, 9, "echo level 1"), Num(args(2), 0, 9, "echo level 2")}
-            Num(args(3), 0, 9, "argument 4")
-            Dim echoVoice As Integer() = {Math.Max(0, Num(args(9), -1, 127, "echo voice 1")), Math.Max(0, Num(args(10), -1, 127, "echo voice 2"))}
-            Dim vmCode As Integer = Num(args(11), 0, 255, "chord data code")
-            Dim styMode As Integer = Num(args(13), 0, 9, "style mode")
-            If args(17) <> "3438" Then Throw New ApplicationException("Compose: bad check number <" & args(17) & ">.")
+            Dim speed As Integer = NumArg(args(0), 1, 16, "speed code")
+            Dim echoLv As Integer() = {NumArg(args(1), 0, 9, "echo level 1"), NumArg(args(2), 0, 9, "echo level 2")}
+            NumArg(args(3), 0, 9, "argument 4")
+            Dim echoVoice As Integer() = {Math.Max(0, NumArg(args(9), -1, 127, "echo voice 1")), Math.Max(0, NumArg(args(10), -1, 127, "echo voice 2"))}
+            Dim vmCode As Integer = NumArg(args(11), 0, 255, "chord data code")
+            Dim styMode As Integer = NumArg(args(13), 0, 9, "style mode")
+            CheckArg(args(17))
             Dim styles(4) As StyleData
             For j As Integer = 0 To 4
                 styles(j) = LoadStyle(args(If(styMode <> 0, 4, 4 + j)))
@@ -219,15 +217,8 @@ Module Compose
             PostReply(hwnd, code)
             Return 0
         Catch ex As Exception
-            Fail("Error3.msg", hwnd, ex.Message)
-            Return 1
+            Return Fail("Error3.msg", hwnd, ex.Message)
         End Try
-    End Function
-
-    Private Function Num(ByVal s As String, ByVal lo As Integer, ByVal hi As Integer, ByVal what As String) As Integer
-        Dim v As Integer
-        If Not Integer.TryParse(s, v) OrElse v < lo OrElse v > hi Then Throw New ApplicationException("Compose: bad " & what & " <" & s & ">.")
-        Return v
     End Function
 
     ''' <summary>vPara.dat: five lines of 16 numbers.</summary>

@@ -14,20 +14,19 @@ Module GetMelo
     Const MsgFile As String = "Error4.msg"
 
     Function Main(ByVal args As String()) As Integer
-        Dim hwnd As Long = 0
-        If args.Length >= 12 Then Long.TryParse(args(11), hwnd)
+        Dim hwnd As Long = HwndArg(args, 11)
         Try
             Dim v(12) As Long
             Dim ok As Boolean = args.Length = 13
             For i As Integer = 0 To 12
                 If ok Then ok = Long.TryParse(args(i), v(i))
             Next
-            If Not ok Then Return Failed(hwnd, "GetMelo: bad command line <" & String.Join(" ", args) & ">.")
+            If Not ok Then Return Fail(MsgFile, hwnd, "GetMelo: bad command line <" & String.Join(" ", args) & ">.")
             Dim sum As Long = hwnd
             For i As Integer = 0 To 9
                 sum += v(i)
             Next
-            If sum <> v(10) Then Return Failed(hwnd, "GetMelo: wrong check sum " & v(10) & " (expected " & sum & ").")
+            If sum <> v(10) Then Return Fail(MsgFile, hwnd, "GetMelo: wrong check sum " & v(10) & " (expected " & sum & ").")
             Dim track As Integer = v(0), beats As Integer = v(1), sf As Integer = v(2), tonicNote As Integer = v(3)
             Dim tempo As Integer = v(4), factor As Integer = v(5), chan As Integer = v(6)
             Dim intro As Integer = v(7), ending As Integer = v(8), volume As Integer = v(9), mode As Integer = v(12)
@@ -35,24 +34,24 @@ Module GetMelo
                 OrElse tonicNote < 0 OrElse tonicNote > 127 OrElse tempo < 1 OrElse tempo > 999 OrElse factor < 1 OrElse factor > 2 _
                 OrElse chan < 1 OrElse chan > 16 OrElse intro < 0 OrElse intro > 16 OrElse ending < 0 OrElse ending > 16 _
                 OrElse volume < 1 OrElse volume > 400 OrElse mode < 0 OrElse mode > 1 Then
-                Return Failed(hwnd, "GetMelo: a number is out of range <" & String.Join(" ", args) & ">.")
+                Return Fail(MsgFile, hwnd, "GetMelo: a number is out of range <" & String.Join(" ", args) & ">.")
             End If
             ' The tonic must be the signature's major tonic or its relative minor's.
             Dim minor As Boolean = tonicNote Mod 12 = KeyTonic(KeyIndex(sf, True))
             If Not minor AndAlso tonicNote Mod 12 <> KeyTonic(KeyIndex(sf, False)) Then
-                Return Failed(hwnd, "The tonic " & PitchName(tonicNote, sf) & " is neither the major nor the minor tonic of the key signature " & sf & ".")
+                Return Fail(MsgFile, hwnd, "The tonic " & PitchName(tonicNote, sf) & " is neither the major nor the minor tonic of the key signature " & sf & ".")
             End If
 
             Dim division As Integer = 480
             Dim melody As List(Of MidiNote)
             Dim program As Integer = -1
             If mode = 0 Then
-                If Not File.Exists("InpMel.bin") Then Return Failed(hwnd, "Cannot find the melody file <InpMel.bin>.")
+                If Not File.Exists("InpMel.bin") Then Return Fail(MsgFile, hwnd, "Cannot find the melody file <InpMel.bin>.")
                 Dim src As MidiFile
                 Try
                     src = MidiFile.Load("InpMel.bin")
                 Catch ex As Exception
-                    Return Failed(hwnd, "Cannot read the melody file: " & ex.Message)
+                    Return Fail(MsgFile, hwnd, "Cannot read the melody file: " & ex.Message)
                 End Try
                 division = src.Division
                 Dim all As List(Of MidiNote) = src.Notes()
@@ -61,7 +60,7 @@ Module GetMelo
                 melody = all.Where(Function(n) If(byTrack, n.Track, n.Channel) = track - 1).ToList()
                 If melody.Count = 0 Then
                     Dim have As IEnumerable(Of Integer) = all.Select(Function(n) If(byTrack, n.Track, n.Channel) + 1).Distinct().OrderBy(Function(x) x)
-                    Return Failed(hwnd, "Tr/Ch " & Format(track, "00") & " has no notes. Notes are on " & If(byTrack, "track(s) ", "channel(s) ") & String.Join(",", have) & ".")
+                    Return Fail(MsgFile, hwnd, "Tr/Ch " & Format(track, "00") & " has no notes. Notes are on " & If(byTrack, "track(s) ", "channel(s) ") & String.Join(",", have) & ".")
                 End If
                 ' The melody keeps the first program it was given.
                 Dim pc As MidiEvent = src.Tracks(melody(0).Track).Events.FirstOrDefault(Function(e) e.Kind = &HC0 AndAlso e.Channel = melody(0).Channel)
@@ -105,13 +104,8 @@ Module GetMelo
             PostReply(hwnd, ReplyOk)
             Return 0
         Catch ex As Exception
-            Return Failed(hwnd, "GetMelo: " & ex.Message)
+            Return Fail(MsgFile, hwnd, "GetMelo: " & ex.Message)
         End Try
-    End Function
-
-    Function Failed(ByVal hwnd As Long, ByVal text As String) As Integer
-        Fail(MsgFile, hwnd, text)
-        Return 1
     End Function
 
     ''' <summary>An eight-measure tune over I I IV V | I IV V I: downbeats on the chord tone nearest

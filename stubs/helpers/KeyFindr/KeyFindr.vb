@@ -10,14 +10,12 @@ Module KeyFindr
     Const Phrase As Integer = 4
 
     Function Main(ByVal args As String()) As Integer
-        Dim hwnd As Long = 0
-        If args.Length >= 1 Then Long.TryParse(args(0), hwnd)
+        Dim hwnd As Long = HwndArg(args, 0)
         Try
-            Dim check As Long = 0, mode As Integer = -1
-            If args.Length <> 4 OrElse args(1) <> "3438" OrElse Not Long.TryParse(args(2), check) _
-                OrElse check <> hwnd + 3438 + 19962005 OrElse Not Integer.TryParse(args(3), mode) OrElse mode < 0 OrElse mode > 1 Then
-                Return Failed(hwnd, "KeyFindr: bad command line <" & String.Join(" ", args) & ">.")
-            End If
+            If args.Length <> 4 Then Return Failed(hwnd, "KeyFindr: bad command line <" & String.Join(" ", args) & ">.")
+            CheckArg(args(1))
+            NumArg(args(2), hwnd + 3438 + 19962005, hwnd + 3438 + 19962005, "check sum")
+            Dim mode As Integer = NumArg(args(3), 0, 1, "mode")
             If Not File.Exists("InPut.bin") Then Return Failed(hwnd, "KeyFindr: no InPut.bin.")
             Dim song As MidiFile = MidiFile.Load("InPut.bin")
             Dim notes As List(Of MidiNote) = song.Notes().Where(Function(n) n.Channel <> 9 AndAlso n.Length > 0).ToList()

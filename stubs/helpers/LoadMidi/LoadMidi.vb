@@ -18,36 +18,29 @@ Module LoadMidi
     Const MsgFile As String = "Error1.msg"
 
     Function Main(ByVal args As String()) As Integer
-        Dim hwnd As Long = 0
-        If args.Length >= 3 Then Long.TryParse(args(2), hwnd)
+        Dim hwnd As Long = HwndArg(args, 2)
         Try
             If File.Exists("Notes.aco") Then File.Delete("Notes.aco")
-            Dim mode As Integer = -1
-            If args.Length <> 4 OrElse args(3) <> "3438" OrElse Not args(0).StartsWith("/") _
-                OrElse Not Integer.TryParse(args(0).Substring(1), mode) OrElse mode < 0 OrElse mode > 2 Then
-                Fail(MsgFile, hwnd, "LoadMidi: bad command line <" & String.Join(" ", args) & ">.")
-                Return 1
-            End If
-            If Not File.Exists(args(1)) Then Fail(MsgFile, hwnd, "Cannot find the song data <" & args(1) & ">.") : Return 1
+            If args.Length <> 4 OrElse Not args(0).StartsWith("/") Then Return Fail(MsgFile, hwnd, "LoadMidi: bad command line <" & String.Join(" ", args) & ">.")
+            Dim mode As Integer = NumArg(args(0).Substring(1), 0, 2, "load mode")
+            CheckArg(args(3))
+            If Not File.Exists(args(1)) Then Return Fail(MsgFile, hwnd, "Cannot find the song data <" & args(1) & ">.")
             Dim song As MidiFile
             Try
                 song = MidiFile.Load(args(1))
             Catch ex As Exception
-                Fail(MsgFile, hwnd, "Cannot read the song: " & ex.Message)
-                Return 1
+                Return Fail(MsgFile, hwnd, "Cannot read the song: " & ex.Message)
             End Try
             Dim notes As List(Of MidiNote) = song.Notes()
-            If notes.Count = 0 Then Fail(MsgFile, hwnd, "There are no notes in this song.") : Return 1
+            If notes.Count = 0 Then Return Fail(MsgFile, hwnd, "There are no notes in this song.")
             ' The melody must be alone: one track and one channel (numbered 1-16 as the importer's Tr/Ch).
             Dim trks As List(Of Integer) = notes.Select(Function(n) n.Track + 1).Distinct().OrderBy(Function(t) t).ToList()
             Dim chans As List(Of Integer) = notes.Select(Function(n) n.Channel + 1).Distinct().OrderBy(Function(c) c).ToList()
             If trks.Count > 1 Then
-                Fail(MsgFile, hwnd, "!The notes are on " & trks.Count & " tracks (" & String.Join(",", trks) & "). Import the melody track.")
-                Return 1
+                Return Fail(MsgFile, hwnd, "!The notes are on " & trks.Count & " tracks (" & String.Join(",", trks) & "). Import the melody track.")
             End If
             If chans.Count > 1 Then
-                Fail(MsgFile, hwnd, "!The notes are on " & chans.Count & " channels (" & String.Join(",", chans) & "). Import the melody channel.")
-                Return 1
+                Return Fail(MsgFile, hwnd, "!The notes are on " & chans.Count & " channels (" & String.Join(",", chans) & "). Import the melody channel.")
             End If
 
             ' Key part: the signature's count and sign, and the last note spelled for the signature.
@@ -93,8 +86,7 @@ Module LoadMidi
             PostReply(hwnd, ReplyOk)
             Return 0
         Catch ex As Exception
-            Fail(MsgFile, hwnd, "LoadMidi: " & ex.Message)
-            Return 1
+            Return Fail(MsgFile, hwnd, "LoadMidi: " & ex.Message)
         End Try
     End Function
 

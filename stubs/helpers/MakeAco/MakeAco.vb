@@ -6,16 +6,13 @@
 ' measures (never on the last); drum digit 4 (Intro1) on measure 0 and 1 (Fill1) before each
 ' switch; the mode byte is AccMode. Replies 0x31-0x39 (the Data.aco code); failure: Error2.msg, 0xBF.
 Module MakeAco
-    Function Main() As Integer
-        Dim args As String() = Environment.GetCommandLineArgs().Skip(1).ToArray()
-        Dim hwnd As Long = 0
-        If args.Length >= 2 Then Long.TryParse(args(1), hwnd)
+    Function Main(ByVal args As String()) As Integer
+        Dim hwnd As Long = HwndArg(args, 1)
         Try
             If args.Length <> 4 Then Throw New ApplicationException("Usage: MakeAco.exe <AccMode 1-4> <hwnd> 3438 <SectLenIdx>")
-            Dim accMode, sectIdx As Integer
-            If Not Integer.TryParse(args(0), accMode) OrElse accMode < 1 OrElse accMode > 4 Then Throw New ApplicationException("Bad accompaniment mode <" & args(0) & ">.")
-            If args(2) <> "3438" Then Throw New ApplicationException("Bad check number <" & args(2) & ">.")
-            If Not Integer.TryParse(args(3), sectIdx) OrElse sectIdx < 0 Then Throw New ApplicationException("Bad section length index <" & args(3) & ">.")
+            Dim accMode As Integer = NumArg(args(0), 1, 4, "accompaniment mode")
+            CheckArg(args(2))
+            Dim sectIdx As Integer = NumArg(args(3), 0, Integer.MaxValue, "section length index")
 
             Dim song As MidiFile
             Try
@@ -66,8 +63,7 @@ Module MakeAco
             PostReply(hwnd, code)
             Return 0
         Catch ex As Exception
-            Fail("Error2.msg", hwnd, ex.Message)
-            Return 1
+            Return Fail("Error2.msg", hwnd, ex.Message)
         End Try
     End Function
 

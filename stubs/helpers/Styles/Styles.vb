@@ -32,8 +32,7 @@ Module Styles
         New String() {"6/8", "Irish Jig", "33,100", "22,75", "76,75", "111,80", "1,95", "R...F.R...F.", "..x.x...x.x.",
                       "36", "X.....X.....", "38", "..x.x...x.x.", "42", "x.x.x.x.x.x."}}
 
-    Function Main() As Integer
-        Dim args As String() = Environment.GetCommandLineArgs().Skip(1).ToArray()
+    Function Main(ByVal args As String()) As Integer
         If args.Length <> 1 OrElse args(0).ToUpperInvariant() <> "/Y" Then
             Console.WriteLine("Usage: Styles.exe /Y   (installs the style files into the current folder)")
             Return 1
