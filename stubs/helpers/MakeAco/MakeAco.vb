@@ -57,9 +57,6 @@ Module MakeAco
             Dim text As String = String.Concat(recs.Select(Function(x) x.ToText()))
             Dim code As Integer = &H31 + (count + notes.Count) Mod 9
             File.WriteAllBytes("Data.aco", Encode(text, code))
-            For Each r As AcoRecord In recs
-                Console.WriteLine(r.ToText())
-            Next
             PostReply(hwnd, code)
             Return 0
         Catch ex As Exception
