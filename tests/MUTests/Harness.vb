@@ -227,8 +227,6 @@ Public Class Ui
     Private Shared ReadOnly lock As New Object
     ''' <summary>Texts of the message boxes answered, in order.</summary>
     Public Shared ReadOnly Seen As New List(Of String)
-    ''' <summary>Gives the button to click for a message box text; Nothing clicks the first.</summary>
-    Public Shared Answer As Func(Of String, String)
     ''' <summary>Handlers for other modal forms: each is tried on every open form until it returns True.</summary>
     Public Shared ReadOnly FormHandlers As New List(Of Func(Of Form, Boolean))
 
@@ -298,8 +296,8 @@ Public Class Ui
                 SyncLock Seen
                     Seen.Add(text)
                 End SyncLock
-                Dim want As String = If(Answer Is Nothing, Nothing, Answer(text))
-                Dim b As Button = buttons.FirstOrDefault(Function(x) x IsNot Nothing AndAlso (want Is Nothing OrElse x.Text.Replace("&", "") = want))
+                ' Answered with its first button.
+                Dim b As Button = buttons.FirstOrDefault(Function(x) x IsNot Nothing)
                 If b IsNot Nothing Then b.PerformClick()
                 Exit Sub
             End If
