@@ -1,6 +1,5 @@
 ' One main program per test process: a temp working folder with the styles installed and
 ' MUmain.exe stamped, the current directory set to it, FrmMain shown on the UI thread.
-Imports MU2015
 
 Public Class AppFixture
     Public ReadOnly Dir As String
@@ -15,8 +14,7 @@ Public Class AppFixture
             DeleteSetting("MuX6V10Light 3438")
         Catch
         End Try
-        Ui.Invoke(Sub() FrmMain.DefInstance.Show())
-        Ui.WaitFor(Function() FrmMain.DefInstance.Visible AndAlso FrmAbout.DefInstance.Text <> "Loading, Please wait ...")
+        ShowMain()
     End Sub
 End Class
 

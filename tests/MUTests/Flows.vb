@@ -28,6 +28,13 @@ Module Flows
 
     Private ReadOnly Failures As New List(Of Exception)
 
+    ''' <summary>Shows the main window and waits until it has loaded (the About window's title
+    ''' "Loading, Please wait ..." put back).</summary>
+    Public Sub ShowMain()
+        Ui.Invoke(Sub() FrmMain.DefInstance.Show())
+        Ui.WaitFor(Function() FrmMain.DefInstance.Visible AndAlso FrmAbout.DefInstance.Text <> "Loading, Please wait ...")
+    End Sub
+
     ''' <summary>The main window's status line.</summary>
     Public Function Status() As String
         Return Ui.Get(Function() FrmMain.DefInstance.LblInName.Text)

@@ -6,8 +6,7 @@ Imports MU2015
 Public Module Program
     Public Function Main(ByVal args As String()) As Integer
         Directory.SetCurrentDirectory(args(1))
-        Ui.Invoke(Sub() FrmMain.DefInstance.Show())
-        Ui.WaitFor(Function() FrmMain.DefInstance.Visible AndAlso FrmAbout.DefInstance.Text <> "Loading, Please wait ...")
+        ShowMain()
         Say("started")
         Select Case args(0)
             Case "exit"
