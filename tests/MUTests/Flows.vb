@@ -35,6 +35,11 @@ Module Flows
         Ui.WaitFor(Function() FrmMain.DefInstance.Visible AndAlso FrmAbout.DefInstance.Text <> "Loading, Please wait ...")
     End Sub
 
+    ''' <summary>The lines of a list box.</summary>
+    Public Function Items(ByVal l As ListBox) As String()
+        Return l.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToArray()
+    End Function
+
     ''' <summary>The main window's status line.</summary>
     Public Function Status() As String
         Return Ui.Get(Function() FrmMain.DefInstance.LblInName.Text)
@@ -145,7 +150,7 @@ Module Flows
                                            For i As Integer = 0 To styleNames.Length - 1
                                                If styleNames(i) Is Nothing Then Continue For
                                                Dim name As String = styleNames(i)
-                                               s.LstStyles.SelectedIndex = s.LstStyles.Items.Cast(Of Object)().ToList().FindIndex(Function(x) CStr(x).Trim() = name)
+                                               s.LstStyles.SelectedIndex = Array.FindIndex(Items(s.LstStyles), Function(x) x.Trim() = name)
                                                CType(CallByName(s, "CmdGetSty" & (i + 1), CallType.Get), Button).PerformClick()
                                            Next
                                            s.CmdOk.PerformClick()

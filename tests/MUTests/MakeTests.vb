@@ -88,7 +88,7 @@ Public Class MakeTests
         Ui.Invoke(Sub()
                       Dim main As FrmMain = FrmMain.DefInstance
                       Assert.True(main.Enabled, "the main window takes no clicks after the trial dialog")
-                      Assert.Equal({"001: 1- Pop Beat"}, main.LstSections.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToArray())
+                      Assert.Equal({"001: 1- Pop Beat"}, Items(main.LstSections))
                       Dim labels As Label() = {main._LblProgNum_0, main._LblProgNum_1, main._LblProgNum_2, main._LblProgNum_3, main._LblProgNum_4}
                       Dim sliders As TrackBar() = {main._CanGatVol_0, main._CanGatVol_1, main._CanGatVol_2, main._CanGatVol_3, main._CanGatVol_4}
                       For part As Integer = 0 To 4

@@ -31,10 +31,6 @@ Public Class ProceedTests
         k.TxtMsNo.Text = measure : k.CmbKey.SelectedIndex = key : k.CmdAddLine.PerformClick()
     End Sub
 
-    Private Shared Function Items(ByVal l As ListBox) As String()
-        Return l.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToArray()
-    End Function
-
     <Fact> Public Sub ProceedDetectsCMajorAndShowsTheChordsOfEachMeasure()
         Song("cfgc.mid")
         Dim count As Integer = TrialCount()

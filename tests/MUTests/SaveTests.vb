@@ -82,7 +82,7 @@ Public Class SaveTests
         Ui.Invoke(Sub() main.TxtOutName.Text = mus)
         Ui.Do(Sub() main.CmdSave.PerformClick())
         Dim sect As Integer = GlSectNo
-        Dim chords As Object() = Ui.Get(Function() main.LstHa.Items.Cast(Of Object)().ToArray())
+        Dim chords As String() = Ui.Get(Function() Items(main.LstHa))
         Dim aco As Byte() = File.ReadAllBytes(Path.Combine(App.Dir, "Data.aco"))
         Dim progs As Short() = Enumerable.Range(0, 25).Select(Function(i) ProgNum(i \ 5, i Mod 5)).ToArray()
         Dim b As Byte() = File.ReadAllBytes(mus)
@@ -100,7 +100,7 @@ Public Class SaveTests
         Assert.Equal(aco, File.ReadAllBytes(Path.Combine(App.Dir, "Data.aco")))
         Ui.Invoke(Sub()
                       Assert.Equal(1, CInt(Ok2))
-                      Assert.Equal(chords, main.LstHa.Items.Cast(Of Object)().ToArray())
+                      Assert.Equal(chords, Items(main.LstHa))
                       Assert.EndsWith("Pop Beat", main._LblStyle_1.Text)
                       Assert.EndsWith("Pop Beat", BngSty(StyIdxF2))
                       Assert.Equal(90, main._CanGatVol_0.Value)
@@ -114,7 +114,7 @@ Public Class SaveTests
 
         Assert.Equal("<Make> command complete.", Make())
         Assert.Equal(-1, CInt(OutPutOk))
-        Assert.Equal({"001: 1- Swing Jazz", "009: 2- Pop Beat"}, Ui.Get(Function() main.LstSections.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToArray()))
+        Assert.Equal({"001: 1- Swing Jazz", "009: 2- Pop Beat"}, Ui.Get(Function() Items(main.LstSections)))
     End Sub
 
     <Fact> Public Sub SaveSetWritesThe32LineSetAndLoadSetBringsSectionsBack()
