@@ -15,14 +15,11 @@ Public Class ProceedTests
         Assert.Equal("<Load In> command complete.", LoadSong(name))
     End Sub
 
-    ''' <summary>A Key Manager step list run in one go; a failure inside is kept and the form cancelled.</summary>
-    Private Shared Function Steps(ByVal errors As List(Of Exception), ByVal act As Action(Of FrmKeys)) As Func(Of FrmKeys, Boolean)
+    ''' <summary>A Key Manager step list run in one go (a failure inside hides the form and fails
+    ''' Proceed's RunWith, as for any dialog handler).</summary>
+    Private Shared Function Steps(ByVal act As Action(Of FrmKeys)) As Func(Of FrmKeys, Boolean)
         Return Function(k)
-                   Try
-                       act(k)
-                   Catch ex As Exception
-                       errors.Add(ex) : k.Hide()
-                   End Try
+                   act(k)
                    Return True
                End Function
     End Function
@@ -66,9 +63,8 @@ Public Class ProceedTests
 
     <Fact> Public Sub KeyManagerAddsRemovesSavesTheListAndCancelAborts()
         Song("keys.mid")
-        Dim errors As New List(Of Exception)
         Dim emptySave As String = Nothing, shownAfterEmptySave As Boolean, afterEdits As String() = Nothing, afterRemoveAll As Integer = -1
-        Assert.Equal("<Proceed> command complete.", Proceed(Steps(errors, Sub(k)
+        Assert.Equal("<Proceed> command complete.", Proceed(Steps(Sub(k)
                                                                                   k.CmdOk.PerformClick()
                                                                                   emptySave = k.LblKeyFindInfo.Text : shownAfterEmptySave = k.Visible
                                                                                   AddKey(k, "001", 16) : AddKey(k, "005", 2) : AddKey(k, "007", 16)
@@ -81,7 +77,6 @@ Public Class ProceedTests
                                                                                   AddKey(k, "003", 2) : AddKey(k, "005", 2) : AddKey(k, "007", 0)
                                                                                   k.CmdOk.PerformClick()
                                                                               End Sub)))
-        Assert.Empty(errors)
         Assert.Equal("There is nothing in the Key List.", emptySave)
         Assert.True(shownAfterEmptySave)
         Assert.Equal({"001: F  Major", "005: D  Major"}, afterEdits)
@@ -91,12 +86,11 @@ Public Class ProceedTests
 
         ' Cancel: the Key Manager shows the saved list again; nothing is written, Proceed is aborted.
         Dim shown As String() = Nothing
-        Assert.Equal("<Proceed> command aborted.", Proceed(Steps(errors, Sub(k)
+        Assert.Equal("<Proceed> command aborted.", Proceed(Steps(Sub(k)
                                                                                  shown = Items(k.LstKeyUser)
                                                                                  AddKey(k, "002", 6)
                                                                                  k.CmdCancel.PerformClick()
                                                                              End Sub)))
-        Assert.Empty(errors)
         Assert.Equal({"001: G  Major", "007: C  Major"}, shown)
         Assert.Equal(saved, File.ReadAllLines(Path.Combine(App.Dir, "KeysData.Aco")))
     End Sub
@@ -104,7 +98,6 @@ Public Class ProceedTests
     <Fact> Public Sub KeyFindrAndMakeAcoFailuresAreReported()
         ' Notes on the drum channel load, but neither key finding nor chord making can use them.
         Song("drums.mid", 9)
-        Dim errors As New List(Of Exception)
         Dim info As String = Nothing, usable As Boolean
         Dim started As Boolean = False
         Dim seenBefore As Integer = Ui.Seen.Count
