@@ -94,6 +94,15 @@ Public Class MidiFile
         Return Parse(File.ReadAllBytes(path))
     End Function
 
+    ''' <summary>The song the program leaves in InPut.bin; else "Cannot read InPut.bin: why".</summary>
+    Public Shared Function LoadInput() As MidiFile
+        Try
+            Return Load("InPut.bin")
+        Catch ex As Exception
+            Throw New ApplicationException("Cannot read InPut.bin: " & ex.Message)
+        End Try
+    End Function
+
     Public Shared Function Parse(ByVal b As Byte()) As MidiFile
         Dim m As New MidiFile
         If b.Length < 14 OrElse Text.Encoding.ASCII.GetString(b, 0, 4) <> "MThd" Then Throw New InvalidDataException("Not a standard MIDI file.")

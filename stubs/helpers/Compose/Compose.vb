@@ -56,12 +56,7 @@ Module Compose
             Dim acoText As String = Decode(File.ReadAllBytes("Data.aco"), vmCode)
             Dim recs As List(Of AcoRecord) = ChordList.Parse(acoText)
             If recs.Count = 0 Then Throw New ApplicationException("The chord data Data.aco is empty.")
-            Dim song As MidiFile
-            Try
-                song = MidiFile.Load("InPut.bin")
-            Catch ex As Exception
-                Throw New ApplicationException("Cannot read InPut.bin: " & ex.Message)
-            End Try
+            Dim song As MidiFile = MidiFile.LoadInput()
 
             Dim tsNum, tsDen As Integer
             song.TimeSig(tsNum, tsDen)

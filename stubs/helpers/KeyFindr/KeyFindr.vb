@@ -17,7 +17,7 @@ Module KeyFindr
             NumArg(args(2), hwnd + 3438 + 19962005, hwnd + 3438 + 19962005, "check sum")
             Dim mode As Integer = NumArg(args(3), 0, 1, "mode")
             If Not File.Exists("InPut.bin") Then Return Failed(hwnd, "KeyFindr: no InPut.bin.")
-            Dim song As MidiFile = MidiFile.Load("InPut.bin")
+            Dim song As MidiFile = MidiFile.LoadInput()
             Dim notes As List(Of MidiNote) = song.Notes().Where(Function(n) n.Channel <> 9 AndAlso n.Length > 0).ToList()
             If notes.Count = 0 Then Return Failed(hwnd, "KeyFindr: no notes.")
             Dim mt As Integer = song.MeasureTicks()

@@ -14,12 +14,7 @@ Module MakeAco
             CheckArg(args(2))
             Dim sectIdx As Integer = NumArg(args(3), 0, Integer.MaxValue, "section length index")
 
-            Dim song As MidiFile
-            Try
-                song = MidiFile.Load("InPut.bin")
-            Catch ex As Exception
-                Throw New ApplicationException("Cannot read InPut.bin: " & ex.Message)
-            End Try
+            Dim song As MidiFile = MidiFile.LoadInput()
             Dim notes As List(Of MidiNote) = song.Notes().Where(Function(n) n.Channel <> 9).ToList()
             If notes.Count = 0 Then Throw New ApplicationException("No notes found in InPut.bin.")
             Dim num, den As Integer
