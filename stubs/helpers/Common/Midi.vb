@@ -54,6 +54,17 @@ Public Class MidiNote
     Public Velocity As Integer
     Public Start As Integer
     Public Length As Integer
+
+    ''' <summary>Note time of each pitch class (0 = C) inside ticks [a, b); a note of no length
+    ''' counts as one tick.</summary>
+    Public Shared Function PitchTime(ByVal notes As IEnumerable(Of MidiNote), ByVal a As Integer, ByVal b As Integer) As Double()
+        Dim t(11) As Double
+        For Each n As MidiNote In notes
+            Dim d As Integer = Math.Min(b, n.Start + Math.Max(1, n.Length)) - Math.Max(a, n.Start)
+            If d > 0 Then t(n.Key Mod 12) += d
+        Next
+        Return t
+    End Function
 End Class
 
 Public Class MidiTrack
@@ -67,6 +78,11 @@ Public Class MidiTrack
         Events.Add(New MidiEvent(tick, &H90 Or channel, key, velocity))
         Events.Add(New MidiEvent(tick + length, &H80 Or channel, key, 0))
     End Sub
+
+    ''' <summary>The tick of the last event; 0 when there is none.</summary>
+    Public Function EndTick() As Integer
+        Return If(Events.Count = 0, 0, Events.Max(Function(e) e.Tick))
+    End Function
 End Class
 
 Public Class MidiFile
@@ -76,6 +92,15 @@ Public Class MidiFile
 
     Public Shared Function Load(ByVal path As String) As MidiFile
         Return Parse(File.ReadAllBytes(path))
+    End Function
+
+    ''' <summary>The song the program leaves in InPut.bin; else "Cannot read InPut.bin: why".</summary>
+    Public Shared Function LoadInput() As MidiFile
+        Try
+            Return Load("InPut.bin")
+        Catch ex As Exception
+            Throw New ApplicationException("Cannot read InPut.bin: " & ex.Message)
+        End Try
     End Function
 
     Public Shared Function Parse(ByVal b As Byte()) As MidiFile
@@ -155,10 +180,7 @@ Public Class MidiFile
             .OrderBy(Function(x) x.E.Tick).ThenBy(Function(x) If(x.E.IsNoteOff, 0, 1)).ThenBy(Function(x) x.I) _
             .Select(Function(x) x.E).ToList()
         Dim last As Integer = 0
-        Dim endTick As Integer = 0
-        For Each e As MidiEvent In trk.Events
-            endTick = Math.Max(endTick, e.Tick)
-        Next
+        Dim endTick As Integer = trk.EndTick()
         For Each e As MidiEvent In evs
             PutVar(body, e.Tick - last) : last = e.Tick
             If e.Status = &HFF Then
@@ -209,6 +231,14 @@ Public Class MidiFile
         Dim num, den As Integer
         TimeSig(num, den)
         Return Division * 4 * num \ den
+    End Function
+
+    ''' <summary>Measures up to the last event of any track (empty measures at the end count), at
+    ''' least 1: the song's length as LoadMidi reports it and MakeAco gives it chords.</summary>
+    Public Function MeasureCount() As Integer
+        Dim mt As Integer = MeasureTicks()
+        Dim last As Integer = Tracks.Select(Function(t) t.EndTick()).DefaultIfEmpty(0).Max()
+        Return Math.Max(1, (last + mt - 1) \ mt)
     End Function
 
     Public Function FirstMeta(ByVal metaType As Integer) As MidiEvent

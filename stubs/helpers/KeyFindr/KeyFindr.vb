@@ -10,16 +10,14 @@ Module KeyFindr
     Const Phrase As Integer = 4
 
     Function Main(ByVal args As String()) As Integer
-        Dim hwnd As Long = 0
-        If args.Length >= 1 Then Long.TryParse(args(0), hwnd)
+        Dim hwnd As Long = HwndArg(args, 0)
         Try
-            Dim check As Long = 0, mode As Integer = -1
-            If args.Length <> 4 OrElse args(1) <> "3438" OrElse Not Long.TryParse(args(2), check) _
-                OrElse check <> hwnd + 3438 + 19962005 OrElse Not Integer.TryParse(args(3), mode) OrElse mode < 0 OrElse mode > 1 Then
-                Return Failed(hwnd, "KeyFindr: bad command line <" & String.Join(" ", args) & ">.")
-            End If
+            If args.Length <> 4 Then Return Failed(hwnd, "KeyFindr: bad command line <" & String.Join(" ", args) & ">.")
+            CheckArg(args(1))
+            NumArg(args(2), hwnd + 3438 + 19962005, hwnd + 3438 + 19962005, "check sum")
+            Dim mode As Integer = NumArg(args(3), 0, 1, "mode")
             If Not File.Exists("InPut.bin") Then Return Failed(hwnd, "KeyFindr: no InPut.bin.")
-            Dim song As MidiFile = MidiFile.Load("InPut.bin")
+            Dim song As MidiFile = MidiFile.LoadInput()
             Dim notes As List(Of MidiNote) = song.Notes().Where(Function(n) n.Channel <> 9 AndAlso n.Length > 0).ToList()
             If notes.Count = 0 Then Return Failed(hwnd, "KeyFindr: no notes.")
             Dim mt As Integer = song.MeasureTicks()
@@ -29,7 +27,7 @@ Module KeyFindr
             Dim firstPc As Integer = notes.First().Key Mod 12
             Dim lastStart As Integer = notes.Max(Function(n) n.Start)
             Dim lastPc As Integer = notes.Where(Function(n) n.Start = lastStart).Min(Function(n) n.Key) Mod 12
-            Dim whole As Integer = BestKey(PcTime(notes, 0, songEnd), firstPc, lastPc, -1, 0)
+            Dim whole As Integer = BestKey(MidiNote.PitchTime(notes, 0, songEnd), firstPc, lastPc, -1, 0)
 
             Dim lines As New List(Of String)
             If mode = 0 Then
@@ -40,7 +38,7 @@ Module KeyFindr
                 Dim cur As Integer = whole
                 For m As Integer = 0 To (songEnd - 1) \ mt Step Phrase
                     If m + 1 > 250 Then Exit For
-                    Dim t As Double() = PcTime(notes, m * mt, (m + Phrase) * mt)
+                    Dim t As Double() = MidiNote.PitchTime(notes, m * mt, (m + Phrase) * mt)
                     Dim fp As Integer = If(m = 0, firstPc, -1)
                     Dim lp As Integer = If((m + Phrase) * mt > lastStart, lastPc, -1)
                     Dim best As Integer = BestKey(t, fp, lp, cur, 0.15 * t.Sum())
@@ -66,16 +64,6 @@ Module KeyFindr
     ''' <summary>"MMM:NN;name", 15 chars, as FrmKeys.LoadKeyChData reads it.</summary>
     Function KeyLine(ByVal measure As Integer, ByVal key As Integer) As String
         Return Format(measure, "000") & ":" & Format(key, "00") & ";" & KeyNames(key)
-    End Function
-
-    ''' <summary>Note time of each pitch class inside [a, b).</summary>
-    Function PcTime(ByVal notes As List(Of MidiNote), ByVal a As Integer, ByVal b As Integer) As Double()
-        Dim t(11) As Double
-        For Each n As MidiNote In notes
-            Dim d As Integer = Math.Min(b, n.Start + n.Length) - Math.Max(a, n.Start)
-            If d > 0 Then t(n.Key Mod 12) += d
-        Next
-        Return t
     End Function
 
     ''' <summary>Time on the scale minus time off it, plus half the tonic's time, plus a quarter of

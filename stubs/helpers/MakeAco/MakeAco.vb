@@ -6,35 +6,22 @@
 ' measures (never on the last); drum digit 4 (Intro1) on measure 0 and 1 (Fill1) before each
 ' switch; the mode byte is AccMode. Replies 0x31-0x39 (the Data.aco code); failure: Error2.msg, 0xBF.
 Module MakeAco
-    Function Main() As Integer
-        Dim args As String() = Environment.GetCommandLineArgs().Skip(1).ToArray()
-        Dim hwnd As Long = 0
-        If args.Length >= 2 Then Long.TryParse(args(1), hwnd)
+    Function Main(ByVal args As String()) As Integer
+        Dim hwnd As Long = HwndArg(args, 1)
         Try
             If args.Length <> 4 Then Throw New ApplicationException("Usage: MakeAco.exe <AccMode 1-4> <hwnd> 3438 <SectLenIdx>")
-            Dim accMode, sectIdx As Integer
-            If Not Integer.TryParse(args(0), accMode) OrElse accMode < 1 OrElse accMode > 4 Then Throw New ApplicationException("Bad accompaniment mode <" & args(0) & ">.")
-            If args(2) <> "3438" Then Throw New ApplicationException("Bad check number <" & args(2) & ">.")
-            If Not Integer.TryParse(args(3), sectIdx) OrElse sectIdx < 0 Then Throw New ApplicationException("Bad section length index <" & args(3) & ">.")
+            Dim accMode As Integer = NumArg(args(0), 1, 4, "accompaniment mode")
+            CheckArg(args(2))
+            Dim sectIdx As Integer = NumArg(args(3), 0, Integer.MaxValue, "section length index")
 
-            Dim song As MidiFile
-            Try
-                song = MidiFile.Load("InPut.bin")
-            Catch ex As Exception
-                Throw New ApplicationException("Cannot read InPut.bin: " & ex.Message)
-            End Try
+            Dim song As MidiFile = MidiFile.LoadInput()
             Dim notes As List(Of MidiNote) = song.Notes().Where(Function(n) n.Channel <> 9).ToList()
             If notes.Count = 0 Then Throw New ApplicationException("No notes found in InPut.bin.")
             Dim num, den As Integer
             song.TimeSig(num, den)
             Dim mt As Integer = song.MeasureTicks()
             Dim halfTicks As Integer = HalfSteps(num, den) * song.Division \ 4
-            Dim songEnd As Integer = notes.Max(Function(n) n.Start + Math.Max(1, n.Length))
-            ' Empty measures up to the end of the tracks count too (the importer's ending), as in LoadMidi.
-            For Each trk As MidiTrack In song.Tracks
-                If trk.Events.Count > 0 Then songEnd = Math.Max(songEnd, trk.Events.Max(Function(e) e.Tick))
-            Next
-            Dim count As Integer = (songEnd + mt - 1) \ mt
+            Dim count As Integer = song.MeasureCount()
             If count > 256 Then Throw New ApplicationException("The song has " & count & " measures; at most 256 can get chords.")
 
             Dim keyFrom As List(Of KeyValuePair(Of Integer, Integer)) = ReadKeys(song)
@@ -65,14 +52,10 @@ Module MakeAco
             Dim text As String = String.Concat(recs.Select(Function(x) x.ToText()))
             Dim code As Integer = &H31 + (count + notes.Count) Mod 9
             File.WriteAllBytes("Data.aco", Encode(text, code))
-            For Each r As AcoRecord In recs
-                Console.WriteLine(r.ToText())
-            Next
             PostReply(hwnd, code)
             Return 0
         Catch ex As Exception
-            Fail("Error2.msg", hwnd, ex.Message)
-            Return 1
+            Return Fail("Error2.msg", hwnd, ex.Message)
         End Try
     End Function
 
@@ -110,15 +93,10 @@ Module MakeAco
     ''' order, so V7 (AccMode 2-4) wins only when its seventh sounds.
     ''' </summary>
     Private Function BestChord(ByVal notes As List(Of MidiNote), ByVal t0 As Integer, ByVal t1 As Integer, ByVal key As Integer, ByVal accMode As Integer) As String
-        Dim weight(11) As Long
-        Dim any As Boolean = False
-        For Each n As MidiNote In notes
-            Dim a As Integer = Math.Max(t0, n.Start), b As Integer = Math.Min(t1, n.Start + Math.Max(1, n.Length))
-            If b > a Then weight(n.Key Mod 12) += b - a : any = True
-        Next
-        If Not any Then Return ""
+        Dim weight As Double() = MidiNote.PitchTime(notes, t0, t1)
+        If weight.Sum() = 0 Then Return ""
         Dim sc As Integer() = ScaleOf(key)
-        Dim best As String = "", bestScore As Long = -1
+        Dim best As String = "", bestScore As Double = -1
         For Each deg As Integer In New Integer() {0, 4, -1, 3, 5, 1, 2, 6}
             Dim tones As Integer(), quality As String, root As Integer
             If deg < 0 Then
@@ -131,7 +109,7 @@ Module MakeAco
                 Dim third As Integer = (tones(1) - root + 12) Mod 12, fifth As Integer = (tones(2) - root + 12) Mod 12
                 quality = If(third = 3, If(fifth = 6, "o", "m"), "")
             End If
-            Dim score As Long = tones.Sum(Function(t) weight(t))
+            Dim score As Double = tones.Sum(Function(t) weight(t))
             If score > bestScore Then bestScore = score : best = ChordForm(root, KeySharps(key), quality)
         Next
         Return best
