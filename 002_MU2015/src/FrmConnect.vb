@@ -39,9 +39,10 @@ Friend Class FrmConnect
 	End Sub
 
 	''' <summary>
-	''' The check value of a serial string, as FrmMain.TinhAc computes it.
+	''' Stand-in for the registration code, which is not part of this program: it gives -1, which no
+	''' ten-digit stored pass equals, and therefore matches no pass.
 	''' </summary>
 	Public Function TinhAc2(ByVal MyInStr As String) As Integer
-		TinhAc2 = FrmMain.DefInstance.TinhAc(MyInStr)
+		TinhAc2 = -1
 	End Function
 End Class

@@ -130,7 +130,7 @@ Public Class MakeTests
         Dim output As String = RunScenario("trial", dir, 90000)
         Assert.True(output IsNot Nothing, "the program did not end")
         Dim said As String() = output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.Trim()).Where(Function(s) Not Text.RegularExpressions.Regex.IsMatch(s, "^\d{3}:")).ToArray()
-        Assert.Equal({"started", "count 31, chord list shown False, Chords window shown False", "trial dialog shown", "closed"}, said)
+        Assert.Equal({"started", "licence 0, count 31, chord list shown False, Chords window shown False", "trial dialog shown", "closed"}, said)
         Assert.Matches("(?s)""Cnt"".*?>31<", MonoSettings(dir))
     End Sub
 End Class

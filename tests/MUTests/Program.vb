@@ -6,6 +6,8 @@ Imports MU2015
 Public Module Program
     Public Function Main(ByVal args As String()) As Integer
         Directory.SetCurrentDirectory(args(1))
+        ' M18: a pass computed from the stored serial by FrmMain.TinhAc turns no licence on.
+        If args(0) = "trial" Then SaveSetting("MuX6V10Light 3438", "RegPassStr", "StrPassStr", Format(Ui.Get(Function() FrmMain.DefInstance.TinhAc(GetSetting("MuX6V10Light 3438", "RegStrSerial", "StrSerial", "0123456789"))), "0000000000"))
         ShowMain()
         Say("started")
         Select Case args(0)
@@ -16,13 +18,13 @@ Public Module Program
                 If Ui.WaitFor(Function() FrmMain.DefInstance.WindowState = FormWindowState.Minimized, 10000) Then Say("minimized")
                 Return 0
             Case "trial"
-                ' M18: 30 trial runs used; Proceed makes it 31, then Make's trial dialog is closed.
+                ' M18: the computed pass refused, 30 trial runs used; Proceed makes it 31, then Make's trial dialog is closed.
                 SaveSetting(MyAppStr, "RegMakeCnt", "Cnt", "30")
                 WriteChordSong("trial.mid")
                 LoadSong("trial.mid")
                 Proceed()
                 Ui.Invoke(Sub() FrmMain.DefInstance.CmdChords.PerformClick())
-                Say("count " & TrialCount() & ", chord list shown " & Ui.Get(Function() FrmMain.DefInstance.LstHa.Visible) & ", Chords window shown " & Ui.Get(Function() FrmChord.DefInstance.Visible))
+                Say("licence " & LicenOk & ", count " & TrialCount() & ", chord list shown " & Ui.Get(Function() FrmMain.DefInstance.LstHa.Visible) & ", Chords window shown " & Ui.Get(Function() FrmChord.DefInstance.Visible))
                 Ui.Post(Sub() FrmMain.DefInstance.CmdMake.PerformClick())
                 If Ui.WaitFor(Function() FrmConnect.DefInstance.Visible) Then Say("trial dialog shown")
                 If WaitUntil(Function() XClose("Trial"), 10000) Then Say("closed")
