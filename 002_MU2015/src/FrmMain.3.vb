@@ -138,6 +138,7 @@ Partial Friend Class FrmMain
 
     Private Sub CmdAbout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdAbout.Click
         FrmAbout.DefInstance.Show()
+        FrmAbout.DefInstance.Activate()
     End Sub
 
     Private Function DoMsSaveDialog(ByVal sender As System.Object, ByVal e As System.EventArgs, ByRef pStrFName As String) As Boolean

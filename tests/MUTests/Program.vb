@@ -17,6 +17,20 @@ Public Module Program
                 Ui.Invoke(Sub() Click(FrmMain.DefInstance._PictMini_0))
                 If Ui.WaitFor(Function() FrmMain.DefInstance.WindowState = FormWindowState.Minimized, 10000) Then Say("minimized")
                 Return 0
+            Case "about"
+                ' M17 straight after start, twice: About on the active main window, then Ok. A user's
+                ' click comes a moment after the window manager has given the main window the focus.
+                For i As Integer = 1 To 2
+                    Ui.WaitFor(Function() Form.ActiveForm Is FrmMain.DefInstance, 10000)
+                    Threading.Thread.Sleep(1000)
+                    Ui.Invoke(Sub() Click(FrmMain.DefInstance.CmdAbout))
+                    If Ui.WaitFor(Function() Form.ActiveForm Is FrmAbout.DefInstance, 10000) Then
+                        Dim about As String = Ui.Get(Function() FrmAbout.DefInstance.LblVersion.Text & ", " & FrmAbout.DefInstance.LblSerial.Text)
+                        Ui.Invoke(Sub() FrmAbout.DefInstance.CmdOk.PerformClick())
+                        Say("active: " & about & ", Ok hides it " & Ui.Get(Function() Not FrmAbout.DefInstance.Visible))
+                    End If
+                Next
+                Environment.Exit(0)
             Case "trial"
                 ' M18: the computed pass refused, 30 trial runs used; Proceed makes it 31, then Make's trial dialog is closed.
                 SaveSetting(MyAppStr, "RegMakeCnt", "Cnt", "30")

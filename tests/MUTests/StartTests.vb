@@ -28,23 +28,22 @@ Public Class StartTests
         Assert.True(p.WaitForExit(30000), "MUmain.exe without its serial kept running")
     End Sub
 
-    <Fact> Public Sub AboutShowsVersionAndSerialAndOkHidesIt()
-        ' With no window manager here the About window of the start stays up: the user closes it with Ok.
-        Ui.Invoke(Sub() FrmAbout.DefInstance.CmdOk.PerformClick())
-        Ui.Invoke(Sub() Click(FrmMain.DefInstance.CmdAbout))
-        Ui.Invoke(Sub()
-                      Assert.True(FrmAbout.DefInstance.Visible)
-                      Assert.Contains("3438", FrmAbout.DefInstance.LblVersion.Text)
-                      Assert.Contains("000258", FrmAbout.DefInstance.LblSerial.Text)
-                      FrmAbout.DefInstance.CmdOk.PerformClick()
-                      Assert.False(FrmAbout.DefInstance.Visible)
-                  End Sub)
+    <Fact> Public Sub AboutRightAfterStartShowsTheAboutWindowInFrontAndOkHidesIt()
+        ' Under Mono the loading window of the start stays up behind the main window. Only a window
+        ' manager activates a window: the scenario runs on a display of its own with one.
+        Dim about As String = "active: Version 3438, Serial No: 000258, Ok hides it True"
+        Assert.Equal({about, about}, RunWithWindowManager("about").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(x) x.Trim()).Where(Function(x) x.StartsWith("active")))
     End Sub
 
     <Fact> Public Sub MinimizePictureMinimizes()
-        ' Only a window manager minimizes a window: the scenario runs on a display of its own with one.
+        Assert.Contains("minimized", RunWithWindowManager("minimize"))
+    End Sub
+
+    ''' <summary>Runs a scenario of Program.vb on a display of its own with a window manager (openbox),
+    ''' which only can minimize or activate a window; its standard output.</summary>
+    Private Function RunWithWindowManager(ByVal scenario As String) As String
         Dim dir As String = NewWorkFolder()
-        Dim psi As New ProcessStartInfo("xvfb-run", "-a sh -c ""openbox >/dev/null 2>&1 & exec mono '" & Reflection.Assembly.GetExecutingAssembly().Location & "' minimize '" & dir & "'""")
+        Dim psi As New ProcessStartInfo("xvfb-run", "-a sh -c ""openbox >/dev/null 2>&1 & exec mono '" & Reflection.Assembly.GetExecutingAssembly().Location & "' " & scenario & " '" & dir & "'""")
         psi.WorkingDirectory = dir
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True
@@ -53,8 +52,8 @@ Public Class StartTests
         Dim p As Process = Process.Start(psi)
         Dim output As String = p.StandardOutput.ReadToEnd()
         Assert.True(p.WaitForExit(60000))
-        Assert.Contains("minimized", output)
-    End Sub
+        Return output
+    End Function
 
     <Fact> Public Sub ExitPictureSavesSettingsDeletesTempFilesAndEnds()
         Dim dir As String = NewWorkFolder()
