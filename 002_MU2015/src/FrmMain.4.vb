@@ -122,6 +122,7 @@ L2:     MsgBox("Cannot start MakeAco.exe", MsgBoxStyle.Critical)
         OpenFileDialog1.RestoreDirectory = True
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             FrmSaveSetting.DefInstance.LoadStySetting(OpenFileDialog1.FileName, GetNameWithoutPath(OpenFileDialog1.FileName))
+            ShowViewStyName()
         End If
     End Sub
 

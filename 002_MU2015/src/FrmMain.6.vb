@@ -611,6 +611,11 @@ Partial Friend Class FrmMain
         Sect3StySele = PassStr
         Sect4StySele = PassStr
         Sect5StySele = PassStr
+        _LblStyle_0.Text = Mid(PassStr, 5)
+        _LblStyle_1.Text = Mid(PassStr, 5)
+        _LblStyle_2.Text = Mid(PassStr, 5)
+        _LblStyle_3.Text = Mid(PassStr, 5)
+        _LblStyle_4.Text = Mid(PassStr, 5)
 
         FrmAbout.DefInstance.Text = tStr
 

@@ -334,23 +334,30 @@ Partial Friend Class FrmMain
 						LblInName.Text = "Restore Style Settings..."
 						FrmSaveSetting.DefInstance.LoadStySetting("MUsDataSet.dat", "MUsDataSet.dat")
 						LblInName.Text = "MUs-Data load completed."
-                        If GlSectNo = 0 Then
-                            LblViewStyName.Text = _LblStyle_0.Text
-                        ElseIf GlSectNo = 1 Then
-                            LblViewStyName.Text = _LblStyle_1.Text
-                        ElseIf GlSectNo = 2 Then
-                            LblViewStyName.Text = _LblStyle_2.Text
-                        ElseIf GlSectNo = 3 Then
-                            LblViewStyName.Text = _LblStyle_3.Text
-                        ElseIf GlSectNo = 4 Then
-                            LblViewStyName.Text = _LblStyle_4.Text
-                        End If
+                        ShowViewStyName()
 					End If
 				End If
 			End If
 		End If
 	End Sub
 	
+	''' <summary>
+	''' The view label shows the style of the section on screen (GlSectNo).
+	''' </summary>
+	Public Sub ShowViewStyName()
+        If GlSectNo = 0 Then
+            LblViewStyName.Text = _LblStyle_0.Text
+        ElseIf GlSectNo = 1 Then
+            LblViewStyName.Text = _LblStyle_1.Text
+        ElseIf GlSectNo = 2 Then
+            LblViewStyName.Text = _LblStyle_2.Text
+        ElseIf GlSectNo = 3 Then
+            LblViewStyName.Text = _LblStyle_3.Text
+        ElseIf GlSectNo = 4 Then
+            LblViewStyName.Text = _LblStyle_4.Text
+        End If
+	End Sub
+
 	Private Function GetErrMsgLMC(ByRef MsgName As String, ByRef PrgID As Short) As Short
 		Dim Av As String
         Dim hFile As Integer

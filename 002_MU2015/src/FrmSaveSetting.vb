@@ -261,6 +261,7 @@ Save_Here:
                 MsgStr = MsgStr & "Load Error."
             Case Else ' <> 0
                 MsgStr = MsgStr & "Load Ok."
+                FrmSections.DefInstance.SaveOldSlots()
         End Select
         Exit Function
 

@@ -440,19 +440,7 @@ Partial Friend Class FrmSections
                 tbNew = LstSectStyles.Items.Item(4)
                 If (tbOld <> tbNew) Then UserStyleLoad = ""
             End If
-            LstSectStylesOld.Items.Clear()
-            LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(0))
-            LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(1))
-            LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(2))
-            LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(3))
-            LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(4))
-
-            LstSectIdxOld.Items.Clear()
-            LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(0))
-            LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(1))
-            LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(2))
-            LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(3))
-            LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(4))
+            SaveOldSlots()
         Else
             GoTo CmdOK_Click_Exit
         End If
@@ -460,6 +448,25 @@ Partial Friend Class FrmSections
         GlSectNo = GlSectNoOld
 
 CmdOK_Click_Exit:
+    End Sub
+
+    ''' <summary>
+    ''' Saves the five slots and indexes as the state that Cancel restores.
+    ''' </summary>
+    Sub SaveOldSlots()
+        LstSectStylesOld.Items.Clear()
+        LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(0))
+        LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(1))
+        LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(2))
+        LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(3))
+        LstSectStylesOld.Items.Add(LstSectStyles.Items.Item(4))
+
+        LstSectIdxOld.Items.Clear()
+        LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(0))
+        LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(1))
+        LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(2))
+        LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(3))
+        LstSectIdxOld.Items.Add(LstSectIdx.Items.Item(4))
     End Sub
 
     ''' <summary>

@@ -9,6 +9,8 @@ Public Class AppFixture
         Dir = NewWorkFolder()
         MidiLog = Path.Combine(Dir, "midi.log")
         Environment.SetEnvironmentVariable("MU_MIDI_LOG", MidiLog)
+        ' Mono's file dialog goes back to the Desktop folder, and says so when it does not exist.
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Dir)
         Directory.SetCurrentDirectory(Dir)
         Try
             DeleteSetting("MuX6V10Light 3438")

@@ -31,6 +31,21 @@ Public Module Program
                     End If
                 Next
                 Environment.Exit(0)
+            Case "sections"
+                ' M8 right after start: section 1's program 25, volume 70 and part 5's mode toggled, then
+                ' Load In, Proceed and Make; vPara.dat's line of section 1.
+                Dim m As FrmMain = Ui.Get(Function() FrmMain.DefInstance)
+                ChooseProgram(m._LblProgNum_0, "Instrument List:", "025: Guitar Acoustic (nylon)", Sub(l) l.CmdOk.PerformClick())
+                Ui.Invoke(Sub()
+                              m._CanGatVol_0.Value = 70
+                              Click(m._LblInstM_4)
+                          End Sub)
+                WriteChordSong("sections.mid")
+                LoadSong("sections.mid")
+                Proceed()
+                Make()
+                Say(File.ReadAllLines("vPara.dat")(0))
+                Environment.Exit(0)
             Case "trial"
                 ' M18: the computed pass refused, 30 trial runs used; Proceed makes it 31, then Make's trial dialog is closed.
                 SaveSetting(MyAppStr, "RegMakeCnt", "Cnt", "30")

@@ -162,4 +162,34 @@ Public Class SaveTests
         Assert.Equal("The data in <" & bad & "> is invalid: Bad LineCnt (31)", Ui.LastMessage())
         Assert.EndsWith("Slow Rock", Ui.Get(Function() main._LblStyle_2.Text))
     End Sub
+
+    ''' <summary>Saves a set with setStyle in section 3, puts otherStyle there and loads the set back.</summary>
+    Private Sub LoadSetBack(ByVal setStyle As String, ByVal otherStyle As String)
+        Dim setFile As String = Path.Combine(App.Dir, "user2.set")
+        File.Delete(setFile)
+        PutStyles(Nothing, Nothing, setStyle)
+        Ui.Invoke(Sub()
+                      FrmMain.DefInstance.CmdSaveSet.PerformClick()
+                      FrmSaveSetting.DefInstance.TxtSettingPathName.Text = Path.Combine(App.Dir, "user2")
+                      FrmSaveSetting.DefInstance.CmdSave.PerformClick()
+                  End Sub)
+        PutStyles(Nothing, Nothing, otherStyle)
+        RunWith(Sub() FrmMain.DefInstance.CmdLoadSet.PerformClick(), AnswerFileDialog(setFile))
+    End Sub
+
+    <Fact> Public Sub LoadSetShowsTheLoadedStyleOfTheSectionOnScreen()
+        PickSection(3)
+        LoadSetBack("4/4 Bossa Nova", "4/4 Slow Rock")
+        Assert.EndsWith("Bossa Nova", Ui.Get(Function() FrmMain.DefInstance.LblViewStyName.Text))
+    End Sub
+
+    <Fact> Public Sub StyleManagerCancelAfterLoadSetKeepsTheLoadedStylesForTheNextOk()
+        LoadSetBack("4/4 Bossa Nova", "4/4 Slow Rock")
+        RunWith(Sub() FrmMain.DefInstance.CmdStyles.PerformClick(), OnForm(Of FrmSections)(Function(s)
+                                                                                                s.CmdCancel.PerformClick()
+                                                                                                Return True
+                                                                                            End Function))
+        PutStyles()
+        Assert.EndsWith("Bossa Nova", BngSty(StyIdxF3))
+    End Sub
 End Class

@@ -185,4 +185,13 @@ Public Class SectionTests
                                            End Function)
         Assert.Equal({1, 9, 17}, switches)
     End Sub
+
+    <Fact> Public Sub SettingsMadeRightAfterStartReachVParaThroughTheFirstProceed()
+        ' Before any section is picked: a child process, its own first Proceed.
+        Dim output As String = RunScenario("sections", NewWorkFolder())
+        Assert.True(output IsNot Nothing, "the scenario did not end")
+        Dim f As String() = output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).First(Function(x) x.Count(Function(c) c = ","c) = 15).Trim().Split(","c)
+        ' Program of part 1, volume of part 1, mode of part 5.
+        Assert.Equal({"025", "070", "000"}, {f(1), f(6), f(15)})
+    End Sub
 End Class
