@@ -722,7 +722,7 @@ L0:
                 ' 25-34 comment. Any other length aborts the whole load.
                 If SoByte1 = 35 Then
                     TriKiem = Mid(MyStr, 1, 3) ' so thu tu
-                    If Len(TriKiem) < 3 Then
+                    If Len(TriKiem) < 3 Or Not IsNumeric(TriKiem) Then
                         LoadErr = -1
                         Exit While
                     End If
@@ -819,7 +819,7 @@ L0:
             FrmMain.DefInstance.LstHa.SelectedIndex = 0
         End If
 
-        If ListMsCnt <= 0 Or ListMsCnt > 260 Then
+        If ListMsCnt <= 0 Or ListMsCnt > 256 Then
             ClearMsData()
             LstTemp.Items.Clear()
             DoCmdLoad = 0

@@ -113,10 +113,10 @@ Friend Class FrmDrFill
 		On Error GoTo L0
 		sRow = Microsoft.VisualBasic.Left(CalledByCode, 3)
 		sCol = Mid(CalledByCode, 5, 2)
-		On Error GoTo 0
 
 		FillRow = CShort(sRow)
 		FillCol = CShort(sCol)
+		On Error GoTo 0
 
 		' Switch points are allowed only on rows 2 through ListMsCnt-2.
 		If (FillRow < 2) Or (FillRow >= MinSwRow) Then

@@ -454,6 +454,7 @@ FOpErr:
         LblKeyFindInfo.Text = "Error while trying to open key data file <KeysData.Aco>"
         Exit Sub
 ReadErr1:
+        FileClose(Fnum)
         LblKeyFindInfo.Text = "Error while trying to read the key data file <KeysData.Aco>"
         Exit Sub
 BadFile:

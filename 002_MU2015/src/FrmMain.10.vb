@@ -106,7 +106,9 @@ Partial Friend Class FrmMain
 		If NbrByteRead <> 1 Then GoTo FMERR
 		e4BytesRead = Asc(e3Bytes)
 		
-		' Lengths are big-endian: bytes 0,0,1,2 give 258. A zero length is rejected.
+		' Lengths are big-endian: bytes 0,0,1,2 give 258. A zero length, or one past the Integer
+		' range (first byte 128 or more), is rejected.
+		On Error GoTo FMERR
 		InpRcblLen = b4BytesRead * 256 * 256 * 256
 		InpRcblLen = InpRcblLen + c4BytesRead * 256 * 256
 		InpRcblLen = InpRcblLen + d4BytesRead * 256
@@ -114,13 +116,14 @@ Partial Friend Class FrmMain
 		
 		If InpRcblLen <= 0 Then GoTo FMERR
 		
-		' Only the create call goes to this label. After On Error GoTo 0, other runtime errors go
-		' to the caller.
+		' Only the create call goes to this label, also when it returns -1. After On Error GoTo 0,
+		' other runtime errors go to the caller.
 		On Error GoTo FMCreateInDevErr
 		' Create InPut.bin file in binary mode
 		Dim dest_File As String
 		dest_File = "InPut.bin"
 		InpRcbId = lcreat(dest_File, 0)
+		If InpRcbId = -1 Then GoTo FMCreateInDevErr
 		On Error GoTo 0
 		
 		InpRcbBff = " "
@@ -162,6 +165,7 @@ Partial Friend Class FrmMain
 		If NbrByteRead <> 1 Then GoTo FMERR
 		e4BytesRead = Asc(e3Bytes)
 		
+		On Error GoTo FMERR
 		ChoRcblLen = b4BytesRead * 256 * 256 * 256
 		ChoRcblLen = ChoRcblLen + c4BytesRead * 256 * 256
 		ChoRcblLen = ChoRcblLen + d4BytesRead * 256
@@ -173,6 +177,7 @@ Partial Friend Class FrmMain
 		' Create Data.aco file in binary mode
 		dest_File = "Data.aco"
 		ChoRcbId = lcreat(dest_File, 0)
+		If ChoRcbId = -1 Then GoTo FMCreateChoErr
 		On Error GoTo 0
 		
 		InpRcbBff = " "

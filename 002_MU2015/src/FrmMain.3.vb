@@ -499,8 +499,8 @@ L3:
         jFlag = 0
         On Error GoTo L0
         FileOpen(2, "Notes.aco", OpenMode.Input)
-        On Error GoTo 0
         TempStr = LineInput(2)
+        On Error GoTo 0
         FileClose(2)
         ' Notes.aco fields are read from the right: the time signature, then the tempo, then all
         ' text before the third-last comma as the key. Example "A,B,96,3/4" gives StrTime "3/4",
@@ -571,6 +571,7 @@ L3:
         End If
         Exit Function
 L0:
+        FileClose(2)
         jFlag = 1
         MsgBox("Cannot read Notes.aco", MsgBoxStyle.Critical)
         LblMusicType.Text = ""

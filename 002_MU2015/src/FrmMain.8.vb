@@ -144,6 +144,7 @@ ErrHandler:
         Exit Sub
 
 L1: 
+        FileClose(sf)
         ErrorMess = "The data in <cPara.dat> is invalid." & Chr(10)
         ErrorMess = ErrorMess & "You may have an incorrect version of Compose.exe installed."
         MsgBox(ErrorMess, MsgBoxStyle.Critical ) ' File error!!!!!
@@ -193,8 +194,9 @@ L1:
             On Error GoTo 0
             Exit Function
         End If
+        ' An empty written file returns 0; its handle is already closed.
+        Exit Function
 		
-' Also reached by falling through when the written file is empty, so the function returns 0.
 CannotCheck: 
 		On Error GoTo 0
 		lclose(kqh)
@@ -382,6 +384,7 @@ AcoDataErr:
         Exit Sub
 
 SupoErr:
+        lclose(zh)
         MsgBox("Fatal Error returned from Long-To-4Bytes()", MsgBoxStyle.Critical )
         CmdSave.Enabled = True
         CmdSaveAs.Enabled = True

@@ -585,7 +585,7 @@ Bad_Data:
                 ' InstS is set only when the value is an exact multiple of 10. For example, 10
                 ' gives InstS 1, while 2 gives InstS 0 and InstM 2.
                 If MyRemainder <> 0 Then MyInstS = 0
-                If MyRemainder > 3 Then
+                If MyRemainder > 3 Or ScaleF1 < 0 Or ScaleF1 > 10 Then
                     DataIsBad = 4
                 Else
                     InstM(J, I) = MyRemainder
@@ -939,7 +939,7 @@ Bad_Data:
                 MyInstS = ScaleF1 \ 10
                 MyRemainder = ScaleF1 Mod 10
                 If MyRemainder <> 0 Then MyInstS = 0
-                If MyRemainder > 3 Then
+                If MyRemainder > 3 Or ScaleF1 < 0 Or ScaleF1 > 10 Then
                     DataIsBad = 4
                 Else
                     InstM(J, I) = MyRemainder

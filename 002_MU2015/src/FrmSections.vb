@@ -166,14 +166,15 @@ Partial Friend Class FrmSections
     End Sub
 
     ''' <summary>
-    ''' Needs a highlighted row in LstStyles. The slot keeps both the name and its LstStyles row as
-    ''' four-digit text, so row 7 is stored as "0007".
+    ''' Takes the highlighted row in LstStyles; with none it does nothing. The slot keeps both the
+    ''' name and its LstStyles row as four-digit text, so row 7 is stored as "0007".
     ''' </summary>
     Private Sub CmdGetSty1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdGetSty1.Click
         Dim nSty As Short = 0
         Dim strTB As String = ""
 
         nSty = LstStyles.SelectedIndex
+        If nSty < 0 Then Exit Sub
         strTB = LstStyles.Items.Item(nSty)
         LstSectStyles.Items.Item(0) = strTB
         LstSectIdx.Items.Item(0) = Format(nSty, "0000")
@@ -188,6 +189,7 @@ Partial Friend Class FrmSections
         Dim strTB As String = ""
 
         nSty = LstStyles.SelectedIndex
+        If nSty < 0 Then Exit Sub
         strTB = LstStyles.Items.Item(nSty)
         ' If the slot list is shorter than two entries, slot 1 is also given this style.
         If LstSectStyles.Items.Count < 2 Then
@@ -206,6 +208,7 @@ Partial Friend Class FrmSections
         Dim strTB As String = ""
 
         nSty = LstStyles.SelectedIndex
+        If nSty < 0 Then Exit Sub
         strTB = LstStyles.Items.Item(nSty)
         If LstSectStyles.Items.Count < 3 Then
             LstSectStyles.Items.Item(0) = strTB
@@ -225,6 +228,7 @@ Partial Friend Class FrmSections
         Dim strTB As String = ""
 
         nSty = LstStyles.SelectedIndex
+        If nSty < 0 Then Exit Sub
         strTB = LstStyles.Items.Item(nSty)
         If LstSectStyles.Items.Count < 4 Then
             LstSectStyles.Items.Item(0) = strTB
@@ -246,6 +250,7 @@ Partial Friend Class FrmSections
         Dim strTB As String = ""
 
         nSty = LstStyles.SelectedIndex
+        If nSty < 0 Then Exit Sub
         strTB = LstStyles.Items.Item(nSty)
         If LstSectStyles.Items.Count < 5 Then
             LstSectStyles.Items.Item(0) = strTB
@@ -417,7 +422,7 @@ Partial Friend Class FrmSections
         Next iT
 
         ' Only a real Ok click saves the five slots and indexes. Otherwise control jumps to the
-        ' exit, which is reached before GlSectNo is put back, so it stays at 4.
+        ' exit once GlSectNo is put back.
         If RealOkClick = True Then
             If LstSectStylesOld.Items.Count > 4 Then
                 tbOld = LstSectStylesOld.Items.Item(0)
@@ -442,6 +447,7 @@ Partial Friend Class FrmSections
             End If
             SaveOldSlots()
         Else
+            GlSectNo = GlSectNoOld
             GoTo CmdOK_Click_Exit
         End If
 

@@ -181,6 +181,13 @@ Public Class ChordTests
                       FrmDrFill.DefInstance.CmdSetSwPoint.PerformClick()
                   End Sub)
         Assert.Equal("1,,,,4,,,", Column(6))
+        ' A Tag that is no "row,col" hides the wizard with its one message.
+        Dim n As Integer = Ui.Seen.Count
+        Assert.Equal("Invalid Tag in call to Drum Wizard.", Answered(Sub()
+                                                                         FrmDrFill.DefInstance.Tag = "abc,de"
+                                                                         FrmDrFill.DefInstance.Show()
+                                                                     End Sub))
+        Assert.Equal({n + 1, 0}, {Ui.Seen.Count, If(Ui.Get(Function() FrmDrFill.DefInstance.Visible), 1, 0)})
     End Sub
 
     <Fact> Public Sub CtrlCAndCtrlVCopyAndPasteAChordSelectionAndTheModeLabelsFillTheirColumns()

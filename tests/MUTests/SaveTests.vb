@@ -115,6 +115,17 @@ Public Class SaveTests
         Assert.Equal("<Make> command complete.", Make())
         Assert.Equal(-1, CInt(OutPutOk))
         Assert.Equal({"001: 1- Swing Jazz", "009: 2- Pop Beat"}, Ui.Get(Function() Items(main.LstSections)))
+
+        ' InPut.bin that cannot be created (a folder stands there) stops the load with its message.
+        Dim inPut As String = Path.Combine(App.Dir, "InPut.bin")
+        File.Delete(inPut)
+        Directory.CreateDirectory(inPut)
+        Try
+            Assert.Equal("", LoadSong(mus))
+            Assert.Equal("Error: Could not create input data.", Ui.LastMessage())
+        Finally
+            Directory.Delete(inPut)
+        End Try
     End Sub
 
     <Fact> Public Sub SaveSetWritesThe32LineSetAndLoadSetBringsSectionsBack()

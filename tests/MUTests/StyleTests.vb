@@ -56,6 +56,11 @@ Public Class StyleTests
                       Search("zzz")
                       Assert.Equal("", f.TxtFound.Text)
                       Assert.Equal(" 3/4 Vienna Waltz", f.LstStyles.SelectedItem)
+                      ' With no row highlighted the pick buttons put nothing into the sections.
+                      f.LstStyles.SelectedIndex = -1
+                      For Each b As Button In {f.CmdGetSty1, f.CmdGetSty2, f.CmdGetSty3, f.CmdGetSty4, f.CmdGetSty5}
+                          b.PerformClick()
+                      Next
                       Assert.Equal({" 6/8 Irish Jig", " 3/4 Country Waltz", " 3/4 Vienna Waltz"}, {f.LstSectStyles.Items(0), f.LstSectStyles.Items(2), f.LstSectStyles.Items(4)})
                       f.CmdOk.PerformClick()
                   End Sub)
