@@ -421,8 +421,8 @@ Partial Friend Class FrmSections
             End If
         Next iT
 
-        ' Only a real Ok click saves the five slots and indexes. Otherwise control jumps to the
-        ' exit once GlSectNo is put back.
+        ' Only a real Ok click saves the five slots and indexes. Otherwise control jumps past the
+        ' save to the exit, where GlSectNo is put back.
         If RealOkClick = True Then
             If LstSectStylesOld.Items.Count > 4 Then
                 tbOld = LstSectStylesOld.Items.Item(0)
@@ -447,13 +447,11 @@ Partial Friend Class FrmSections
             End If
             SaveOldSlots()
         Else
-            GlSectNo = GlSectNoOld
             GoTo CmdOK_Click_Exit
         End If
 
-        GlSectNo = GlSectNoOld
-
 CmdOK_Click_Exit:
+        GlSectNo = GlSectNoOld
     End Sub
 
     ''' <summary>

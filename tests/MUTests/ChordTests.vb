@@ -187,7 +187,8 @@ Public Class ChordTests
                                                                          FrmDrFill.DefInstance.Tag = "abc,de"
                                                                          FrmDrFill.DefInstance.Show()
                                                                      End Sub))
-        Assert.Equal({n + 1, 0}, {Ui.Seen.Count, If(Ui.Get(Function() FrmDrFill.DefInstance.Visible), 1, 0)})
+        Assert.Equal(n + 1, Ui.Seen.Count)
+        Assert.False(Ui.Get(Function() FrmDrFill.DefInstance.Visible))
     End Sub
 
     <Fact> Public Sub CtrlCAndCtrlVCopyAndPasteAChordSelectionAndTheModeLabelsFillTheirColumns()
