@@ -26,10 +26,10 @@ Friend Class FrmReadM
 	''' <summary>
 	''' Dir looks in the current directory and returns an empty string when nothing matches.
 	''' </summary>
-	Sub TestStyExt()
-        Dim StyName As String
-        StyName = Dir("StReadMe.txt")
-        LblTest.Text = StyName
+	Sub TestReadMeFile()
+        Dim ReadMeName As String
+        ReadMeName = Dir("StReadMe.txt")
+        LblTest.Text = ReadMeName
 	End Sub
 
 	Private Sub FrmReadM_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
@@ -47,7 +47,7 @@ Friend Class FrmReadM
         Static TimeCount As Short
         If TimeCount < 10 Then
             TimeCount = TimeCount + 1
-            TestStyExt()
+            TestReadMeFile()
         Else
             LblTest.Text = "Time Out"
             Timer1.Enabled = False
