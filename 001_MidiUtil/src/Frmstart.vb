@@ -33,23 +33,23 @@ Friend Class frmStart
     ''' Makes sure MUmain.exe ends in two nonzero bytes and resets the trial counter. It may run
     ''' Styles.exe, then shows the readme.
     ''' </summary>
-    Private Sub DoCmdOk_Click()
+    Private Sub DoFirstRun()
         Dim RanONum As Long
         Dim SerialNum As Integer
         Dim NewNum As Short
         Dim LoByte As Byte
         Dim HiByte As Byte
-        Dim FileOpened As Boolean
+        Dim InstallStyles As Boolean
         MyAppStr = "MuX6V10Light " & Format(ThisVersion, "0000")
         Dim StrSNO As String
         StrSNO = GetSetting(MyAppStr, "RegSNStr", "StrSNO", "0")  'Read SN
-        FileOpened = False
+        InstallStyles = False
         ' With no stored serial the default "0" gives zero bytes and forces a new random one.
         SerialNum = CInt(StrSNO)
         HiByte = SerialNum \ 256
         LoByte = SerialNum Mod 256
         If HiByte = 0 Or LoByte = 0 Then
-            FileOpened = True
+            InstallStyles = True
             Randomize()
             Do While HiByte = 0 Or LoByte = 0
                 ' Gives 1 to 32767, so HiByte is 0 to 127. For example, 1000 splits into 3 and
@@ -71,12 +71,12 @@ Friend Class frmStart
         SaveSetting(MyAppStr, "RegTsCntStr", "StrTestCnt", "0")  'Test Init
         ' If the serial already existed, Styles.exe still runs when no six-character .sty file is
         ' present.
-        If Not FileOpened Then
+        If Not InstallStyles Then
             Dim FileName As String
             FileName = Dir("??????.sty")
-            If FileName = "" Then FileOpened = True
+            If FileName = "" Then InstallStyles = True
         End If
-        If FileOpened Then
+        If InstallStyles Then
             On Error GoTo StyOutErr
             Shell("Styles.exe /Y", AppWinStyle.NormalFocus)
             On Error GoTo 0
@@ -111,7 +111,7 @@ StyOutErr: MsgBox("Cannot start Styles.exe", MsgBoxStyle.Critical)
             On Error GoTo NoMU
             Shell("MUmain.exe", AppWinStyle.NormalFocus)
         Else
-            DoCmdOk_Click()
+            DoFirstRun()
             On Error GoTo NoMU
             Shell("MUmain.exe", AppWinStyle.NormalFocus)
         End If

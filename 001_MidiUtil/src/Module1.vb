@@ -4,7 +4,7 @@ Module Module1
 
     Public MyAppStr As String
     ''' <summary>
-    ''' Same text as the prefix that DoCmdOk_Click builds into MyAppStr.
+    ''' Same text as the prefix that DoFirstRun builds into MyAppStr.
     ''' </summary>
     Public Const MUStr As String = "MuX" + "6" + "V10Light "
     ''' <summary>
