@@ -58,7 +58,7 @@ Partial Friend Class FrmMain
         Dim AcoLen As Integer
         ' FileLen raises an error when KeysData.Aco is missing. The error is ignored, so AcoLen
         ' stays 0 and the Keys form gets "NoKeysChInfo".
-        AcoLen = 0 : On Error Resume Next : AcoLen = FileLen("KeysData.Aco") : On Error GoTo 0
+        AcoLen = 0 : On Error Resume Next : AcoLen = FileLen(KeysChInfo) : On Error GoTo 0
         If AcoLen > 0 Then FrmKeys.DefInstance.Tag = CStr(AcoLen) Else FrmKeys.DefInstance.Tag = "NoKeysChInfo"
         ' Cleared first so an OK from an earlier showing of the Keys form is not counted again.
         FrmKeysOkClicked = False
@@ -69,12 +69,12 @@ Partial Friend Class FrmMain
         Dim Dostr As String
         ' The helper gets AccMode, the window handle of CmdMessage, 3438 and the section index.
         ' Its result comes back as a key event that CmdMessage_KeyUp decodes.
-        Dostr = "MakeAco.exe" & Str(AccMode) & " " & Format(CmdMessage.Handle.ToInt32, "") & " " & 3438 & " " & TmpINm
+        Dostr = MyProg2 & Str(AccMode) & " " & Format(CmdMessage.Handle.ToInt32, "") & " " & ThisVersion & " " & TmpINm
         LblInName.Text = "Creating Chords Data..."
         Dim RetVal As Integer
         ' Error2.msg is removed before the helper starts. A missing file is ignored.
         On Error Resume Next
-        Kill("Error2.msg")
+        Kill(ErrPathName2)
         ' Only a failure to start the helper jumps to L2.
         On Error GoTo L2
         RetVal = Shell(Dostr, AppWinStyle.Hide) : On Error GoTo 0
@@ -82,7 +82,7 @@ Partial Friend Class FrmMain
         ' The timer is started with the pending flag. CmdMessage_KeyUp turns it off again and
         ' leaves early if MessTimeOut is set.
         MessNo = 2 : TimerMess.Enabled = True
-        FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(0)
+        FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListSavedOkColor)
         ' Cleared so the next Proceed does not ask again about overwriting loaded .mus chord data.
         MUsLoaded = 0
         Exit Sub
@@ -106,7 +106,7 @@ L2:     MsgBox("Cannot start MakeAco.exe", MsgBoxStyle.Critical)
     End Sub
 
     Private Sub CmdHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdHelp.Click
-        HtmlHelp(0, "MidiUtil.chm", 0, "Html/MidiUtilEg.htm")
+        HtmlHelp(0, "MidiUtil.chm", HH_DISPLAY_TOPIC, "Html/MidiUtilEg.htm")
     End Sub
 
     Private Sub CmdLoadIn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdLoadIn.Click
@@ -187,7 +187,7 @@ L2:     MsgBox("Cannot start MakeAco.exe", MsgBoxStyle.Critical)
                     ' MsInfo.dat holds two lines: the extra measures for the intro, then for the
                     ' ending. "0" means that part is already fine, and an empty line means nothing
                     ' was found.
-                    On Error Resume Next : TmpBs = FreeFile() : FileOpen(TmpBs, "MsInfo.dat", OpenMode.Input)
+                    On Error Resume Next : TmpBs = FreeFile() : FileOpen(TmpBs, MoreMsInfo, OpenMode.Input)
                     TmpStr1 = LineInput(TmpBs) : TmpStr2 = LineInput(TmpBs) : FileClose(TmpBs) : On Error GoTo 0
                     If TmpStr1 <> "" And TmpStr1 <> "0" Then
                         ' TxtIntro must hold a whole number here. For example, 4 plus "3" gives 7,
@@ -259,10 +259,10 @@ L2:     MsgBox("Cannot start MakeAco.exe", MsgBoxStyle.Critical)
         If Testing And CmdTestOut.Enabled Then CmdTestOut_Click(CmdTestOut, New System.EventArgs())
         ' Both errors are ignored. Lena stays 0 when InPut.bin is missing, and that keeps key
         ' detection off.
-        Lena = 0 : On Error Resume Next : Kill("InpMel.bin") : Lena = FileLen("InPut.bin") : On Error GoTo 0
+        Lena = 0 : On Error Resume Next : Kill(MyInputMel) : Lena = FileLen(MyInputSong) : On Error GoTo 0
         ' This is a single-line If, so the handler change, the copy and the reset all run only
         ' when TmpOK is 0. A failed copy goes to L5.
-        If Not TmpOK Then On Error GoTo L5 : FileCopy((TxtInName.Text), "InpMel.bin") : On Error GoTo 0
+        If Not TmpOK Then On Error GoTo L5 : FileCopy((TxtInName.Text), MyInputMel) : On Error GoTo 0
         If Not TmpOK Then
             FrmGetML.DefInstance.CmdLoadIn.Enabled = True
             FrmGetML.DefInstance.Text = "Generate/Import Melody from: " + TxtInName.Text

@@ -8,8 +8,8 @@ Partial Friend Class FrmMain
 	Private Sub AddDirSep(ByRef strPathName As String)
 		' The check trims both ends, but only trailing spaces are removed before the "\" is added.
 		' An empty string becomes "\".
-		If VB.Right(VB.Trim(strPathName), Len("/")) <> "/" And VB.Right(VB.Trim(strPathName), Len("\")) <> "\" Then
-			strPathName = VB.RTrim(strPathName) & "\"
+		If VB.Right(VB.Trim(strPathName), Len(gstrSEP_DIRALT)) <> gstrSEP_DIRALT And VB.Right(VB.Trim(strPathName), Len(gstrSEP_DIR)) <> gstrSEP_DIR Then
+			strPathName = VB.RTrim(strPathName) & gstrSEP_DIR
 		End If
 	End Sub
 	
@@ -147,7 +147,7 @@ Partial Friend Class FrmMain
 		SetMCIButtons(1)
 		SwOnPlLed()
 		' Position updates resume every 100 ms once playback has started.
-		MMControl1.UpdateInterval = 100
+		MMControl1.UpdateInterval = MM1Interval
 		LblInName.Text = LoadName
 		Playing = True
 	End Sub
@@ -328,11 +328,11 @@ Partial Friend Class FrmMain
 				TiepMakeAco(0)
 				FrmChord.DefInstance.CmdSaveUsr.Enabled = False
 				If MUsLoaded Then
-					FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(0)
+					FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListSavedOkColor)
 					If Not MUsDataSetLoaded Then
 						MUsDataSetLoaded =  - 1
 						LblInName.Text = "Restore Style Settings..."
-						FrmSaveSetting.DefInstance.LoadStySetting("MUsDataSet.dat", "MUsDataSet.dat")
+						FrmSaveSetting.DefInstance.LoadStySetting(MUsDataSet, MUsDataSet)
 						LblInName.Text = "MUs-Data load completed."
                         ShowViewStyName()
 					End If
@@ -417,7 +417,7 @@ Partial Friend Class FrmMain
 		CoLoiRoi = 0
 		
 		If CoLoi Then
-			CoLoiRoi = GetErrMsgLMC("Error2.msg", 2)
+			CoLoiRoi = GetErrMsgLMC(ErrPathName2, 2)
 		End If
 		
 		If CoLoiRoi = 1 Then ToiRoi = 1
@@ -488,7 +488,7 @@ Loi2:
 		Dim OutPutIsOK As Short
 		
 		If CoLoi Then
-			CoLoiRoi = GetErrMsgLMC("Error3.msg", 3)
+			CoLoiRoi = GetErrMsgLMC(ErrPathName3, 3)
 		Else
 			CoLoiRoi = 0
 		End If

@@ -104,7 +104,7 @@ Partial Friend Class FrmMain
         MidiErr = 0
 
         ' Device ID -1 is the Win32 MIDI mapper.
-        rest2 = [GLOBAL].midiOutOpen(hmo(0), -1, 0, 0, 0)
+        rest2 = [GLOBAL].midiOutOpen(hmo(0), MIDIMAPPER, 0, 0, 0)
         If rest2 <> 0 Then
             MsgBox("Could Not Open Midi Device.", vbCritical)
             rest3 = [GLOBAL].midiOutClose(hmo(0))
@@ -275,16 +275,16 @@ Partial Friend Class FrmMain
         End If
 
         If [GLOBAL].StyMode = 0 Then
-            KqName = "Compose.exe"
+            KqName = MyProg3
         Else
-            KqName = "ComposeX.exe"
+            KqName = MyProgX
         End If
 
         m = KqName
         FNo = FreeFile()
         ' vPara.dat holds five lines of 16 comma-separated fields. Each field is formatted with at
         ' least three digits; values above 999 widen their field.
-        FileOpen(FNo, "vPara.dat", OpenMode.Output)
+        FileOpen(FNo, MyVUserData, OpenMode.Output)
         For j = 0 To 4
             MyStr = ""
             MyStr = MyStr & Format([GLOBAL].GlAccVol(j), "000")
@@ -333,7 +333,7 @@ Partial Friend Class FrmMain
         m = m & Str(n)
         p = CShort([GLOBAL].LblEcho(1)) - 1
         m = m & Str(p) & Str([GLOBAL].MyVmCode) & " " & CmdMessage.Handle.ToInt32
-        m = m & " " & [GLOBAL].StyMode & " " & 0 & " " & 0 & " " & 1 & " " & 3438
+        m = m & " " & [GLOBAL].StyMode & " " & 0 & " " & 0 & " " & 1 & " " & ThisVersion
         s = Len(m)
         ' A command longer than 260 characters is refused before any helper starts.
         If s > 260 Then
@@ -368,7 +368,7 @@ Partial Friend Class FrmMain
         ' Error3.msg is deleted first so that one left from an earlier run is not read as this
         ' run's.
         On Error Resume Next
-        Kill("Error3.msg")
+        Kill(ErrPathName3)
         On Error GoTo L0
 
         s = Shell(m, AppWinStyle.Hide)
@@ -431,14 +431,14 @@ L0:
         [GLOBAL].Ok2 = 0
 
         j = 0
-        CmdStr = "LoadMidi.exe"
+        CmdStr = MyProg1
         ' On reload the existing InPut.bin is reused: nothing is deleted or copied.
         If Not [GLOBAL].IsReLoad Then
 
             On Error Resume Next
             Kill("Error1.msg")
-            Kill("InPut.bin")
-            Kill("KeysData.Aco")
+            Kill(MyInputSong)
+            Kill(KeysChInfo)
             On Error GoTo 0
             If FExt = ".MUS" Then
                 j = TachMUsSavedData()
@@ -446,14 +446,14 @@ L0:
                 [GLOBAL].MUsLoaded = True : [GLOBAL].MUsDataSetLoaded = 0
             Else
                 On Error GoTo L1
-                FileCopy(TxtInName.Text, "InPut.bin")
+                FileCopy(TxtInName.Text, MyInputSong)
             End If
             On Error GoTo 0
         End If
 
-        [GLOBAL].DosFileName = "InPut.bin"
+        [GLOBAL].DosFileName = MyInputSong
         ' Example: LoadModeIdx 2 and handle 1234 give "LoadMidi.exe /2 InPut.bin 1234 3438".
-        CmdStr = CmdStr & " /" & Format([GLOBAL].LoadModeIdx, "") & " " & [GLOBAL].DosFileName & " " & Format(CmdMessage.Handle.ToInt32, "") & " 3438"
+        CmdStr = CmdStr & " /" & Format([GLOBAL].LoadModeIdx, "") & " " & [GLOBAL].DosFileName & " " & Format(CmdMessage.Handle.ToInt32, "") & " " & ThisVersion
         If ([GLOBAL].Testing And CmdTestOut.Enabled) Then CmdTestOut_Click(CmdTestOut, New System.EventArgs)
         LblInName.Text = "Creating Input Data..."
         FrmGetML.DefInstance.LblKeyFindInfo.Text = ""
@@ -498,7 +498,7 @@ L3:
 
         jFlag = 0
         On Error GoTo L0
-        FileOpen(2, "Notes.aco", OpenMode.Input)
+        FileOpen(2, MyMusicType, OpenMode.Input)
         TempStr = LineInput(2)
         On Error GoTo 0
         FileClose(2)

@@ -12,7 +12,7 @@ Partial Friend Class FrmMain
 
 		sf = FreeFile
         On Error GoTo ErrHandler
-        FileOpen(sf, "cPara.dat", OpenMode.Input)
+        FileOpen(sf, MyCompoData, OpenMode.Input)
         On Error GoTo L1
 
         ' cPara.dat holds five groups, one per section 0-4. Each group has five program/volume
@@ -242,7 +242,7 @@ CannotCheck:
             ' The song file holds an 8-byte tag, a 4-byte MIDI length, the MIDI part, one code
             ' byte, a 4-byte chord length, the chord data, five 10-byte styles each with a volume
             ' byte, 25 instrument triples and six setting bytes.
-            ChunkId = "MUS-Data"
+            ChunkId = MyHdStr
             AoPh = lwrite(zh, ChunkId, 8)
 
             S1 = "        "
@@ -275,7 +275,7 @@ CannotCheck:
             C = Chr(B)
             AoPh = lwrite(zh, C, 1)
 
-            acoh = lopen("Data.aco", 0)
+            acoh = lopen(DataName, 0)
             S1 = Space(10100)
             acolen = lread(acoh, S1, 10000)
             lclose(acoh)

@@ -83,7 +83,7 @@ Partial Friend Class FrmMain
 		If NbrByteRead <> 8 Then GoTo FMBadFormat
 		
 		' The 8-byte tag must match exactly, including case.
-		If bTo8Bytes <> "MUS-Data" Then GoTo FMBadFormat
+		If bTo8Bytes <> MyHdStr Then GoTo FMBadFormat
 		DefInstance.LblInName.Text = "Reading Midi Data from MUs-Data..."
 		
 		b3Bytes = " "
@@ -121,7 +121,7 @@ Partial Friend Class FrmMain
 		On Error GoTo FMCreateInDevErr
 		' Create InPut.bin file in binary mode
 		Dim dest_File As String
-		dest_File = "InPut.bin"
+		dest_File = MyInputSong
 		InpRcbId = lcreat(dest_File, 0)
 		If InpRcbId = -1 Then GoTo FMCreateInDevErr
 		On Error GoTo 0
@@ -175,7 +175,7 @@ Partial Friend Class FrmMain
 		
 		On Error GoTo FMCreateChoErr
 		' Create Data.aco file in binary mode
-		dest_File = "Data.aco"
+		dest_File = DataName
 		ChoRcbId = lcreat(dest_File, 0)
 		If ChoRcbId = -1 Then GoTo FMCreateChoErr
 		On Error GoTo 0
@@ -193,7 +193,7 @@ Partial Friend Class FrmMain
 		
 		On Error GoTo FMCreateStyErr
 		' Create MUsDataSet.dat file
-		FileOpen(MyFile, "MUsDataSet.dat", OpenMode.Output)
+		FileOpen(MyFile, MUsDataSet, OpenMode.Output)
 		On Error GoTo 0
 		
 		' Read five 10-byte names of OutPutNameSet.
@@ -739,7 +739,7 @@ Corrupt:
 		If dwGmCode > 0 Then dwGmCode = dwGmCode - 1 Else Exit Sub
 		
 		' Device -1 is the MIDI mapper. Any nonzero result aborts the test without a message.
-		rc = midiOutOpen(hMidiOutT(0), -1, 0, 0, 0)
+		rc = midiOutOpen(hMidiOutT(0), MIDIMAPPER, 0, 0, 0)
 		If rc <> 0 Then Exit Sub
 		
 		' Get the MIDI channel of the track.

@@ -104,9 +104,9 @@ Partial Friend Class FrmMain
         End While
 
         ' Caps loading at 1000 styles. Files beyond that are never read.
-        If iStys > 1000 Then
-            MsgBox("This copy can load maximum " + Str(1000) + " styles, others styles will be ignored.", MsgBoxStyle.Information)
-            nmUserStyles = 1000
+        If iStys > SoStyMaxToLoad Then
+            MsgBox("This copy can load maximum " + Str(SoStyMaxToLoad) + " styles, others styles will be ignored.", MsgBoxStyle.Information)
+            nmUserStyles = SoStyMaxToLoad
         Else
             nmUserStyles = iStys
         End If

@@ -468,7 +468,7 @@ Partial Friend Class FrmMain
 		' values light nothing.
 		If System.Drawing.ColorTranslator.ToOle(ImgPlSign0.BackColor) = 12632256 Then
 			ImgPlSign0.BackColor = System.Drawing.ColorTranslator.FromOle(65280)
-			If CurrentMode = 526 Then
+			If CurrentMode = MCI_MODE_PLAY Then
 				If CurPlStyIdx = 1 Then Me._LblStyLeds_0.BackColor = System.Drawing.ColorTranslator.FromOle(65280)
 				If CurPlStyIdx = 2 Then Me._LblStyLeds_1.BackColor = System.Drawing.ColorTranslator.FromOle(65280)
 				If CurPlStyIdx = 3 Then Me._LblStyLeds_2.BackColor = System.Drawing.ColorTranslator.FromOle(65280)
@@ -477,7 +477,7 @@ Partial Friend Class FrmMain
 			End If
 		Else
 			ImgPlSign0.BackColor = System.Drawing.ColorTranslator.FromOle(12632256)
-			If CurrentMode = 526 Then
+			If CurrentMode = MCI_MODE_PLAY Then
 				Me._LblStyLeds_0.BackColor = System.Drawing.ColorTranslator.FromOle(LedOfColor)
 				Me._LblStyLeds_1.BackColor = System.Drawing.ColorTranslator.FromOle(LedOfColor)
 				Me._LblStyLeds_2.BackColor = System.Drawing.ColorTranslator.FromOle(LedOfColor)
