@@ -227,13 +227,13 @@ Module [GLOBAL]
     ''' <summary>
     ''' Bounds 0 To 512 give 513 slots, so index ChordCntMax itself stays valid.
     ''' </summary>
-    Public BngChords(0 To 512) As String, BngDrumMs(0 To 512) As String
+    Public BngChords(0 To ChordCntMax) As String, BngDrumMs(0 To 512) As String
 
     Public BngColWidth(0 To 8) As Short
     ''' <summary>
     ''' The upper bound equals GlMaxMsCnt, 260, giving 261 slots.
     ''' </summary>
-    Public BngMode1(0 To 260) As String
+    Public BngMode1(0 To GlMaxMsCnt) As String
     Public Const ChordCntMax As Integer = 512
     Public ChordCnt As Integer
     Public DrumMCnt As Integer
@@ -255,7 +255,7 @@ Module [GLOBAL]
     ''' <summary>
     ''' The BngSty and BngStyF upper bound equals SoStyMaxToLoad, so indexes 0 to 1000 all fit.
     ''' </summary>
-    Public BngInst(0 To 129) As String, BngSty(0 To 1000) As String, BngStyF(0 To 1000) As String, BngDrum(0 To 129) As String
+    Public BngInst(0 To 129) As String, BngSty(0 To SoStyMaxToLoad) As String, BngStyF(0 To SoStyMaxToLoad) As String, BngDrum(0 To 129) As String
     Public SystemInfo As SYSTEM_INFO
 
     Public dwCookie As Integer
