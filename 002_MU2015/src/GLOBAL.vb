@@ -239,7 +239,7 @@ Module [GLOBAL]
     Public DrumMCnt As Integer
     Public Const TempData As String = "Temp.dat"
     Public Const ErrPathName1 As String = "Error1.msg", ErrPathName2 As String = "Error2.msg", ErrPathName3 As String = "Error3.msg", ErrPathName4 As String = "Error4.msg"
-    Public Const MyInputSong As String = "InPut.bin", MyInputMel As String = "InpMel.bin", MyOuputMel As String = "Melody.bin", MoreMsInfo As String = "MsInfo.dat"
+    Public Const MyInputSong As String = "InPut.bin", MyInputMel As String = "InpMel.bin", MyOutputMel As String = "Melody.bin", MoreMsInfo As String = "MsInfo.dat"
     Public Const KeysChInfo As String = "KeysData.Aco"
     Public Const MUChordChs As String = "679AaBCcDdEeFfGg#bMmso+-"
     Public Const MUDrumMChs As String = "0123456789"
