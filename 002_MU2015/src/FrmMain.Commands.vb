@@ -48,10 +48,10 @@ Partial Friend Class FrmMain
             End If
         End If
         '==============================================================================
-        Dim TmpINm As String
+        Dim SectLenIdxStr As String
         ' A negative index is forced to 1. Otherwise the number is turned into text implicitly,
         ' which works because Option Strict is Off.
-        If nSectLenIdx < 0 Then nSectLenIdx = 1 : TmpINm = "1" Else TmpINm = (nSectLenIdx)
+        If nSectLenIdx < 0 Then nSectLenIdx = 1 : SectLenIdxStr = "1" Else SectLenIdxStr = (nSectLenIdx)
         FrmChord.DefInstance.LstTemp.Items.Clear()
         LstHa.Items.Clear()
 
@@ -69,7 +69,7 @@ Partial Friend Class FrmMain
         Dim Dostr As String
         ' The helper gets AccMode, the window handle of CmdMessage, 3438 and the section index.
         ' Its result comes back as a key event that CmdMessage_KeyUp decodes.
-        Dostr = MyProg2 & Str(AccMode) & " " & Format(CmdMessage.Handle.ToInt32, "") & " " & ThisVersion & " " & TmpINm
+        Dostr = MyProg2 & Str(AccMode) & " " & Format(CmdMessage.Handle.ToInt32, "") & " " & ThisVersion & " " & SectLenIdxStr
         LblInName.Text = "Creating Chords Data..."
         Dim RetVal As Integer
         ' Error2.msg is removed before the helper starts. A missing file is ignored.
@@ -250,20 +250,20 @@ L2:     MsgBox("Cannot start MakeAco.exe", MsgBoxStyle.Critical)
         ' Checked again after closing the MCI device and turning the LEDs off.
         If (IsBusy0 Or IsBusy1 Or IsBusy2 Or IsBusy3) <> 0 Then Exit Sub
         Dim TmpINm As String, Lena As Integer
-        Dim TmpExt As String, TmpOK As Short
+        Dim TmpExt As String, NoMelody As Short
         TmpINm = TxtInName.Text
         TmpExt = UCase(VB.Right(TmpINm, 4))
         ' An empty input name or a .mus file means there is no melody to import, so the form opens
         ' in auto-generate mode.
-        If Len(TmpINm) = 0 Or TmpExt = ".MUS" Then TmpOK = -1 Else TmpOK = 0
+        If Len(TmpINm) = 0 Or TmpExt = ".MUS" Then NoMelody = -1 Else NoMelody = 0
         If Testing And CmdTestOut.Enabled Then CmdTestOut_Click(CmdTestOut, New System.EventArgs())
         ' Both errors are ignored. Lena stays 0 when InPut.bin is missing, and that keeps key
         ' detection off.
         Lena = 0 : On Error Resume Next : Kill(MyInputMel) : Lena = FileLen(MyInputSong) : On Error GoTo 0
         ' This is a single-line If, so the handler change, the copy and the reset all run only
-        ' when TmpOK is 0. A failed copy goes to L5.
-        If Not TmpOK Then On Error GoTo L5 : FileCopy((TxtInName.Text), MyInputMel) : On Error GoTo 0
-        If Not TmpOK Then
+        ' when NoMelody is 0. A failed copy goes to L5.
+        If Not NoMelody Then On Error GoTo L5 : FileCopy((TxtInName.Text), MyInputMel) : On Error GoTo 0
+        If Not NoMelody Then
             FrmGetML.DefInstance.CmdLoadIn.Enabled = True
             FrmGetML.DefInstance.Text = "Generate/Import Melody from: " + TxtInName.Text
             If NeedToConvertML Then
@@ -430,11 +430,11 @@ L5:     MsgBox("Cannot get data from selected midi file.", MsgBoxStyle.Critical)
     End Sub
 
     Private Sub CmdSaveAs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSaveAs.Click
-        Dim FreqOK As Boolean, FreqStr As String
-        FreqStr = ""
-        FreqOK = DoMsSaveDialog(eventSender, eventArgs, FreqStr)
+        Dim SaveOK As Boolean, SaveFName As String
+        SaveFName = ""
+        SaveOK = DoMsSaveDialog(eventSender, eventArgs, SaveFName)
         ' A cancelled dialog empties TxtOutName, so a later Save takes the no-name path.
-        If FreqOK Then TxtOutName.Text = FreqStr : CmdOut_Click(True) Else TxtOutName.Text = ""
+        If SaveOK Then TxtOutName.Text = SaveFName : CmdOut_Click(True) Else TxtOutName.Text = ""
     End Sub
 
     Private Sub CmdSaveSet_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSaveSet.Click

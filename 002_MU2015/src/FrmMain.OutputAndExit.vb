@@ -2,9 +2,6 @@ Option Strict Off
 Option Explicit On
 Partial Friend Class FrmMain
 	Inherits System.Windows.Forms.Form
-#Region "Windows Form Designer generated code "
-
-#End Region
 	Private Sub SetCompPara()
         Dim ErrorMess, S, PSu1, PSu2, Sec As String
 		Dim f1, f2 As Short
@@ -205,12 +202,12 @@ CannotCheck:
     Sub CreateOutName(ByVal NoBrowser As Boolean)
         Dim B As Byte
         Dim ChunkId, S1, C As String
-        Dim IdxLast, acoh, acolen, L, AoPh, zh As Integer
+        Dim AcoLenErr, acoh, acolen, L, AoPh, zh As Integer
         Dim AttrVal As Short
         Dim TmpStr, CurrentFileType As String
         Dim J, k As Short
         Dim cou As Integer
-        Dim o1, o2, BK, Ky, NotC, supo As Short
+        Dim Echo1Slider, Echo2Slider, Echo2Voice, Echo1Voice, InstCode, supo As Short
 
         CurrentFileType = UCase(Strings.Right(OutName, 4))
 
@@ -280,7 +277,7 @@ CannotCheck:
             acolen = lread(acoh, S1, 10000)
             lclose(acoh)
             ' Chord data must be 1 to 9999 bytes long. A failed read or a full 10000-byte read
-            ' sets IdxLast to -1, and the error is reported after the file is closed.
+            ' sets AcoLenErr to -1, and the error is reported after the file is closed.
             If acolen > 0 And acolen < 10000 Then
                 ChunkId = "        "
                 supo = LongTo4Bytes(acolen, ChunkId)
@@ -289,10 +286,10 @@ CannotCheck:
 
                 AoPh = lwrite(zh, S1, acolen)
 
-                Ky = Val(LblEcho(0))
-                BK = Val(LblEcho(1))
-                o1 = DefInstance._CanGatEcho_0.Value
-                o2 = DefInstance._CanGatEcho_1.Value
+                Echo1Voice = Val(LblEcho(0))
+                Echo2Voice = Val(LblEcho(1))
+                Echo1Slider = DefInstance._CanGatEcho_0.Value
+                Echo2Slider = DefInstance._CanGatEcho_1.Value
                 C = BngStyF(StyIdxF1)
                 AoPh = lwrite(zh, C, 10)
                 C = Chr(GlAccVol(0))
@@ -319,18 +316,18 @@ CannotCheck:
                     For k = 0 To 4
                         If InstM(J, k) = 0 Then
                             If InstS(J, k) = 1 Then
-                                NotC = 10
+                                InstCode = 10
                             Else
-                                NotC = 0
+                                InstCode = 0
                             End If
                         Else
-                            NotC = InstM(J, k)
+                            InstCode = InstM(J, k)
                         End If
                         C = Chr(ProgNum(J, k))
                         AoPh = lwrite(zh, C, 1)
                         C = Chr(BngVol(J, k))
                         AoPh = lwrite(zh, C, 1)
-                        C = Chr(NotC)
+                        C = Chr(InstCode)
                         AoPh = lwrite(zh, C, 1)
                     Next k
                 Next J
@@ -338,22 +335,22 @@ CannotCheck:
                 AoPh = lwrite(zh, C, 1) ' so accords
                 C = Chr(StyMode)
                 AoPh = lwrite(zh, C, 1)
-                C = Chr(Ky)
+                C = Chr(Echo1Voice)
                 AoPh = lwrite(zh, C, 1)
-                C = Chr(o1)
+                C = Chr(Echo1Slider)
                 AoPh = lwrite(zh, C, 1)
-                C = Chr(BK)
+                C = Chr(Echo2Voice)
                 AoPh = lwrite(zh, C, 1)
-                C = Chr(o2)
+                C = Chr(Echo2Slider)
                 AoPh = lwrite(zh, C, 1)
-                IdxLast = 0
+                AcoLenErr = 0
             Else
-                IdxLast = -1
+                AcoLenErr = -1
             End If
 
             lclose(zh)
 
-            If IdxLast <> 0 Then GoTo AcoDataErr
+            If AcoLenErr <> 0 Then GoTo AcoDataErr
         End If
 
         L = 0

@@ -13,16 +13,16 @@ Partial Friend Class FrmMain
     Private Sub FrmMain_Load(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim EchoV1 As String
         Dim EchoV2 As String
-        Dim CanGatOut_11 As Short
+        Dim AccVol As Short
         Dim CanGatEcho_01 As Short
         Dim CanGatEcho_12 As Short
         Dim S1 As String
         Dim S2 As String
-        Dim nStyDy As String
+        Dim sSIdx As String
         Dim iPgr As Short
-        Dim jpg As String
+        Dim StyFName As String
         Dim iK As Short
-        Dim StyKK As String
+        Dim sAccV As String
         Dim PassStr, s3 As String
         Dim slen As Integer
 
@@ -114,19 +114,19 @@ Partial Friend Class FrmMain
         Dim StyLoad As Short
         iPgr = 0
         StyLoad = 0
-        jpg = Dir("??????.sty", FileAttribute.Normal)
+        StyFName = Dir("??????.sty", FileAttribute.Normal)
 
         ' Stops at the capped count even if more files remain. A file of 5 bytes or less, or one
         ' GetStrStyle rejects, is skipped without using a slot.
-        While jpg <> "" And (StyLoad < nmUserStyles)
-            slen = FileLen(jpg)
+        While StyFName <> "" And (StyLoad < nmUserStyles)
+            slen = FileLen(StyFName)
             If slen > 5 Then
                 ' SoStysLoaded points at the next free slot while loading. After the loop it holds
                 ' the number of styles loaded.
                 SoStysLoaded = iPgr
-                If GetStrStyle(jpg, tststr) Then
+                If GetStrStyle(StyFName, tststr) Then
                     BngSty(SoStysLoaded) = tststr
-                    BngStyF(SoStysLoaded) = jpg
+                    BngStyF(SoStysLoaded) = StyFName
 
                     FrmSections.DefInstance.LstStyIdx.Items.Add(BngSty(SoStysLoaded))
 
@@ -141,7 +141,7 @@ Partial Friend Class FrmMain
                 Application.DoEvents()
             End If
 
-            jpg = Dir()
+            StyFName = Dir()
         End While
         SoStysLoaded = iPgr
         If SoStysLoaded = 0 Then
@@ -533,8 +533,8 @@ Partial Friend Class FrmMain
         S1 = GetSetting(MyAppStr, "RegPcStr", "EchV1", "6")
         S2 = GetSetting(MyAppStr, "RegPcStr", "EchV2", "5")
 
-        StyKK = GetSetting(MyAppStr, "RegPcStr", "sAccV", "080")
-        nStyDy = GetSetting(MyAppStr, "RegPcStr", "sSIdx", "0")
+        sAccV = GetSetting(MyAppStr, "RegPcStr", "sAccV", "080")
+        sSIdx = GetSetting(MyAppStr, "RegPcStr", "sSIdx", "0")
 
         'Init LstEcho and LblEcho them
         LstEcho.SelectedIndex = Val(EchoV1) - 1
@@ -554,16 +554,16 @@ Partial Friend Class FrmMain
         LblBackLevel(1) = S2
         _CanGatEcho_1.Value = 9 - CanGatEcho_12
 
-        CanGatOut_11 = Val(StyKK)
+        AccVol = Val(sAccV)
 
         ' All five volume slots start from the one stored value, for example "080" gives 80.
-        GlAccVol(0) = CanGatOut_11
-        GlAccVol(1) = CanGatOut_11
-        GlAccVol(2) = CanGatOut_11
-        GlAccVol(3) = CanGatOut_11
-        GlAccVol(4) = CanGatOut_11
+        GlAccVol(0) = AccVol
+        GlAccVol(1) = AccVol
+        GlAccVol(2) = AccVol
+        GlAccVol(3) = AccVol
+        GlAccVol(4) = AccVol
 
-        nSectLenIdx = Val(nStyDy)
+        nSectLenIdx = Val(sSIdx)
 
         ' Fills the same defaults for each of the five rows. Only row 0 gets a 1 in column 4 of
         ' InstDefM and InstM.
@@ -675,29 +675,29 @@ Partial Friend Class FrmMain
         End If
     End Sub
     Public Sub MMControl1_PlayClick(ByVal eventSender As System.Object, ByVal eventArgs As AxMCI.DmciEvents_PlayClickEvent) Handles MMControl1.PlayClick
-        Dim ININKEY, HPBLIC, iHBLIC As Integer
+        Dim StartMeasure, StartPos, StartMeasureNo As Integer
 
         ' Cancels the control's own play so playback starts from the chosen measure.
         eventArgs.cancel = True
 
-        ININKEY = _CanGatOut_1.Value
+        StartMeasure = _CanGatOut_1.Value
 
         ' The slider at its maximum means play from the start, measure 0.
-        If ININKEY = _CanGatOut_1.Maximum Then ININKEY = 0
+        If StartMeasure = _CanGatOut_1.Maximum Then StartMeasure = 0
 
         ' Start position is the measure index times MeasureLen. For example, slider 4 with
         ' MeasureLen 480 gives 1920.
-        HPBLIC = ININKEY * MeasureLen
+        StartPos = StartMeasure * MeasureLen
         ' -1 is never a measure index.
         OldMeasure = -1
 
-        PlayMCI1(HPBLIC)
+        PlayMCI1(StartPos)
 
         Ak = 0
         ' Labels show the measure 1-based, so slider 0 shows "1".
-        iHBLIC = ININKEY + 1
-        LblHa.Text = iHBLIC
-        LblPlayFrom.Text = iHBLIC
+        StartMeasureNo = StartMeasure + 1
+        LblHa.Text = StartMeasureNo
+        LblPlayFrom.Text = StartMeasureNo
     End Sub
     
 End Class
