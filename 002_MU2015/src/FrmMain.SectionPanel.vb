@@ -674,21 +674,19 @@ Corrupt:
 	Private Sub SetInstMode(ByVal IdxToSet As Short)
 		
 		Dim aByte As Short
-		Dim aByte2 As Short
 		Dim ItemIdx, SI, TmpByte As String
-		Dim AMpByte As Short
+		Dim CurMode As Short
 		
-		AMpByte = InstM(GlSectNo, IdxToSet)
-		aByte2 = InstS(GlSectNo, IdxToSet)
+		CurMode = InstM(GlSectNo, IdxToSet)
 		
 		If IdxToSet < 4 Then
-			ItemIdx = Format(AMpByte, "0")
+			ItemIdx = Format(CurMode, "0")
 			If LineMode(IdxToSet) = 1 Then TmpByte = "1" Else TmpByte = "0"
 			SI = Format(IdxToSet, "0")
 			FrmOpt3.DefInstance.Tag = ItemIdx & "," & SI & "," & TmpByte
 			FrmOpt3.DefInstance.Show()
 		Else
-			If AMpByte = 0 Then aByte = 1 Else aByte = 0
+			If CurMode = 0 Then aByte = 1 Else aByte = 0
 			InstM(GlSectNo, 4) = aByte
 			InstS(GlSectNo, 4) = 0
 			_LblInstM_4.Text = Format(aByte, "0")
@@ -727,13 +725,12 @@ Corrupt:
 	End Sub
 	Private Sub PlayMidiTest(ByVal Index As Short)
 		
-		Dim msg, dwMidiCh As Integer
+		Dim msg, dwSusVal As Integer
 		Dim dwNote As Integer
 		Dim rc As Integer
-		Dim GmInst As Integer
+		Dim PanVal As Integer
 		Dim Vol As Integer
-		Dim GmCodeText As String = CStr(ProgNum(GlSectNo, Index))
-		Dim dwGmCode As Integer = CInt(GmCodeText)
+		Dim dwGmCode As Integer = ProgNum(GlSectNo, Index)
 		
 		' ProgNum is 1-based; 0 or less means no instrument, so nothing plays.
 		If dwGmCode > 0 Then dwGmCode = dwGmCode - 1 Else Exit Sub
@@ -758,9 +755,9 @@ Corrupt:
 		End If
 		
 		' Get PnVal value.
-		GmInst = PnVal(GlSectNo, Index)
+		PanVal = PnVal(GlSectNo, Index)
 		' A zero pan counts as unset and is sent as the centre value 64.
-		If GmInst = 0 Then GmInst = &H40
+		If PanVal = 0 Then PanVal = &H40
 		
 		If Index = 0 Then Vol = _CanGatVol_0.Value
 		If Index = 1 Then Vol = _CanGatVol_1.Value
@@ -772,12 +769,12 @@ Corrupt:
 		msg = &HC0 + dwGmCode * &H100 + TestCh
 		rc = midiOutShortMsg(hMidiOutT(0), msg)
 		' Controller &H0A (pan) takes PnVal as its value.
-		msg = &HAB0 + GmInst * &H100 * &H100 + TestCh
+		msg = &HAB0 + PanVal * &H100 * &H100 + TestCh
 		rc = midiOutShortMsg(hMidiOutT(0), msg)
-		dwMidiCh = 60
+		dwSusVal = 60
 		' Controller 64 gets the value 60; values below 64 mean pedal off, so the test note is not
 		' sustained.
-		msg = &H40B0 + dwMidiCh * &H100 * &H100 + TestCh ' 64
+		msg = &H40B0 + dwSusVal * &H100 * &H100 + TestCh ' 64
 		rc = midiOutShortMsg(hMidiOutT(0), msg)
 		' Controller 7 (channel volume) takes the slider value, which must be 127 or less.
 		msg = &H7B0 + Vol * &H100 * &H100 + TestCh
