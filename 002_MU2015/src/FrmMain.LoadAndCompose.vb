@@ -115,11 +115,11 @@ Partial Friend Class FrmMain
             For MidiAdd = 0 To 15
                 ' The low nibble of a MIDI status byte is the channel. Adding 0 to 15 sends each
                 ' of the three messages to every channel.
-                rest3 = 31152 + CType(MidiAdd, Integer)
+                rest3 = 31152 + MidiAdd
                 rest2 = [GLOBAL].midiOutShortMsg(hmo(0), rest3)
-                rest3 = 8325040 + CType(MidiAdd, Integer)
+                rest3 = 8325040 + MidiAdd
                 rest2 = [GLOBAL].midiOutShortMsg(hmo(0), rest3)
-                rest3 = 4197040 + CType(MidiAdd, Integer)
+                rest3 = 4197040 + MidiAdd
                 rest2 = [GLOBAL].midiOutShortMsg(hmo(0), rest3)
             Next MidiAdd
 
@@ -492,7 +492,7 @@ L3:
         Dim LFlag As Short
         Dim jStr As String
         Dim TempStr As String
-        Dim NSigStr As String
+        Dim TempoStr As String
         Dim i1 As Short
         Dim NTextStr As String
 
@@ -504,7 +504,7 @@ L3:
         FileClose(2)
         ' Notes.aco fields are read from the right: the time signature, then the tempo, then all
         ' text before the third-last comma as the key. Example "A,B,96,3/4" gives StrTime "3/4",
-        ' NSigStr "96" and key text "A". Field B is not read.
+        ' TempoStr "96" and key text "A". Field B is not read.
         i = Len(TempStr)
         j = i
         jStr = ""
@@ -521,12 +521,12 @@ L3:
             i = i - 1
             jStr = Mid(TempStr, i, 1)
         Loop
-        NSigStr = Mid(TempStr, i + 1, LFlag - i)
+        TempoStr = Mid(TempStr, i + 1, LFlag - i)
 
         ' If the tempo field is not numeric, the conversion error is ignored and Tempo stays 120.
         Tempo = 120
         On Error Resume Next
-        Tempo = CType(NSigStr, Short)
+        Tempo = CType(TempoStr, Short)
         On Error GoTo 0
 
         i = i - 1
@@ -563,7 +563,7 @@ L3:
         End If
 
         ' The label shows the tempo text as read, not the parsed number.
-        LblMusicType.Text = NTextStr + ", Tempo=" + NSigStr + ", " + StrTime
+        LblMusicType.Text = NTextStr + ", Tempo=" + TempoStr + ", " + StrTime
         If jFlag = 0 Then
             SetMusicType = 1
         Else

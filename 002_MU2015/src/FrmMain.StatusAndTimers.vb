@@ -405,7 +405,7 @@ Partial Friend Class FrmMain
 		End If
 		' Each tick releases TestNote(T2Cnt) and then starts TestNote(T2Cnt + 1). Reads therefore
 		' reach index 7, so TestNote needs at least eight entries.
-		TmpByte = CInt(TestNote(T2Cnt))
+		TmpByte = TestNote(T2Cnt)
 		If TestCh = 9 Then
 			' On channel 9 the note is lowered by HcDrum. On every other channel it is raised by
 			' HcNote, so both offsets must keep the result a valid 7-bit note.
@@ -414,11 +414,11 @@ Partial Friend Class FrmMain
 			' low byte is &H80 (note off) plus TestCh, the note sits in the second byte, and &H78
 			' in the third byte is the velocity. For example, note 60 on channel 0 with HcNote 0
 			' gives &H783C80.
-			CurWord = CInt(&H780080 + TmpByte + TestCh)
+			CurWord = &H780080 + TmpByte + TestCh
 			MMresult = [GLOBAL].midiOutShortMsg(hMidiOutT(0), CurWord)
 		Else
 			TmpByte = (TmpByte + HcNote) * 256
-			CurWord = CInt(&H780080 + TmpByte + TestCh)
+			CurWord = &H780080 + TmpByte + TestCh
 			MMresult = [GLOBAL].midiOutShortMsg(hMidiOutT(0), CurWord)
 		End If
 		T2Cnt = CByte(T2Cnt + 1)
@@ -426,11 +426,11 @@ Partial Friend Class FrmMain
 		If TestCh = 9 Then
 			TmpByte = ((TmpByte - HcDrum)) * 256
 			' Same packing as the release above, with status &H90 (note on).
-			CurWord = CInt(&H780090 + TmpByte + TestCh)
+			CurWord = &H780090 + TmpByte + TestCh
 			MMresult = [GLOBAL].midiOutShortMsg(hMidiOutT(0), CurWord)
 		Else
 			TmpByte = ((TmpByte + HcNote)) * 256
-			CurWord = CInt(&H780090 + TmpByte + TestCh)
+			CurWord = &H780090 + TmpByte + TestCh
 			MMresult = [GLOBAL].midiOutShortMsg(hMidiOutT(0), CurWord)
 		End If
 		TimerMidi.Interval = 200

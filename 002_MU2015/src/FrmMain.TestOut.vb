@@ -84,7 +84,7 @@ Partial Friend Class FrmMain
                     ' The ListMsCnt chord measures must equal TsMeasure or be one less. For
                     ' example, MyLen 7680 with MeasureLen 1920 gives 4, so a list of 3 or 4 passes
                     ' and any other count closes the device.
-                    If CInt([GLOBAL].ListMsCnt) <> CInt([GLOBAL].TsMeasure) - 1 And CInt([GLOBAL].ListMsCnt) <> CInt([GLOBAL].TsMeasure) Then
+                    If [GLOBAL].ListMsCnt <> [GLOBAL].TsMeasure - 1 And [GLOBAL].ListMsCnt <> [GLOBAL].TsMeasure Then
                         MMControl1.Command = "Close"
                         SwOfPlLed()
                         Dim kqErrText As String = "Number of Measures is not the same as in the ChordDataList: " & CStr([GLOBAL].TsMeasure) & "," & CStr([GLOBAL].ListMsCnt) & "," & CStr(MyLen) & "," & CStr(MeasureLen)
@@ -96,7 +96,7 @@ Partial Friend Class FrmMain
                         CmdTestOut.Enabled = True
                     Else
                         ' The slider range becomes 0 to TsMeasure, one step per measure.
-                        Me._CanGatOut_1.Maximum = CInt([GLOBAL].TsMeasure)
+                        Me._CanGatOut_1.Maximum = [GLOBAL].TsMeasure
                         LblInName.Text = "Ready To Play Output."
                         LblHa.Text = "0"
                         LblPlayFrom.Text = "0"
