@@ -125,21 +125,20 @@ Friend Class FrmKeys
 
     Private Sub CmdKeyDetect_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdKeyDetect.Click
         Dim CmdLine As String
-        Dim CmdPid, TaskId, TaskKey, TaskTrg, SinglKey As Integer
+        Dim CmdPid, TaskKey, TaskTrg, SinglKey As Integer
 
         DisableMyControls()
 
         TaskTrg = CmdMess.Handle.ToInt32()
-        TaskId = 3438
         ' For example, handle 6699 gives 6699 + 3438 + 19962005 = 19972142. The last argument is
         ' "1" when Single Key is unchecked and "0" when it is checked.
-        TaskKey = TaskTrg + TaskId + 19962005
+        TaskKey = TaskTrg + ThisVersion + KeyFndCtrlCode
 
         On Error GoTo Err_Shell
         If Chk1Key.CheckState = System.Windows.Forms.CheckState.Unchecked Then
-            CmdLine = "KeyFindr.exe " & VB.Format(CmdMess.Handle.ToInt32(), "") & " " & 3438 & " " & TaskKey & " 1"
+            CmdLine = KeyDetectEx & " " & VB.Format(CmdMess.Handle.ToInt32(), "") & " " & ThisVersion & " " & TaskKey & " 1"
         Else
-            CmdLine = "KeyFindr.exe " & VB.Format(CmdMess.Handle.ToInt32(), "") & " " & 3438 & " " & TaskKey & " 0"
+            CmdLine = KeyDetectEx & " " & VB.Format(CmdMess.Handle.ToInt32(), "") & " " & ThisVersion & " " & TaskKey & " 0"
         End If
 
         LblKeyFindInfo.Text = "KeyFinder started..."
@@ -189,7 +188,7 @@ Err_Shell:
                 ' If KeyCode.dat is missing or holds a bad value, the error is skipped. An empty
                 ' read gives Val = 0, which selects the first key.
                 On Error Resume Next
-                FileOpen(FNum, "KeyCode.dat", OpenMode.Input)
+                FileOpen(FNum, KqKeyCodeFn, OpenMode.Input)
                 CurSKNum = LineInput(FNum)
                 FileClose(FNum)
                 SKNum = Val(CurSKNum)
@@ -219,7 +218,7 @@ Err_Shell:
 
         Cnt = LstKeyChPoints.Items.Count
         FNum = FreeFile()
-        FileOpen(FNum, "KeysData.Aco", OpenMode.Output)
+        FileOpen(FNum, KeysChInfo, OpenMode.Output)
         For Idx = 0 To Cnt - 1
             ALine = LstKeyChPoints.Items.Item(Idx)
             CurLine = VB.Mid(ALine, 5, 2)
@@ -396,7 +395,7 @@ Err_Shell:
         Fnum = FreeFile()
         ErrFlg = 0
         On Error GoTo FOpErr
-        FileOpen(Fnum, "KeysData.Aco", OpenMode.Input)
+        FileOpen(Fnum, KeysChInfo, OpenMode.Input)
         On Error GoTo ReadErr1
         Do While Not EOF(Fnum)
             LiUtemp = LineInput(Fnum)
