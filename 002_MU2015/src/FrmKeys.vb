@@ -77,7 +77,7 @@ Friend Class FrmKeys
     End Sub
 
     Private Sub CmdAddLine_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdAddLine.Click
-        Dim MsCurNo, CurLine, TrimLine, MsNoStr As String
+        Dim MsCurNo, CurLine, ChPointLine, MsNoStr As String
         Dim Idx, cnt As Short
         Dim LItm, Overwrite As Short
         Dim LiUtemp As String
@@ -101,15 +101,15 @@ Friend Class FrmKeys
         Next Idx
 
         MsNoStr = TxtMsNo.Text
-        TrimLine = MsNoStr & ":" & TxtKeyCode.Text & ";" & TxtKeyName.Text
+        ChPointLine = MsNoStr & ":" & TxtKeyCode.Text & ";" & TxtKeyName.Text
         LiUtemp = MsNoStr & ": " & TxtKeyName.Text
         If Overwrite Then
-            LstKeyChPoints.Items.Item(LItm) = TrimLine
+            LstKeyChPoints.Items.Item(LItm) = ChPointLine
             LstKeyChPoints.SelectedIndex = LItm
             LstKeyUser.Items.Item(LItm) = LiUtemp
             LstKeyUser.SelectedIndex = LItm
         Else
-            LstKeyChPoints.Items.Add(TrimLine)
+            LstKeyChPoints.Items.Add(ChPointLine)
             LstKeyUser.Items.Add(LiUtemp)
         End If
         On Error Resume Next
@@ -125,20 +125,20 @@ Friend Class FrmKeys
 
     Private Sub CmdKeyDetect_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdKeyDetect.Click
         Dim CmdLine As String
-        Dim CmdPid, TaskKey, TaskTrg, SinglKey As Integer
+        Dim CmdPid, CheckSum, TaskTrg, SinglKey As Integer
 
         DisableMyControls()
 
         TaskTrg = CmdMess.Handle.ToInt32()
         ' For example, handle 6699 gives 6699 + 3438 + 19962005 = 19972142. The last argument is
         ' "1" when Single Key is unchecked and "0" when it is checked.
-        TaskKey = TaskTrg + ThisVersion + KeyFndCtrlCode
+        CheckSum = TaskTrg + ThisVersion + KeyFndCtrlCode
 
         On Error GoTo Err_Shell
         If Chk1Key.CheckState = System.Windows.Forms.CheckState.Unchecked Then
-            CmdLine = KeyDetectEx & " " & VB.Format(CmdMess.Handle.ToInt32(), "") & " " & ThisVersion & " " & TaskKey & " 1"
+            CmdLine = KeyDetectEx & " " & VB.Format(CmdMess.Handle.ToInt32(), "") & " " & ThisVersion & " " & CheckSum & " 1"
         Else
-            CmdLine = KeyDetectEx & " " & VB.Format(CmdMess.Handle.ToInt32(), "") & " " & ThisVersion & " " & TaskKey & " 0"
+            CmdLine = KeyDetectEx & " " & VB.Format(CmdMess.Handle.ToInt32(), "") & " " & ThisVersion & " " & CheckSum & " 0"
         End If
 
         LblKeyFindInfo.Text = "KeyFinder started..."
@@ -203,11 +203,11 @@ Err_Shell:
 
     Private Sub CmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdOk.Click
         Dim Idx, Cnt As Short
-        Dim CurLine, ALine As String
+        Dim KeyNumStr, ALine As String
         Dim FNum As Short
-        Dim StrMsg As String
+        Dim LastKeyNumStr As String
 
-        StrMsg = ""
+        LastKeyNumStr = ""
         ' Nothing is written when the list is empty, so KeysData.Aco keeps its old contents.
         If LstKeyChPoints.Items.Count = 0 Then
             LblKeyFindInfo.Text = "There is nothing in the Key List."
@@ -221,16 +221,16 @@ Err_Shell:
         FileOpen(FNum, KeysChInfo, OpenMode.Output)
         For Idx = 0 To Cnt - 1
             ALine = LstKeyChPoints.Items.Item(Idx)
-            CurLine = VB.Mid(ALine, 5, 2)
+            KeyNumStr = VB.Mid(ALine, 5, 2)
             If Idx = 0 Then
                 ' The first saved line always starts at measure 001, whatever measure it had. For
                 ' example "005:02;G  Major" is written as "001:02;G  Major".
                 Mid(ALine, 1, 3) = "001"
                 PrintLine(FNum, ALine)
-                StrMsg = CurLine
-            ElseIf StrMsg <> CurLine Then
+                LastKeyNumStr = KeyNumStr
+            ElseIf LastKeyNumStr <> KeyNumStr Then
                 PrintLine(FNum, ALine)
-                StrMsg = CurLine
+                LastKeyNumStr = KeyNumStr
             End If
         Next Idx
         FileClose(FNum)
