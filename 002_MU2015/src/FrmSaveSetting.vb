@@ -86,7 +86,7 @@ Friend Class FrmSaveSetting
             ' The value is nonzero only when the read-only bit is set. A read-only file ends the
             ' save before any prompt to overwrite.
             If MyAttr Then
-                MsgBox("The file:" + Chr(10) + " " + NewFilePathName + "" + Chr(10) + "already exit and is read only, cannot overwrite.", CType(MsgBoxStyle.Critical, MsgBoxStyle))
+                MsgBox("The file:" + Chr(10) + " " + NewFilePathName + "" + Chr(10) + "already exit and is read only, cannot overwrite.", MsgBoxStyle.Critical)
                 Exit Sub
             End If
             MsgStr = "The file:" + Chr(10) + Chr(32) + NewFilePathName + Chr(10)
@@ -165,7 +165,7 @@ File_Not_Found:
 
 Save_Here:
         Me.Hide()
-        MsgBox("Cannot creat file <" & NewFilePathName & ">.", CType(MsgBoxStyle.Critical, MsgBoxStyle))
+        MsgBox("Cannot creat file <" & NewFilePathName & ">.", MsgBoxStyle.Critical)
 
     End Sub
 
@@ -266,13 +266,13 @@ Save_Here:
         Exit Function
 
 Open_fail:
-        MsgBox("Cannot open file <" & aFilePathName & "> for reading.", CType(MsgBoxStyle.Critical, MsgBoxStyle))
+        MsgBox("Cannot open file <" & aFilePathName & "> for reading.", MsgBoxStyle.Critical)
         LoadStySetting = 0
         Exit Function
 Bad_Data:
         MsgBox("The data in <" _
             & aFilePathName _
-            & "> is invalid: Bad LineCnt (" & LineCnt & ")", CType(MsgBoxStyle.Critical, MsgBoxStyle))
+            & "> is invalid: Bad LineCnt (" & LineCnt & ")", MsgBoxStyle.Critical)
 
         LoadStySetting = 0
         Exit Function
@@ -726,17 +726,17 @@ Bad_Data:
 
                 MsgStr = MsgStr & " not loaded or not available."
             End If
-            MsgBox(MsgStr, CType(MsgBoxStyle.Information, MsgBoxStyle))
+            MsgBox(MsgStr, MsgBoxStyle.Information)
         End If
 
         Exit Function
 
 Open_fail:
-        MsgBox("Cannot open file <" & aFilePathName & "> for reading.", CType(MsgBoxStyle.Critical, MsgBoxStyle))
+        MsgBox("Cannot open file <" & aFilePathName & "> for reading.", MsgBoxStyle.Critical)
         Exit Function
 Bad_Data:
         FileClose(lFileNum)
-        MsgBox("Data in <" & aFileName & "> is invalid. The data not loaded.", CType(MsgBoxStyle.Critical, MsgBoxStyle))
+        MsgBox("Data in <" & aFileName & "> is invalid. The data not loaded.", MsgBoxStyle.Critical)
 
         Exit Function
     End Function
@@ -1050,19 +1050,19 @@ Bad_Data:
                 End If
                 MsgStr = MsgStr & " not loaded or not available."
             End If
-            MsgBox("V416Set Load Error:" & vbLf & MsgStr, CType(MsgBoxStyle.Information, MsgBoxStyle))
+            MsgBox("V416Set Load Error:" & vbLf & MsgStr, MsgBoxStyle.Information)
         End If
         Exit Function
 Bad_Data:
         FileClose(lFileNum)
         MsgBox("V416Set Load Error:" & vbLf & "Data in " _
             & aFileName _
-            & " is invalid. The data not loaded.", CType(MsgBoxStyle.Critical, MsgBoxStyle))
+            & " is invalid. The data not loaded.", MsgBoxStyle.Critical)
 
         Exit Function
 
 Open_fail:
-        MsgBox("V416Set Load Error:" & vbLf & "Cannot open file <" & aFilePathName & "> for reading.", CType(MsgBoxStyle.Critical, MsgBoxStyle))
+        MsgBox("V416Set Load Error:" & vbLf & "Cannot open file <" & aFilePathName & "> for reading.", MsgBoxStyle.Critical)
         Exit Function
 
     End Function
