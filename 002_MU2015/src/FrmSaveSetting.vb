@@ -66,8 +66,8 @@ Friend Class FrmSaveSetting
         End If
 
         ' The extension test ignores case, so "a.SET" is kept as it is, while "a" becomes "a.set".
-        If UCase(VB.Right(NewFilePathName, 4)) <> UCase(".set") Then
-            NewFilePathName = NewFilePathName + ".set"
+        If UCase(VB.Right(NewFilePathName, 4)) <> UCase(SetExt) Then
+            NewFilePathName = NewFilePathName + SetExt
         End If
 
         ' The flag starts as True (-1). If the file is missing, FileLen raises an error,
