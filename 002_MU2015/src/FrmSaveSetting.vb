@@ -110,8 +110,8 @@ Friend Class FrmSaveSetting
         lFileNum = FreeFile
 
         '// prepare to save File
-        On Error GoTo Save_Here
-        ' Only the open is guarded here. If the file cannot be created, Save_Here hides the form
+        On Error GoTo Create_fail
+        ' Only the open is guarded here. If the file cannot be created, Create_fail hides the form
         ' and reports it, and nothing is written.
         FileOpen(lFileNum, NewFilePathName, OpenMode.Output)
         On Error GoTo 0
@@ -163,7 +163,7 @@ File_Not_Found:
         FileExists = 0
         Resume Next
 
-Save_Here:
+Create_fail:
         Me.Hide()
         MsgBox("Cannot creat file <" & NewFilePathName & ">.", MsgBoxStyle.Critical)
 
@@ -294,7 +294,7 @@ Bad_Data:
         Dim lInstM(5, 5) As Short
         Dim lGlAccVol(5) As Short
         Dim MsgStr As String
-        Dim ScaleF1 As Short
+        Dim InVal As Short
         Dim EchoF01, EchoF02 As Short
         Dim EchoScaleF1, EchoScaleF2 As Short
         Dim SoHfSGather, SoHfWGather As Short
@@ -550,11 +550,11 @@ Bad_Data:
         Sect5StySele = SectSty
 
         For J = 0 To 4
-            ScaleF1 = lGlAccVol(J)
-            If (ScaleF1 < 20 Or ScaleF1 > 100) Then
+            InVal = lGlAccVol(J)
+            If (InVal < 20 Or InVal > 100) Then
                 DataIsBad = 1
             Else
-                GlAccVol(J) = ScaleF1
+                GlAccVol(J) = InVal
             End If
         Next J
 
@@ -562,30 +562,30 @@ Bad_Data:
 
         For J = 0 To 4
             For I = 0 To 4
-                ScaleF1 = lProgNum(J, I)
-                If (ScaleF1 < 0 Or ScaleF1 > 128) Then
+                InVal = lProgNum(J, I)
+                If (InVal < 0 Or InVal > 128) Then
                     DataIsBad = 2
                 Else
-                    ProgNum(J, I) = ScaleF1
+                    ProgNum(J, I) = InVal
                 End If
 
-                ScaleF1 = lBngVol(J, I)
-                If (ScaleF1 < 0 Or ScaleF1 > 127) Then
+                InVal = lBngVol(J, I)
+                If (InVal < 0 Or InVal > 127) Then
                     DataIsBad = 3
                 Else
-                    BngVol(J, I) = ScaleF1
+                    BngVol(J, I) = InVal
                 End If
 
-                ScaleF1 = lInstM(J, I)
-                If (ScaleF1 < 0 Or ScaleF1 > 10) Then
+                InVal = lInstM(J, I)
+                If (InVal < 0 Or InVal > 10) Then
                     DataIsBad = 4
                 End If
-                MyInstS = ScaleF1 \ 10
-                MyRemainder = ScaleF1 Mod 10
+                MyInstS = InVal \ 10
+                MyRemainder = InVal Mod 10
                 ' InstS is set only when the value is an exact multiple of 10. For example, 10
                 ' gives InstS 1, while 2 gives InstS 0 and InstM 2.
                 If MyRemainder <> 0 Then MyInstS = 0
-                If MyRemainder > 3 Or ScaleF1 < 0 Or ScaleF1 > 10 Then
+                If MyRemainder > 3 Or InVal < 0 Or InVal > 10 Then
                     DataIsBad = 4
                 Else
                     InstM(J, I) = MyRemainder
@@ -756,7 +756,7 @@ Bad_Data:
         Dim lInstM(3, 5) As Short
         Dim lGlAccVol(3) As Short
         Dim MsgStr As String
-        Dim ScaleF1 As Short
+        Dim InVal As Short
         Dim EchoF01, EchoF02 As Short
         Dim EchoScaleF1, EchoScaleF2 As Short
         Dim SoHfSGather, SoHfWGather As Short
@@ -906,11 +906,11 @@ Bad_Data:
         Sect3StySele = SectSty
 
         For J = 0 To 2
-            ScaleF1 = lGlAccVol(J)
-            If (ScaleF1 < 20 Or ScaleF1 > 100) Then
+            InVal = lGlAccVol(J)
+            If (InVal < 20 Or InVal > 100) Then
                 DataIsBad = 1
             Else
-                GlAccVol(J) = ScaleF1
+                GlAccVol(J) = InVal
             End If
         Next J
 
@@ -918,28 +918,28 @@ Bad_Data:
 
         For J = 0 To 2
             For I = 0 To 4
-                ScaleF1 = lProgNum(J, I)
-                If (ScaleF1 < 0 Or ScaleF1 > 128) Then
+                InVal = lProgNum(J, I)
+                If (InVal < 0 Or InVal > 128) Then
                     DataIsBad = 2
                 Else
-                    ProgNum(J, I) = ScaleF1
+                    ProgNum(J, I) = InVal
                 End If
 
-                ScaleF1 = lBngVol(J, I)
-                If (ScaleF1 < 0 Or ScaleF1 > 127) Then
+                InVal = lBngVol(J, I)
+                If (InVal < 0 Or InVal > 127) Then
                     DataIsBad = 3
                 Else
-                    BngVol(J, I) = ScaleF1
+                    BngVol(J, I) = InVal
                 End If
 
-                ScaleF1 = lInstM(J, I)
-                If (ScaleF1 < 0 Or ScaleF1 > 10) Then
+                InVal = lInstM(J, I)
+                If (InVal < 0 Or InVal > 10) Then
                     DataIsBad = 4
                 End If
-                MyInstS = ScaleF1 \ 10
-                MyRemainder = ScaleF1 Mod 10
+                MyInstS = InVal \ 10
+                MyRemainder = InVal Mod 10
                 If MyRemainder <> 0 Then MyInstS = 0
-                If MyRemainder > 3 Or ScaleF1 < 0 Or ScaleF1 > 10 Then
+                If MyRemainder > 3 Or InVal < 0 Or InVal > 10 Then
                     DataIsBad = 4
                 Else
                     InstM(J, I) = MyRemainder
