@@ -68,8 +68,7 @@ Partial Friend Class FrmSections
             Exit Function
         End If
 
-        LstChExz = Len(StrFindT)
-        nStrLen = LstChExz
+        nStrLen = Len(StrFindT)
         ' The search text is split into the first word, the second word and the rest. For example
         ' "bossa nova slow beat" gives "bossa", "nova" and "slow beat". Two spaces in a row leave
         ' the second word empty.
@@ -326,7 +325,6 @@ Partial Friend Class FrmSections
     ''' state that Cancel restores.
     ''' </summary>
     Sub DoSectionOkClick(ByVal RealOkClick As Boolean)
-        Dim jT As Short = 0
         Dim StyT As String = ""
         Dim iT As Short = 0
         Dim tbOld As String = ""
@@ -352,11 +350,9 @@ Partial Friend Class FrmSections
         ' keep their old values.
         StyIdx = LstSectIdx.Items.Item(0)
         StyT = LstStyles.Items.Item(StyIdx)
-        jT = 0
         For iT = 0 To SoStysLoaded - 1
             If (StyT = BngSty(iT)) Then
-                jT = iT
-                StyIdxF1 = jT
+                StyIdxF1 = iT
                 ' The label shows the name from its fifth character on.
                 FrmMain.DefInstance._LblStyle_0.Text = Mid(StyT, 5)
                 Sect1StySele = StyT
@@ -368,11 +364,9 @@ Partial Friend Class FrmSections
         GlSectNo = 1
         StyIdx = LstSectIdx.Items.Item(1)
         StyT = LstStyles.Items.Item(StyIdx)
-        jT = 0
         For iT = 0 To SoStysLoaded - 1
             If (StyT = BngSty(iT)) Then
-                jT = iT
-                StyIdxF2 = jT
+                StyIdxF2 = iT
                 FrmMain.DefInstance._LblStyle_1.Text = Mid(StyT, 5)
                 Sect2StySele = StyT
                 Exit For
@@ -382,11 +376,9 @@ Partial Friend Class FrmSections
         GlSectNo = 2
         StyIdx = LstSectIdx.Items.Item(2)
         StyT = LstStyles.Items.Item(StyIdx)
-        jT = 0
         For iT = 0 To SoStysLoaded - 1
             If (StyT = BngSty(iT)) Then
-                jT = iT
-                StyIdxF3 = jT
+                StyIdxF3 = iT
                 FrmMain.DefInstance._LblStyle_2.Text = Mid(StyT, 5)
                 Sect3StySele = StyT
                 Exit For
@@ -396,11 +388,9 @@ Partial Friend Class FrmSections
         GlSectNo = 3
         StyIdx = LstSectIdx.Items.Item(3)
         StyT = LstStyles.Items.Item(StyIdx)
-        jT = 0
         For iT = 0 To SoStysLoaded - 1
             If (StyT = BngSty(iT)) Then
-                jT = iT
-                StyIdxF4 = jT
+                StyIdxF4 = iT
                 FrmMain.DefInstance._LblStyle_3.Text = Mid(StyT, 5)
                 Sect4StySele = StyT
                 Exit For
@@ -410,11 +400,9 @@ Partial Friend Class FrmSections
         GlSectNo = 4
         StyIdx = LstSectIdx.Items.Item(4)
         StyT = LstStyles.Items.Item(StyIdx)
-        jT = 0
         For iT = 0 To SoStysLoaded - 1
             If (StyT = BngSty(iT)) Then
-                jT = iT
-                StyIdxF5 = jT
+                StyIdxF5 = iT
                 FrmMain.DefInstance._LblStyle_4.Text = Mid(StyT, 5)
                 Sect5StySele = StyT
                 Exit For
