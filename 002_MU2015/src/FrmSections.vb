@@ -49,9 +49,9 @@ Partial Friend Class FrmSections
         Dim StrFind As String = ""
         Dim strOneT As String = ""
         Dim nStrLen As Short = 0
-        Dim nPos As Short = 0
+        Dim nFound As Short = 0
         Dim RetF As Short = 0
-        Dim LstChExz As Short = 0
+        Dim nListLast As Short = 0
         Dim iT As Short = 0
         Dim N_ADD As Short = 0
         Dim nPosStartT As Integer = 0
@@ -91,21 +91,21 @@ Partial Friend Class FrmSections
             StrTb(2) = ""
         End If
 
-        LstChExz = LstStyles.Items.Count - 1
-        nPos = 0
+        nListLast = LstStyles.Items.Count - 1
+        nFound = 0
         ' For each row the first word is tried before the second and the rest, so TxtFound shows
         ' whichever part matched first.
-        For iT = nStartPos To LstChExz
+        For iT = nStartPos To nListLast
             strOneLineT = LstStyles.Items(iT)
             nPosStartT = 0
             StrFind = StrTb(0)
             If StrFind <> "" Then
                 nPosStartT = InStr(1, strOneLineT, StrFind, CompareMethod.Text)
-                If nPosStartT > 0 Then nPos = -1
+                If nPosStartT > 0 Then nFound = -1
             End If
-            ' nPos stays 0 until a match and the loop exits on the first one, so a later row never
+            ' nFound stays 0 until a match and the loop exits on the first one, so a later row never
             ' overrides an earlier one.
-            If nPos Then
+            If nFound Then
                 LstStyles.SelectedIndex = iT
                 TxtFound.Text = StrFind
                 Exit For
@@ -114,9 +114,9 @@ Partial Friend Class FrmSections
             StrFind = StrTb(1)
             If StrFind <> "" Then
                 nPosStartT = InStr(1, strOneLineT, StrFind, CompareMethod.Text)
-                If nPosStartT > 0 Then nPos = -1
+                If nPosStartT > 0 Then nFound = -1
             End If
-            If nPos Then
+            If nFound Then
                 LstStyles.SelectedIndex = iT
                 TxtFound.Text = StrFind
                 Exit For
@@ -125,16 +125,16 @@ Partial Friend Class FrmSections
             StrFind = StrTb(2)
             If StrFind <> "" Then
                 nPosStartT = InStr(1, strOneLineT, StrFind, CompareMethod.Text)
-                If nPosStartT > 0 Then nPos = -1
+                If nPosStartT > 0 Then nFound = -1
             End If
-            If nPos Then
+            If nFound Then
                 LstStyles.SelectedIndex = iT
                 TxtFound.Text = StrFind
                 Exit For
             End If
         Next iT
 
-        RetF = nPos
+        RetF = nFound
         FindStrInStyleList = RetF
 
         If RetF = 0 Then TxtFound.Text = ""
@@ -281,7 +281,7 @@ Partial Friend Class FrmSections
         Dim strStyOneT As String = ""
         Dim nCheckT As Integer = 0
         Dim sBad As Short = 0
-        Dim nParList As Short = 0
+        Dim nFileNum As Short = 0
         Dim CrFileT As String = ""
 
         MaxSty = LstStyles.Items.Count
@@ -301,19 +301,19 @@ Partial Friend Class FrmSections
             strStyT = strStyOneT
         Next iT
 
-        nParList = FreeFile()
+        nFileNum = FreeFile()
         CrFileT = "StyleList.txt"
-        FileOpen(nParList, CrFileT, OpenMode.Output)
+        FileOpen(nFileNum, CrFileT, OpenMode.Output)
 
         ' One line per loaded style as "BngStyF = BngSty", followed by a total line.
         For iT = 0 To SoStysLoaded - 1
             strStyOneT = BngStyF(iT)
             strStyOneT = strStyOneT & " = " & BngSty(iT)
-            PrintLine(nParList, strStyOneT)
+            PrintLine(nFileNum, strStyOneT)
         Next iT
-        PrintLine(nParList, "Total = " & CStr(SoStysLoaded) & " styles.")
+        PrintLine(nFileNum, "Total = " & CStr(SoStysLoaded) & " styles.")
 
-        FileClose(nParList)
+        FileClose(nFileNum)
         MsgBox("Your Styles Listing is saved in the file named " & CrFileT, MsgBoxStyle.Information)
 
         ' The dialog is shown again after a duplicate so the highlighted row can be seen.
@@ -435,10 +435,10 @@ Partial Friend Class FrmSections
             End If
             SaveOldSlots()
         Else
-            GoTo CmdOK_Click_Exit
+            GoTo DoSectionOkClick_Exit
         End If
 
-CmdOK_Click_Exit:
+DoSectionOkClick_Exit:
         GlSectNo = GlSectNoOld
     End Sub
 
