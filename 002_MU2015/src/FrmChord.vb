@@ -216,7 +216,7 @@ L0:
             ClearMuFocusText()
         ElseIf (MCol = 4 Or MCol = 5) Then
             MyChar = Chr(keyAscii)
-            Pos1 = InStr(1, "0123456789", MyChar)
+            Pos1 = InStr(1, MUDrumMChs, MyChar)
             If Pos1 < 1 Then GoTo L0
             MSFlexGrid1.Text = MyChar
             CellChanged = -1
@@ -225,7 +225,7 @@ L0:
             ' The last grid row takes no Sty value.
             If MRow <> ListLen Then
                 MyChar = Chr(keyAscii)
-                Pos1 = InStr(1, "12345", MyChar)
+                Pos1 = InStr(1, MUStyleChs, MyChar)
                 If Pos1 < 1 Then GoTo L0
                 MSFlexGrid1.Text = MyChar
                 CellChanged = -1
@@ -261,7 +261,7 @@ L0:
                     keyAscii = 43
                 End If
                 MyChar = Chr(keyAscii)
-                Pos1 = InStr(1, "679AaBCcDdEeFfGg#bMmso+-", MyChar)
+                Pos1 = InStr(1, MUChordChs, MyChar)
                 If Pos1 < 1 Then GoTo L0
 
                 NewStr = MText & MyChar
@@ -503,7 +503,7 @@ L0:
         End While
         ' Dark red text marks data changed since the last Accept. CmdAcceptList sets it back to
         ' black.
-        If RcOk Then MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+        If RcOk Then MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
     End Sub
 	
     ''' <summary>
@@ -544,7 +544,7 @@ L0:
             End If
             SoC = SoC + 1
         End While
-        If RcOk Then MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+        If RcOk Then MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
     End Sub
 	
     ''' <summary>
@@ -585,7 +585,7 @@ L0:
             End If
             SoC = SoC + 1
         End While
-        If RcOk Then MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+        If RcOk Then MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
     End Sub
 
     ''' <summary>
@@ -693,7 +693,7 @@ L0:
         ' 53 after writing.
         If NoCode <> 0 Then MyVmCode = 53 ' giai ma
         LineNum = FreeFile()
-        FileOpen(LineNum, "Data.aco", OpenMode.Binary, OpenAccess.Read, OpenShare.LockWrite)
+        FileOpen(LineNum, DataName, OpenMode.Binary, OpenAccess.Read, OpenShare.LockWrite)
         ' aco ~ (Auto Chrod)
         BngChord1 = " "
         MyStr = ""
@@ -791,7 +791,7 @@ L0:
             End If
             ByteNo = ByteNo Mod &H100
             ' Reading stops after 260 records even if the file holds more.
-            If SttLine >= 260 Then Exit While
+            If SttLine >= GlMaxMsCnt Then Exit While
         End While
         ListMsCnt = SttLine
         FileClose(LineNum)
@@ -927,19 +927,19 @@ L0:
         If LenCh Then
             TriKiem1 = LCase(TriKiem1)
         Else
-            TriKiem = TriKiem & ".chd"
+            TriKiem = TriKiem & ChordExt
         End If
         On Error GoTo L0
         ' Data.aco is replaced before decoding, so a rejected file still overwrites the previous
         ' data file.
-        FileCopy(TriKiem, "Data.aco")
+        FileCopy(TriKiem, DataName)
         ' AutoMakeChord 0 makes DoCmdLoad require exactly SoMeasures records.
         AutoMakeChord = 0
         MsDataIsBusy = True
         MUsLoaded = 0
         kq = DoCmdLoad(-1)
         If kq Then
-            MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+            MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
             CmdSaveUsr.Enabled = False
         Else
             Ok2 = 0
@@ -988,16 +988,16 @@ L0:
         FirstLine = -1
         For KqR1 As Short = 0 To SoMax
             ENh = LstTemp.Items(KqR1)
-            DrNum = Mid$(ENh, 20, 1)
+            DrNum = Mid$(ENh, DrMPosInLine, 1)
             If DrNum = 1 Then DrumSty = -1
 
             If DrumSty Then
                 If DrNum <> "2" And DrNum <> "1" And DrNum <> "7" And _
                    DrNum <> "6" And DrNum <> "8" Then
                     If (k Mod 2) = 0 Then
-                        Mid$(ENh, 20, 1) = "0"
+                        Mid$(ENh, DrMPosInLine, 1) = "0"
                     Else
-                        Mid$(ENh, 20, 1) = "5"
+                        Mid$(ENh, DrMPosInLine, 1) = "5"
                     End If
                     k = k + 1
                 Else
@@ -1006,12 +1006,12 @@ L0:
             End If
 
             Nact = Format(KqR1 + 1, "000")
-            Chord1 = Mid$(ENh, 6, 5)
-            Chord2 = Mid$(ENh, 13, 5)
-            DrNum0 = Mid$(ENh, 20, 1)
-            Stimu = Mid$(ENh, 24, 1)
-            DrNum = Mid$(ENh, 28, 1)
-            Dim LastStr As String = Mid$(ENh, 29, 10)
+            Chord1 = Mid$(ENh, Ch1PosInLine, 5)
+            Chord2 = Mid$(ENh, Ch2PosInLine, 5)
+            DrNum0 = Mid$(ENh, DrMPosInLine, 1)
+            Stimu = Mid$(ENh, InMPosInLine, 1)
+            DrNum = Mid$(ENh, StyPosInLine, 1)
+            Dim LastStr As String = Mid$(ENh, TxtPosInLine, 10)
             TriKiem = vbTab & Nact & vbTab & Chord1 _
                       & vbTab & Chord2 & vbTab & DrNum0 & vbTab & Stimu _
                       & vbTab & DrNum & vbTab & LastStr
@@ -1037,7 +1037,7 @@ L0:
         MSFlexGrid1.Col = 1
         MsDataIsBusy = False
         FrmMain.DefInstance.LstHa.SelectedIndex = 0
-        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
         CmdSaveUsr.Enabled = False
     End Sub
 	
@@ -1060,20 +1060,20 @@ L0:
         Dim KqR1 As Short
         For KqR1 = 0 To SoMax
             ENh = LstTemp.Items(KqR1)
-            DrNum = Mid$(ENh, 20, 1)
+            DrNum = Mid$(ENh, DrMPosInLine, 1)
             If (k Mod 2) = 0 Then
-                Mid$(ENh, 20, 1) = "0"
+                Mid$(ENh, DrMPosInLine, 1) = "0"
             Else
-                Mid$(ENh, 20, 1) = "5"
+                Mid$(ENh, DrMPosInLine, 1) = "5"
             End If
             k = k + 1
             Nact = Format(KqR1 + 1, "000")
-            Chord1 = Mid$(ENh, 6, 5)
-            Chord2 = Mid$(ENh, 13, 5)
-            DrNum0 = Mid$(ENh, 20, 1)
-            Stimu = Mid$(ENh, 24, 1)
-            DrNum = Mid$(ENh, 28, 1)
-            Dim LastStr As String = Mid$(ENh, 29, 10)
+            Chord1 = Mid$(ENh, Ch1PosInLine, 5)
+            Chord2 = Mid$(ENh, Ch2PosInLine, 5)
+            DrNum0 = Mid$(ENh, DrMPosInLine, 1)
+            Stimu = Mid$(ENh, InMPosInLine, 1)
+            DrNum = Mid$(ENh, StyPosInLine, 1)
+            Dim LastStr As String = Mid$(ENh, TxtPosInLine, 10)
             TriKiem = vbTab & Nact & vbTab & Chord1 _
                       & vbTab & Chord2 & vbTab & DrNum0 & vbTab & Stimu _
                       & vbTab & DrNum & vbTab & LastStr
@@ -1099,7 +1099,7 @@ L0:
         MSFlexGrid1.Col = 1
         MsDataIsBusy = False
         FrmMain.DefInstance.LstHa.SelectedIndex = 0
-        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
         CmdSaveUsr.Enabled = False
     End Sub
 	
@@ -1113,7 +1113,7 @@ L0:
         If IsBusy0 Or IsBusy1 Or IsBusy2 Or IsBusy3 Then Exit Sub
         If MsDataIsBusy Then Exit Sub
         Dim MMode As Integer = FrmMain.DefInstance.MMControl1.Mode
-        If MMode = 526 Then Exit Sub ' playing
+        If MMode = MCI_MODE_PLAY Then Exit Sub ' playing
         If MMode = 528 Then Exit Sub
         If FrmMain.DefInstance._CanGatOut_1.Enabled = False Then Exit Sub
         Dim MRow, kMRow As Short
@@ -1142,7 +1142,7 @@ L0:
         ' CmdS
         If IsBusy0 Or IsBusy1 Or IsBusy2 Or IsBusy3 Then Exit Sub
         Select Case FrmMain.DefInstance.MMControl1.Mode
-            Case 526
+            Case MCI_MODE_PLAY
                 FrmMain.DefInstance.TryToPause()
         End Select
     End Sub
@@ -1179,7 +1179,7 @@ L0:
 
         On Error GoTo L1
         ' Writing starts at byte 1 of the existing file.
-        FileOpen(FileNum, "Data.aco", OpenMode.Binary, OpenAccess.Write, OpenShare.LockRead)
+        FileOpen(FileNum, DataName, OpenMode.Binary, OpenAccess.Write, OpenShare.LockRead)
 
         LstTemp.Items.Clear()
         FrmMain.DefInstance.LstHa.Items.Clear()
@@ -1268,7 +1268,7 @@ L0:
         MyVmCode = 53 ' giai ma
         ' Save copies Data.aco, so it is enabled only now that the file matches the grid.
         CmdSaveUsr.Enabled = True
-        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(0)
+        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListSavedOkColor)
         ' A successful Accept also hides the form.
         CmdHide_Click(CmdHide, New System.EventArgs())
         Exit Sub
@@ -1303,12 +1303,12 @@ L1:
         LenCh = Len(TriKiem1)
         If LenCh Then
             TriKiem1 = LCase(TriKiem1)
-            If TriKiem1 <> ".chd" Then
+            If TriKiem1 <> ChordExt Then
                 MsgBox("Please use extension .chd for the filename to be saved. You can leave it blank to accept default extension.", MsgBoxStyle.Information)
                 Exit Sub
             End If
         Else
-            TriKiem = TriKiem & ".chd"
+            TriKiem = TriKiem & ChordExt
         End If
 
         On Error GoTo L0
@@ -1348,12 +1348,12 @@ L0:
         For KqR1 = 0 To SoMax
             ENh = LstTemp.Items(KqR1)
             Nact = Format(KqR1 + 1, "000")
-            Chord1 = Mid$(ENh, 6, 5)
-            Chord2 = Mid$(ENh, 13, 5)
-            DrNum0 = Mid$(ENh, 20, 1)
-            Stimu = Mid$(ENh, 24, 1)
-            DrNum = Mid$(ENh, 28, 1)
-            Dim LastStr As String = Mid$(ENh, 29, 10)
+            Chord1 = Mid$(ENh, Ch1PosInLine, 5)
+            Chord2 = Mid$(ENh, Ch2PosInLine, 5)
+            DrNum0 = Mid$(ENh, DrMPosInLine, 1)
+            Stimu = Mid$(ENh, InMPosInLine, 1)
+            DrNum = Mid$(ENh, StyPosInLine, 1)
+            Dim LastStr As String = Mid$(ENh, TxtPosInLine, 10)
             TriKiem = vbTab & Nact & vbTab & Chord1 _
                       & vbTab & Chord2 & vbTab & DrNum0 & vbTab & Stimu _
                       & vbTab & DrNum & vbTab & LastStr
@@ -1379,7 +1379,7 @@ L0:
         MSFlexGrid1.Col = 1
         MsDataIsBusy = False
         FrmMain.DefInstance.LstHa.SelectedIndex = 0
-        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
         CmdSaveUsr.Enabled = False
     End Sub
 	
@@ -1689,7 +1689,7 @@ L3:
     ''' </summary>
     Private Function SaveUsrList(ByRef UsrPath As String) As Short
         On Error GoTo L0
-        FileCopy("Data.aco", UsrPath)
+        FileCopy(DataName, UsrPath)
         SaveUsrList = -1
         Exit Function
 L0:
@@ -1857,7 +1857,7 @@ L0:
         If MsDataIsBusy Then Exit Sub
         If CellChanged = 0 Then Exit Sub
         CellChanged = 0
-        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
         DefInstance.CmdSaveUsr.Enabled = False
         MsCol = MSFlexGrid1.Col
         If MsCol <> 2 And MsCol <> 3 Then Exit Sub
@@ -2052,7 +2052,7 @@ L0:
                 MSFlexGrid1.Text = "5"
             End If
         Next iR1
-        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
     End Sub
 	
     ''' <summary>
@@ -2071,6 +2071,6 @@ L0:
                 MSFlexGrid1.Text = "5"
             End If
         Next iR1
-        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+        MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
     End Sub
 End Class
