@@ -1849,9 +1849,9 @@ L0:
     ''' ToMuChord's result, a single space when invalid.
     ''' </summary>
     Private Sub MSFlexGrid1_LeaveCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSFlexGrid1.LeaveCell
-        Dim MsCol, RcStr As Short
+        Dim MCol, RcStr As Short
         Dim StrPos, MuChord, OrgStr As String
-        MsCol = 0
+        MCol = 0
         OrgStr = ""
         MuChord = ""
         If MsDataIsBusy Then Exit Sub
@@ -1859,8 +1859,8 @@ L0:
         CellChanged = 0
         MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
         DefInstance.CmdSaveUsr.Enabled = False
-        MsCol = MSFlexGrid1.Col
-        If MsCol <> 2 And MsCol <> 3 Then Exit Sub
+        MCol = MSFlexGrid1.Col
+        If MCol <> 2 And MCol <> 3 Then Exit Sub
         OrgStr = Trim(MSFlexGrid1.Text)
         If OrgStr = "" Then Exit Sub
         MuChord = ToMuChord(OrgStr)
