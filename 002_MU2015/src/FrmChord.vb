@@ -127,14 +127,14 @@ Friend Class FrmChord
         Dim MyLen As Short
         MText = Trim(MSFlexGrid1.Text)
         MyLen = Len(MText)
-        If MCol = 1 Then Exit Sub
+        If MCol = MsCol Then Exit Sub
 
         ' Backspace drops one character from chord or comment cells. Chord cells on row ListMsCnt
         ' are left as they are.
         If keyCode = System.Windows.Forms.Keys.Back And Shift = 0 Then
             If MyLen > 0 Then
-                If (MCol = 2 Or MCol = 3 Or MCol = 7) Then
-                    If MCol = 7 Then GoTo SkipCheck1
+                If (MCol = H1Col Or MCol = H2Col Or MCol = TxCol) Then
+                    If MCol = TxCol Then GoTo SkipCheck1
                     If MRow = ListMsCnt Then GoTo L0
 SkipCheck1:
                     If MyLen > 1 Then
@@ -148,18 +148,18 @@ SkipCheck1:
             End If
         ElseIf keyCode = System.Windows.Forms.Keys.Enter And Shift = 2 Then
             ' Ctrl+Enter
-            If (MCol = 4 Or MCol = 5 Or MCol = 6) Then
+            If (MCol = DrCol Or MCol = InCol Or MCol = StCol) Then
                 ' Row 0 is the header row.
                 If MRow > 0 Then
                     DoDrumWizard(MRow, MCol)
                 End If
                 GoTo L0
-            ElseIf MCol = 2 Then
+            ElseIf MCol = H1Col Then
                 If MRow > 0 Then
                     DoChord1Wizard(MRow)
                 End If
                 GoTo L0
-            ElseIf MCol = 3 Then
+            ElseIf MCol = H2Col Then
                 If MRow > 0 Then
                     DoChord2Wizard(MRow)
                 End If
@@ -169,20 +169,20 @@ SkipCheck1:
             ClearMuFocusText()
         ElseIf keyCode = System.Windows.Forms.Keys.C And Shift = 2 Then
             ' Ctrl+C
-            If MCol = 4 Then
+            If MCol = DrCol Then
                 CopyDrumMsSel()
-            ElseIf MCol = 5 Then
+            ElseIf MCol = InCol Then
                 CopyInstMsSel()
-            ElseIf MCol = 2 Or MCol = 3 Then
+            ElseIf MCol = H1Col Or MCol = H2Col Then
                 CopyChordsSel()
             End If
         ElseIf keyCode = System.Windows.Forms.Keys.V And Shift = 2 Then
             ' Ctrl+V
-            If (MCol = 2 Or MCol = 3) Then
+            If (MCol = H1Col Or MCol = H2Col) Then
                 PastChordsSel()
-            ElseIf MCol = 4 Then
+            ElseIf MCol = DrCol Then
                 PastDrumMsSel()
-            ElseIf MCol = 5 Then
+            ElseIf MCol = InCol Then
                 PastInstMsSel()
             End If
         End If
@@ -196,7 +196,7 @@ L0:
         Dim Pos1 As Integer
         Dim MCol As Short
         MCol = MSFlexGrid1.Col
-        If MCol = 1 Then Exit Sub
+        If MCol = MsCol Then Exit Sub
         keyAscii = eventArgs.keyAscii
         ' Enter commits the cell through the LeaveCell handler, which validates and normalizes
         ' chord text.
@@ -214,14 +214,14 @@ L0:
 
         If keyAscii = 32 Then
             ClearMuFocusText()
-        ElseIf (MCol = 4 Or MCol = 5) Then
+        ElseIf (MCol = DrCol Or MCol = InCol) Then
             MyChar = Chr(keyAscii)
             Pos1 = InStr(1, MUDrumMChs, MyChar)
             If Pos1 < 1 Then GoTo L0
             MSFlexGrid1.Text = MyChar
             CellChanged = -1
             DisplayDrMode()
-        ElseIf MCol = 6 Then
+        ElseIf MCol = StCol Then
             ' The last grid row takes no Sty value.
             If MRow <> ListLen Then
                 MyChar = Chr(keyAscii)
@@ -236,7 +236,7 @@ L0:
             ' Input stops at BngColWidth, e.g. 5 characters for a chord and 10 for a comment.
             If MyLen >= BngColWidth(MCol) Then GoTo L0
 
-            If MCol = 7 Then
+            If MCol = TxCol Then
                 ' Comments
                 Select Case keyAscii
                     Case 3, 8, 10, 22, 27
@@ -279,23 +279,23 @@ L0:
     Private Sub GridWriteHeader()
         With MSFlexGrid1
             .Row = 0
-            .Col = 1
+            .Col = MsCol
             .Text = "MsNo"
-            .Col = 2
+            .Col = H1Col
             .Text = "Chord1"
-            .Col = 3
+            .Col = H2Col
             .Text = "Chord2"
-            .Col = 4
+            .Col = DrCol
             .Text = "Drum"
-            .Col = 5
+            .Col = InCol
             .Text = "Inst"
-            .Col = 6
+            .Col = StCol
             .Text = "Sty"
-            .Col = 7
+            .Col = TxCol
             .CellAlignment = 4
             .Text = "Comments"
             .Row = 1
-            .Col = 1
+            .Col = MsCol
         End With
     End Sub
 	
@@ -332,14 +332,14 @@ L0:
 
         ChordCnt = 0
         SoCotCopied = 0
-        If ColOne < 2 Or ColLast > 3 Then Exit Sub
+        If ColOne < H1Col Or ColLast > H2Col Then Exit Sub
 
         ' 1 means a single column and 2 means both. PastChordsSel picks its fill pattern from
         ' this.
         SoCotCopied = ColLast - ColOne + 1
         For Row1st = RowOne To RowLast
             For Col1st = ColOne To ColLast
-                If Col1st > 1 And Col1st < 4 Then
+                If Col1st > MsCol And Col1st < DrCol Then
                     BngChords(ChordCnt) = MSFlexGrid1.get_TextArray(faIndex(Row1st, Col1st))
                     ' The buffer holds at most 512 entries, indexes 0 to 511.
                     If ChordCnt < 511 Then
@@ -384,12 +384,12 @@ L0:
 
         DrumMCnt = 0
         SoDrMCopied = 0
-        If ColOne < 4 Or ColLast > 4 Then Exit Sub
+        If ColOne < DrCol Or ColLast > DrCol Then Exit Sub
 
         SoDrMCopied = 1
         For Row1st = RowOne To RowLast
             For Col1st = ColOne To ColLast
-                If Col1st = 4 Then
+                If Col1st = DrCol Then
                     BngDrumMs(DrumMCnt) = MSFlexGrid1.get_TextArray(faIndex(Row1st, Col1st))
                     If DrumMCnt < 511 Then
                         DrumMCnt = DrumMCnt + 1
@@ -432,12 +432,12 @@ L0:
 
         DrumMCnt = 0
         SoDrMCopied = 0
-        If ColOne < 5 Or ColLast > 5 Then Exit Sub
+        If ColOne < InCol Or ColLast > InCol Then Exit Sub
 
         SoDrMCopied = 1
         For Row1st = RowOne To RowLast
             For Col1st = ColOne To ColLast
-                If Col1st = 5 Then
+                If Col1st = InCol Then
                     BngDrumMs(DrumMCnt) = MSFlexGrid1.get_TextArray(faIndex(Row1st, Col1st))
                     If DrumMCnt < 511 Then
                         DrumMCnt = DrumMCnt + 1
@@ -463,7 +463,7 @@ L0:
         If SoCotCopied <> 1 And SoCotCopied <> 2 Then Exit Sub
         MRow = MSFlexGrid1.Row
         MCol = MSFlexGrid1.Col
-        If MCol < 2 Or MCol > 3 Then Exit Sub
+        If MCol < H1Col Or MCol > H2Col Then Exit Sub
         OKm1 = faIndex(MRow, MCol)
         LstRow = MSFlexGrid1.Rows - 1
         RcOk = 0
@@ -475,7 +475,7 @@ L0:
             If Not Kq1 Then Exit While
             ' KqR1: So Dong,KqC: So May
             If KqR1 > 0 And KqR1 < LstRow Then
-                If KqC1 = 2 Or KqC1 = 3 Then
+                If KqC1 = H1Col Or KqC1 = H2Col Then
                     If SoCotCopied = 1 Then
                         If KqC1 = MCol Then
                             BngColor = -1
@@ -518,7 +518,7 @@ L0:
         If SoDrMCopied <> 1 Then Exit Sub
         MRow = MSFlexGrid1.Row
         MCol = MSFlexGrid1.Col
-        If MCol <> 4 Then Exit Sub
+        If MCol <> DrCol Then Exit Sub
         OKm1 = faIndex(MRow, MCol)
         LstRow = MSFlexGrid1.Rows - 1
         RcOk = 0
@@ -530,7 +530,7 @@ L0:
             If Not Kq1 Then Exit While
             ' KqR1: So Dong,KqC: So May
             If KqR1 > 0 And KqR1 <= LstRow Then
-                If KqC1 = 4 Then
+                If KqC1 = DrCol Then
                     MSFlexGrid1.set_TextArray(cIndex, BngDrumMs(SoM))
                     RcOk = -1
                     If SoM < DrumMCnt - 1 Then
@@ -559,7 +559,7 @@ L0:
         If SoDrMCopied <> 1 Then Exit Sub
         MRow = MSFlexGrid1.Row
         MCol = MSFlexGrid1.Col
-        If MCol <> 5 Then Exit Sub
+        If MCol <> InCol Then Exit Sub
         OKm1 = faIndex(MRow, MCol)
         LstRow = MSFlexGrid1.Rows - 1
         RcOk = 0
@@ -571,7 +571,7 @@ L0:
             If Not Kq1 Then Exit While
             ' KqR1: So Dong,KqC: So May
             If KqR1 > 0 And KqR1 <= LstRow Then
-                If KqC1 = 5 Then
+                If KqC1 = InCol Then
                     MSFlexGrid1.set_TextArray(cIndex, BngDrumMs(SoM))
                     RcOk = -1
                     If SoM < DrumMCnt - 1 Then
@@ -641,22 +641,22 @@ L0:
         MCol = MSFlexGrid1.Col
         LstRow = MSFlexGrid1.Rows - 1
 
-        If MCol = 1 Then
+        If MCol = MsCol Then
             ' So May khong cho xoa
-        ElseIf MCol = 4 Then
+        ElseIf MCol = DrCol Then
             MSFlexGrid1.Text = "0"
             CellChanged = -1
             DisplayDrMode()
-        ElseIf MCol = 5 Then
+        ElseIf MCol = InCol Then
             MSFlexGrid1.Text = "0"
             CellChanged = -1
             DisplayDrMode()
         Else
-            If MCol = 6 And MRow = 1 Then
+            If MCol = StCol And MRow = 1 Then
                 GoTo L0
             ElseIf MRow = LstRow Then
-                If (MCol = 2 Or MCol = 3) Then GoTo L0
-                If MCol = 6 Then GoTo L0
+                If (MCol = H1Col Or MCol = H2Col) Then GoTo L0
+                If MCol = StCol Then GoTo L0
             End If
             MSFlexGrid1.Text = ""
             CellChanged = -1
@@ -762,13 +762,13 @@ L0:
                     If FirstLine Then
                         FirstLine = 0
                         With MSFlexGrid1
-                            .set_TextArray(faIndex(1, 1), TriKiem)
-                            .set_TextArray(faIndex(1, 2), Chord1)
-                            .set_TextArray(faIndex(1, 3), Chord2)
-                            .set_TextArray(faIndex(1, 4), DrNum0)
-                            .set_TextArray(faIndex(1, 5), DrNum)
-                            .set_TextArray(faIndex(1, 6), InMode)
-                            .set_TextArray(faIndex(1, 7), DaPath)
+                            .set_TextArray(faIndex(1, MsCol), TriKiem)
+                            .set_TextArray(faIndex(1, H1Col), Chord1)
+                            .set_TextArray(faIndex(1, H2Col), Chord2)
+                            .set_TextArray(faIndex(1, DrCol), DrNum0)
+                            .set_TextArray(faIndex(1, InCol), DrNum)
+                            .set_TextArray(faIndex(1, StCol), InMode)
+                            .set_TextArray(faIndex(1, TxCol), DaPath)
                         End With
                     Else
                         With MSFlexGrid1
@@ -815,7 +815,7 @@ L0:
                 End If
             End If
             MSFlexGrid1.Row = 1
-            MSFlexGrid1.Col = 1
+            MSFlexGrid1.Col = MsCol
             FrmMain.DefInstance.LstHa.SelectedIndex = 0
         End If
 
@@ -856,13 +856,13 @@ L0:
             Dim ChComment As String
             Dim MyLine As String
             With MSFlexGrid1
-                MsNum = .get_TextArray(faIndex(MRow1, 1))
-                Chord1 = .get_TextArray(faIndex(MRow1, 2))
-                Chord2 = .get_TextArray(faIndex(MRow1, 3))
-                DrNum0 = .get_TextArray(faIndex(MRow1, 4))
-                DrNum = .get_TextArray(faIndex(MRow1, 5))
-                InMode = .get_TextArray(faIndex(MRow1, 6))
-                ChComment = .get_TextArray(faIndex(MRow1, 7))
+                MsNum = .get_TextArray(faIndex(MRow1, MsCol))
+                Chord1 = .get_TextArray(faIndex(MRow1, H1Col))
+                Chord2 = .get_TextArray(faIndex(MRow1, H2Col))
+                DrNum0 = .get_TextArray(faIndex(MRow1, DrCol))
+                DrNum = .get_TextArray(faIndex(MRow1, InCol))
+                InMode = .get_TextArray(faIndex(MRow1, StCol))
+                ChComment = .get_TextArray(faIndex(MRow1, TxCol))
             End With
             While Len(Chord1) < 5
                 Chord1 = Chord1 & " "
@@ -1018,13 +1018,13 @@ L0:
             If FirstLine Then
                 FirstLine = 0
                 With MSFlexGrid1
-                    .set_TextArray(faIndex(1, 1), Nact)
-                    .set_TextArray(faIndex(1, 2), Chord1)
-                    .set_TextArray(faIndex(1, 3), Chord2)
-                    .set_TextArray(faIndex(1, 4), DrNum0)
-                    .set_TextArray(faIndex(1, 5), Stimu)
-                    .set_TextArray(faIndex(1, 6), DrNum)
-                    .set_TextArray(faIndex(1, 7), LastStr)
+                    .set_TextArray(faIndex(1, MsCol), Nact)
+                    .set_TextArray(faIndex(1, H1Col), Chord1)
+                    .set_TextArray(faIndex(1, H2Col), Chord2)
+                    .set_TextArray(faIndex(1, DrCol), DrNum0)
+                    .set_TextArray(faIndex(1, InCol), Stimu)
+                    .set_TextArray(faIndex(1, StCol), DrNum)
+                    .set_TextArray(faIndex(1, TxCol), LastStr)
                 End With
             Else
                 With MSFlexGrid1
@@ -1034,7 +1034,7 @@ L0:
             FrmMain.DefInstance.LstHa.Items.Add(Microsoft.VisualBasic.Left(ENh, 16))
         Next KqR1
         MSFlexGrid1.Row = 1
-        MSFlexGrid1.Col = 1
+        MSFlexGrid1.Col = MsCol
         MsDataIsBusy = False
         FrmMain.DefInstance.LstHa.SelectedIndex = 0
         MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
@@ -1080,13 +1080,13 @@ L0:
             If FirstLine Then
                 FirstLine = 0
                 With MSFlexGrid1
-                    .set_TextArray(faIndex(1, 1), Nact)
-                    .set_TextArray(faIndex(1, 2), Chord1)
-                    .set_TextArray(faIndex(1, 3), Chord2)
-                    .set_TextArray(faIndex(1, 4), DrNum0)
-                    .set_TextArray(faIndex(1, 5), Stimu)
-                    .set_TextArray(faIndex(1, 6), DrNum)
-                    .set_TextArray(faIndex(1, 7), LastStr)
+                    .set_TextArray(faIndex(1, MsCol), Nact)
+                    .set_TextArray(faIndex(1, H1Col), Chord1)
+                    .set_TextArray(faIndex(1, H2Col), Chord2)
+                    .set_TextArray(faIndex(1, DrCol), DrNum0)
+                    .set_TextArray(faIndex(1, InCol), Stimu)
+                    .set_TextArray(faIndex(1, StCol), DrNum)
+                    .set_TextArray(faIndex(1, TxCol), LastStr)
                 End With
             Else
                 With MSFlexGrid1
@@ -1096,7 +1096,7 @@ L0:
             FrmMain.DefInstance.LstHa.Items.Add(Microsoft.VisualBasic.Left(ENh, 16))
         Next KqR1
         MSFlexGrid1.Row = 1
-        MSFlexGrid1.Col = 1
+        MSFlexGrid1.Col = MsCol
         MsDataIsBusy = False
         FrmMain.DefInstance.LstHa.SelectedIndex = 0
         MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
@@ -1193,7 +1193,7 @@ L0:
             ' in the list lines.
             DatPath = Format(SoByte1, "000")
             Chord5 = Format(SoByte1 + 1, "000")
-            Ktra = MSFlexGrid1.get_TextArray(faIndex(DauChm, 2))
+            Ktra = MSFlexGrid1.get_TextArray(faIndex(DauChm, H1Col))
             Chord1 = Trim(Ktra)
             While Len(Chord1) < 5
                 Chord1 = Chord1 & " "
@@ -1206,7 +1206,7 @@ L0:
                 GoTo L1
             End If
 
-            Ktra = MSFlexGrid1.get_TextArray(faIndex(DauChm, 3))
+            Ktra = MSFlexGrid1.get_TextArray(faIndex(DauChm, H2Col))
             Chord2 = Trim(Ktra)
             While Len(Chord2) < 5
                 Chord2 = Chord2 & " "
@@ -1216,11 +1216,11 @@ L0:
                 MsgBox("Error Converting Chord2 <" & Chord4 & ">", MsgBoxStyle.Critical)
                 GoTo L1
             End If
-            Dr0 = MSFlexGrid1.get_TextArray(faIndex(DauChm, 4))
-            Dr = MSFlexGrid1.get_TextArray(faIndex(DauChm, 5))
+            Dr0 = MSFlexGrid1.get_TextArray(faIndex(DauChm, DrCol))
+            Dr = MSFlexGrid1.get_TextArray(faIndex(DauChm, InCol))
             ' InitChStyle
-            InitChStyle = Trim(MSFlexGrid1.get_TextArray(faIndex(DauChm, 6)))
-            ChordComment = MSFlexGrid1.get_TextArray(faIndex(DauChm, 7))
+            InitChStyle = Trim(MSFlexGrid1.get_TextArray(faIndex(DauChm, StCol)))
+            ChordComment = MSFlexGrid1.get_TextArray(faIndex(DauChm, TxCol))
             ' Comments are padded to at least 10 characters. KeyPress caps them at 10, because a
             ' longer comment makes the record exceed 35 characters and DoCmdLoad rejects it.
             While Len(ChordComment) < 10
@@ -1360,13 +1360,13 @@ L0:
             If FirstLine Then
                 FirstLine = 0
                 With MSFlexGrid1
-                    .set_TextArray(faIndex(1, 1), Nact)
-                    .set_TextArray(faIndex(1, 2), Chord1)
-                    .set_TextArray(faIndex(1, 3), Chord2)
-                    .set_TextArray(faIndex(1, 4), DrNum0)
-                    .set_TextArray(faIndex(1, 5), Stimu)
-                    .set_TextArray(faIndex(1, 6), DrNum)
-                    .set_TextArray(faIndex(1, 7), LastStr)
+                    .set_TextArray(faIndex(1, MsCol), Nact)
+                    .set_TextArray(faIndex(1, H1Col), Chord1)
+                    .set_TextArray(faIndex(1, H2Col), Chord2)
+                    .set_TextArray(faIndex(1, DrCol), DrNum0)
+                    .set_TextArray(faIndex(1, InCol), Stimu)
+                    .set_TextArray(faIndex(1, StCol), DrNum)
+                    .set_TextArray(faIndex(1, TxCol), LastStr)
                 End With
             Else
                 With MSFlexGrid1
@@ -1376,7 +1376,7 @@ L0:
             FrmMain.DefInstance.LstHa.Items.Add(Microsoft.VisualBasic.Left(ENh, 16))
         Next KqR1
         MSFlexGrid1.Row = 1
-        MSFlexGrid1.Col = 1
+        MSFlexGrid1.Col = MsCol
         MsDataIsBusy = False
         FrmMain.DefInstance.LstHa.SelectedIndex = 0
         MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
@@ -1717,21 +1717,21 @@ L0:
         MSFlexGrid1_LeaveCell(MSFlexGrid1, New System.EventArgs())
         MsDataIsBusy = True
         ' Measure 001 must have a Chord1.
-        BngHa = Trim(MSFlexGrid1.get_TextArray(faIndex(1, 2)))
+        BngHa = Trim(MSFlexGrid1.get_TextArray(faIndex(1, H1Col)))
         If BngHa = "" Then
             MsgBox("The Chord1 in the measure 001 cannot be empty. Please enter some valid chord string here.", MsgBoxStyle.Critical)
             MSFlexGrid1.Row = 1
-            MSFlexGrid1.Col = 2
+            MSFlexGrid1.Col = H1Col
             MakeSelCellVisible()
             MsDataIsBusy = False
             Exit Sub
         End If
 
-        BngHa = Trim(MSFlexGrid1.get_TextArray(faIndex(1, 6)))
+        BngHa = Trim(MSFlexGrid1.get_TextArray(faIndex(1, StCol)))
         If BngHa = "" Then
             MsgBox("The Sty in the measure 001 cannot be empty. Please enter some valid value here.", MsgBoxStyle.Critical)
             MSFlexGrid1.Row = 1
-            MSFlexGrid1.Col = 6
+            MSFlexGrid1.Col = StCol
             MakeSelCellVisible()
             MsDataIsBusy = False
             Exit Sub
@@ -1799,27 +1799,27 @@ L0:
                 .set_ColAlignment(6, 1)
                 .set_ColAlignment(7, 1)
                 .Row = 0
-                .Col = 1
+                .Col = MsCol
                 .Text = "MsNo"
-                .Col = 2
+                .Col = H1Col
                 .Text = "Chord1"
-                .Col = 3
+                .Col = H2Col
                 .Text = "Chord2"
-                .Col = 4
+                .Col = DrCol
                 .Text = "Drum"
-                .Col = 5
+                .Col = InCol
                 .Text = "Inst"
-                .Col = 6
+                .Col = StCol
                 .Text = "Sty"
-                .Col = 7
+                .Col = TxCol
                 .Text = "Comments"
-                .Col = 1
+                .Col = MsCol
                 For RowNum = 1 To ListLen
                     .Row = RowNum
                     .Text = Format(RowNum, "000")
                 Next RowNum
                 .Row = 1
-                .Col = 1
+                .Col = MsCol
             End With
         End If
     End Sub
@@ -1860,7 +1860,7 @@ L0:
         MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
         DefInstance.CmdSaveUsr.Enabled = False
         MCol = MSFlexGrid1.Col
-        If MCol <> 2 And MCol <> 3 Then Exit Sub
+        If MCol <> H1Col And MCol <> H2Col Then Exit Sub
         OrgStr = Trim(MSFlexGrid1.Text)
         If OrgStr = "" Then Exit Sub
         MuChord = ToMuChord(OrgStr)
@@ -1910,8 +1910,8 @@ L0:
         Dim TestNext, MsRow As Short
         If MsDataIsBusy Then Exit Sub
         MsRow = MSFlexGrid1.Row
-        Yt20 = Trim(MSFlexGrid1.get_TextArray(faIndex(MsRow, 4)))
-        Yt22 = Trim(MSFlexGrid1.get_TextArray(faIndex(MsRow, 5)))
+        Yt20 = Trim(MSFlexGrid1.get_TextArray(faIndex(MsRow, DrCol)))
+        Yt22 = Trim(MSFlexGrid1.get_TextArray(faIndex(MsRow, InCol)))
         TestNext = 0
         DrLed3 = ""
         If StyMode = 0 Then
@@ -2043,7 +2043,7 @@ L0:
     Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click
         Dim iR1, LstRow As Short
         LstRow = MSFlexGrid1.Rows - 1
-        MSFlexGrid1.Col = 4
+        MSFlexGrid1.Col = DrCol
         For iR1 = 1 To LstRow
             MSFlexGrid1.Row = iR1
             If (iR1 Mod 2) Then
@@ -2062,7 +2062,7 @@ L0:
     Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
         Dim iR1, LstRow As Short
         LstRow = MSFlexGrid1.Rows - 1
-        MSFlexGrid1.Col = 5
+        MSFlexGrid1.Col = InCol
         For iR1 = 1 To LstRow
             MSFlexGrid1.Row = iR1
             If (iR1 Mod 2) Then
