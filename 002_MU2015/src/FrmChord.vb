@@ -458,7 +458,7 @@ L0:
     Private Sub PastChordsSel()
         Dim MIndex, MCol, Kq1, KqR1, KqC1 As Short
         Dim cIndex, S0, S1, OKm1, SoM, SoC As Integer
-        Dim MRow, RcOk, LstRow, cRow, BngColor As Short
+        Dim MRow, RcOk, LstRow, cRow, TakesValue As Short
         If ChordCnt = 0 Then Exit Sub
         If SoCotCopied <> 1 And SoCotCopied <> 2 Then Exit Sub
         MRow = MSFlexGrid1.Row
@@ -478,15 +478,15 @@ L0:
                 If KqC1 = H1Col Or KqC1 = H2Col Then
                     If SoCotCopied = 1 Then
                         If KqC1 = MCol Then
-                            BngColor = -1
+                            TakesValue = -1
                         Else
-                            BngColor = 0
+                            TakesValue = 0
                         End If
                     Else
-                        BngColor = -1
+                        TakesValue = -1
                     End If
                     ' -1 marks a cell that takes the next buffered value.
-                    If BngColor Then
+                    If TakesValue Then
                         MSFlexGrid1.set_TextArray(cIndex, BngChords(SoM))
                         RcOk = -1
                         If SoM < ChordCnt - 1 Then
@@ -513,7 +513,7 @@ L0:
     Private Sub PastDrumMsSel()
         Dim MIndex, MCol, Kq1, KqR1, KqC1 As Short
         Dim cIndex, S0, S1, OKm1, SoM, SoC As Integer
-        Dim MRow, RcOk, LstRow, cRow, BngColor As Short
+        Dim MRow, RcOk, LstRow, cRow, TakesValue As Short
         If DrumMCnt = 0 Then Exit Sub
         If SoDrMCopied <> 1 Then Exit Sub
         MRow = MSFlexGrid1.Row
@@ -554,7 +554,7 @@ L0:
     Private Sub PastInstMsSel()
         Dim MIndex, MCol, Kq1, KqR1, KqC1 As Short
         Dim cIndex, S0, S1, OKm1, SoM, SoC As Integer
-        Dim MRow, RcOk, LstRow, cRow, BngColor As Short
+        Dim MRow, RcOk, LstRow, cRow, TakesValue As Short
         If DrumMCnt = 0 Then Exit Sub
         If SoDrMCopied <> 1 Then Exit Sub
         MRow = MSFlexGrid1.Row
@@ -671,8 +671,8 @@ L0:
     Public Function DoCmdLoad(ByVal NoCode As Short) As Short
         Dim TriKiem0 As String = ""
         Dim BngChord1, LstStr, GridStr As String
-        Dim MyStr, TriKiem, DrNum0, DrLed3, DrNum, ChPart, Chord1, Chord2, InMode, DaPath As String
-        Dim ByteNo, Bytes1, LineNum, SttLine, FirstLine, TriKiem1, kq, LoadErr As Short
+        Dim MyStr, TriKiem, DrNum0, DrLed3, DrNum, ChPart, Chord1, Chord2, InMode, ChComment As String
+        Dim ByteNo, Bytes1, FileNum, SttLine, FirstLine, TriKiem1, kq, LoadErr As Short
         Dim SttPos, SoByte1 As Integer
         If Testing And FrmMain.DefInstance.CmdTestOut.Enabled Then
             FrmMain.DefInstance.CmdTestOut_Click(FrmMain.DefInstance.CmdTestOut, New System.EventArgs())
@@ -692,19 +692,19 @@ L0:
         ' With NoCode zero, MyVmCode keeps whatever value it already had. CmdAcceptList sets it to
         ' 53 after writing.
         If NoCode <> 0 Then MyVmCode = 53 ' giai ma
-        LineNum = FreeFile()
-        FileOpen(LineNum, DataName, OpenMode.Binary, OpenAccess.Read, OpenShare.LockWrite)
+        FileNum = FreeFile()
+        FileOpen(FileNum, DataName, OpenMode.Binary, OpenAccess.Read, OpenShare.LockWrite)
         ' aco ~ (Auto Chrod)
         BngChord1 = " "
         MyStr = ""
         SttLine = 0
         SttPos = 1
         FirstLine = -1
-        While Not EOF(LineNum)
+        While Not EOF(FileNum)
             ' The string is reset to one character before each read, so FileGet takes a single
             ' byte at SttPos.
             BngChord1 = "1"
-            FileGet(LineNum, BngChord1, SttPos, False)
+            FileGet(FileNum, BngChord1, SttPos, False)
             SttPos = SttPos + 1
             ByteNo = ByteNo + 3
             ' This mirrors the encoding in CmdAcceptList. The key is MyVmCode plus a counter that
@@ -750,13 +750,13 @@ L0:
 
                     InMode = Mid(MyStr, 23, 1)
                     If InMode = "0" Then InMode = " "
-                    DaPath = Mid(MyStr, 25, 10)
+                    ChComment = Mid(MyStr, 25, 10)
 
                     LstStr = TriKiem & "  " & Chord1 & "  " & Chord2 & _
-                            "  " & DrNum0 & "   " & DrNum & "   " & InMode & DaPath
+                            "  " & DrNum0 & "   " & DrNum & "   " & InMode & ChComment
                     ' The leading tab skips fixed column 0.
                     GridStr = vbTab & TriKiem & vbTab & Chord1 & vbTab & Chord2 & _
-                                vbTab & DrNum0 & vbTab & DrNum & vbTab & InMode & vbTab & DaPath
+                                vbTab & DrNum0 & vbTab & DrNum & vbTab & InMode & vbTab & ChComment
                     ' Row 1 already exists after ClearMsData (Rows = 2). The first record fills it
                     ' and later records are appended.
                     If FirstLine Then
@@ -768,7 +768,7 @@ L0:
                             .set_TextArray(faIndex(1, DrCol), DrNum0)
                             .set_TextArray(faIndex(1, InCol), DrNum)
                             .set_TextArray(faIndex(1, StCol), InMode)
-                            .set_TextArray(faIndex(1, TxCol), DaPath)
+                            .set_TextArray(faIndex(1, TxCol), ChComment)
                         End With
                     Else
                         With MSFlexGrid1
@@ -794,7 +794,7 @@ L0:
             If SttLine >= GlMaxMsCnt Then Exit While
         End While
         ListMsCnt = SttLine
-        FileClose(LineNum)
+        FileClose(FileNum)
         If LoadErr Then
             ClearMsData()
             LstTemp.Items.Clear()
@@ -842,14 +842,14 @@ L0:
     ''' MsDataIsBusy is set, and both exits clear it.
     ''' </summary>
     Private Sub CmdExport_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdExport.Click
-        Dim MRow As Short = MSFlexGrid1.Rows
-        If MRow < 2 Then Exit Sub
+        Dim RowCnt As Short = MSFlexGrid1.Rows
+        If RowCnt < 2 Then Exit Sub
         On Error GoTo L0
         Dim MsLine, MRow1 As Short
         Dim FileNum As Short = FreeFile()
         FileOpen(FileNum, "ChordList.txt", OpenMode.Output)
         MsDataIsBusy = True
-        For MRow1 = 1 To MRow - 1
+        For MRow1 = 1 To RowCnt - 1
             Dim MsNum As String
             Dim Chord1, Chord2 As String
             Dim DrNum0, DrNum, InMode As String
@@ -982,7 +982,7 @@ L0:
         MsDataIsBusy = True
         ClearMsData()
         Dim k, DrumSty, FirstLine As Short
-        Dim Chord1, Chord2, DrNum0, DrNum, ENh, Stimu, Nact, TriKiem As String
+        Dim Chord1, Chord2, DrNum0, DrNum, ENh, InstNum, MsNum, TriKiem As String
         k = 0
         DrumSty = 0
         FirstLine = -1
@@ -1005,24 +1005,24 @@ L0:
                 End If
             End If
 
-            Nact = Format(KqR1 + 1, "000")
+            MsNum = Format(KqR1 + 1, "000")
             Chord1 = Mid$(ENh, Ch1PosInLine, 5)
             Chord2 = Mid$(ENh, Ch2PosInLine, 5)
             DrNum0 = Mid$(ENh, DrMPosInLine, 1)
-            Stimu = Mid$(ENh, InMPosInLine, 1)
+            InstNum = Mid$(ENh, InMPosInLine, 1)
             DrNum = Mid$(ENh, StyPosInLine, 1)
             Dim LastStr As String = Mid$(ENh, TxtPosInLine, 10)
-            TriKiem = vbTab & Nact & vbTab & Chord1 _
-                      & vbTab & Chord2 & vbTab & DrNum0 & vbTab & Stimu _
+            TriKiem = vbTab & MsNum & vbTab & Chord1 _
+                      & vbTab & Chord2 & vbTab & DrNum0 & vbTab & InstNum _
                       & vbTab & DrNum & vbTab & LastStr
             If FirstLine Then
                 FirstLine = 0
                 With MSFlexGrid1
-                    .set_TextArray(faIndex(1, MsCol), Nact)
+                    .set_TextArray(faIndex(1, MsCol), MsNum)
                     .set_TextArray(faIndex(1, H1Col), Chord1)
                     .set_TextArray(faIndex(1, H2Col), Chord2)
                     .set_TextArray(faIndex(1, DrCol), DrNum0)
-                    .set_TextArray(faIndex(1, InCol), Stimu)
+                    .set_TextArray(faIndex(1, InCol), InstNum)
                     .set_TextArray(faIndex(1, StCol), DrNum)
                     .set_TextArray(faIndex(1, TxCol), LastStr)
                 End With
@@ -1054,7 +1054,7 @@ L0:
         MsDataIsBusy = True
         ClearMsData()
         Dim k, FirstLine As Short
-        Dim Chord1, Chord2, DrNum0, DrNum, ENh, Stimu, Nact, TriKiem As String
+        Dim Chord1, Chord2, DrNum0, DrNum, ENh, InstNum, MsNum, TriKiem As String
         k = 0
         FirstLine = -1
         Dim KqR1 As Short
@@ -1067,24 +1067,24 @@ L0:
                 Mid$(ENh, DrMPosInLine, 1) = "5"
             End If
             k = k + 1
-            Nact = Format(KqR1 + 1, "000")
+            MsNum = Format(KqR1 + 1, "000")
             Chord1 = Mid$(ENh, Ch1PosInLine, 5)
             Chord2 = Mid$(ENh, Ch2PosInLine, 5)
             DrNum0 = Mid$(ENh, DrMPosInLine, 1)
-            Stimu = Mid$(ENh, InMPosInLine, 1)
+            InstNum = Mid$(ENh, InMPosInLine, 1)
             DrNum = Mid$(ENh, StyPosInLine, 1)
             Dim LastStr As String = Mid$(ENh, TxtPosInLine, 10)
-            TriKiem = vbTab & Nact & vbTab & Chord1 _
-                      & vbTab & Chord2 & vbTab & DrNum0 & vbTab & Stimu _
+            TriKiem = vbTab & MsNum & vbTab & Chord1 _
+                      & vbTab & Chord2 & vbTab & DrNum0 & vbTab & InstNum _
                       & vbTab & DrNum & vbTab & LastStr
             If FirstLine Then
                 FirstLine = 0
                 With MSFlexGrid1
-                    .set_TextArray(faIndex(1, MsCol), Nact)
+                    .set_TextArray(faIndex(1, MsCol), MsNum)
                     .set_TextArray(faIndex(1, H1Col), Chord1)
                     .set_TextArray(faIndex(1, H2Col), Chord2)
                     .set_TextArray(faIndex(1, DrCol), DrNum0)
-                    .set_TextArray(faIndex(1, InCol), Stimu)
+                    .set_TextArray(faIndex(1, InCol), InstNum)
                     .set_TextArray(faIndex(1, StCol), DrNum)
                     .set_TextArray(faIndex(1, TxCol), LastStr)
                 End With
@@ -1161,10 +1161,10 @@ L0:
     Private Sub CmdAcceptList_Click()
         ' Accept Measure list
         Dim ENh, Chord1, Chord2, Chord3, Chord4 As String
-        Dim Chord5 As String
+        Dim MsNum As String
         Dim ChordComment, InitChStyle As String
-        Dim DatPath, Dr0, Dr, DrSty, OsMoDr As String
-        Dim InMode As String
+        Dim FileMsNum, Dr0, Dr, DrSty, OsMoDr As String
+        Dim LstStr As String
         Dim Ktra As String
         Dim MyChar As String
         Dim Mypos As Integer
@@ -1189,10 +1189,10 @@ L0:
         Bytes = 1
         Mypos = 1
         For DauChm = 1 To ListLen
-            ' The stored number is 0-based (000 for measure 1). Chord5 is the 1-based number used
+            ' The stored number is 0-based (000 for measure 1). MsNum is the 1-based number used
             ' in the list lines.
-            DatPath = Format(SoByte1, "000")
-            Chord5 = Format(SoByte1 + 1, "000")
+            FileMsNum = Format(SoByte1, "000")
+            MsNum = Format(SoByte1 + 1, "000")
             Ktra = MSFlexGrid1.get_TextArray(faIndex(DauChm, H1Col))
             Chord1 = Trim(Ktra)
             While Len(Chord1) < 5
@@ -1231,19 +1231,19 @@ L0:
             OsMoDr = Dr
             ' A blank Sty is stored as "0", and DoCmdLoad shows "0" as blank again.
             If InitChStyle = "" Then
-                ENh = DatPath & ":" & Dr0 & ":" & Chord3 & ":" & DrSty & ":" & _
+                ENh = FileMsNum & ":" & Dr0 & ":" & Chord3 & ":" & DrSty & ":" & _
                       Chord4 & ":" & OsMoDr & ":0:" & ChordComment & ";"
-                InMode = Chord5 & "  " & Chord1 & "  " & Chord2 & "  " & Dr0 & "   " & _
+                LstStr = MsNum & "  " & Chord1 & "  " & Chord2 & "  " & Dr0 & "   " & _
                          Dr & "    " & ChordComment
             Else
-                ENh = DatPath & ":" & Dr0 & ":" & Chord3 & ":" & DrSty & ":" & _
+                ENh = FileMsNum & ":" & Dr0 & ":" & Chord3 & ":" & DrSty & ":" & _
                       Chord4 & ":" & OsMoDr & ":" & InitChStyle & ":" & ChordComment & ";"
-                InMode = Chord5 & "  " & Chord1 & "  " & Chord2 & "  " & Dr0 & "   " & _
+                LstStr = MsNum & "  " & Chord1 & "  " & Chord2 & "  " & Dr0 & "   " & _
                          Dr & "   " & InitChStyle & ChordComment
             End If
 
-            LstTemp.Items.Add(InMode)
-            FrmMain.DefInstance.LstHa.Items.Add(Microsoft.VisualBasic.Left(InMode, 16))
+            LstTemp.Items.Add(LstStr)
+            FrmMain.DefInstance.LstHa.Items.Add(Microsoft.VisualBasic.Left(LstStr, 16))
             ' Each character c is written as (Asc(c) + 53 + counter) mod 256. The counter starts
             ' at 1 and rises by 3 per byte, modulo 256, across the whole file. DoCmdLoad undoes
             ' this with the same start and step, so the two must change together. Example: the
@@ -1341,30 +1341,30 @@ L0:
         MsDataIsBusy = True
         ClearMsData()
         Dim k, FirstLine As Short
-        Dim Chord1, Chord2, DrNum0, DrNum, ENh, Stimu, Nact, TriKiem As String
+        Dim Chord1, Chord2, DrNum0, DrNum, ENh, InstNum, MsNum, TriKiem As String
         k = 0
         FirstLine = -1
         Dim KqR1 As Short
         For KqR1 = 0 To SoMax
             ENh = LstTemp.Items(KqR1)
-            Nact = Format(KqR1 + 1, "000")
+            MsNum = Format(KqR1 + 1, "000")
             Chord1 = Mid$(ENh, Ch1PosInLine, 5)
             Chord2 = Mid$(ENh, Ch2PosInLine, 5)
             DrNum0 = Mid$(ENh, DrMPosInLine, 1)
-            Stimu = Mid$(ENh, InMPosInLine, 1)
+            InstNum = Mid$(ENh, InMPosInLine, 1)
             DrNum = Mid$(ENh, StyPosInLine, 1)
             Dim LastStr As String = Mid$(ENh, TxtPosInLine, 10)
-            TriKiem = vbTab & Nact & vbTab & Chord1 _
-                      & vbTab & Chord2 & vbTab & DrNum0 & vbTab & Stimu _
+            TriKiem = vbTab & MsNum & vbTab & Chord1 _
+                      & vbTab & Chord2 & vbTab & DrNum0 & vbTab & InstNum _
                       & vbTab & DrNum & vbTab & LastStr
             If FirstLine Then
                 FirstLine = 0
                 With MSFlexGrid1
-                    .set_TextArray(faIndex(1, MsCol), Nact)
+                    .set_TextArray(faIndex(1, MsCol), MsNum)
                     .set_TextArray(faIndex(1, H1Col), Chord1)
                     .set_TextArray(faIndex(1, H2Col), Chord2)
                     .set_TextArray(faIndex(1, DrCol), DrNum0)
-                    .set_TextArray(faIndex(1, InCol), Stimu)
+                    .set_TextArray(faIndex(1, InCol), InstNum)
                     .set_TextArray(faIndex(1, StCol), DrNum)
                     .set_TextArray(faIndex(1, TxCol), LastStr)
                 End With
