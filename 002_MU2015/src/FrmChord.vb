@@ -1163,7 +1163,7 @@ L0:
         Dim ENh, Chord1, Chord2, Chord3, Chord4 As String
         Dim MsNum As String
         Dim ChordComment, InitChStyle As String
-        Dim FileMsNum, Dr0, Dr, DrSty, OsMoDr As String
+        Dim FileMsNum, Dr0, Dr, DrSty As String
         Dim LstStr As String
         Dim Ktra As String
         Dim MyChar As String
@@ -1228,16 +1228,15 @@ L0:
             End While
             ' Position 13 comes from BngMode1, filled when the file was loaded, not from the grid.
             DrSty = BngMode1(SoByte1)
-            OsMoDr = Dr
             ' A blank Sty is stored as "0", and DoCmdLoad shows "0" as blank again.
             If InitChStyle = "" Then
                 ENh = FileMsNum & ":" & Dr0 & ":" & Chord3 & ":" & DrSty & ":" & _
-                      Chord4 & ":" & OsMoDr & ":0:" & ChordComment & ";"
+                      Chord4 & ":" & Dr & ":0:" & ChordComment & ";"
                 LstStr = MsNum & "  " & Chord1 & "  " & Chord2 & "  " & Dr0 & "   " & _
                          Dr & "    " & ChordComment
             Else
                 ENh = FileMsNum & ":" & Dr0 & ":" & Chord3 & ":" & DrSty & ":" & _
-                      Chord4 & ":" & OsMoDr & ":" & InitChStyle & ":" & ChordComment & ";"
+                      Chord4 & ":" & Dr & ":" & InitChStyle & ":" & ChordComment & ";"
                 LstStr = MsNum & "  " & Chord1 & "  " & Chord2 & "  " & Dr0 & "   " & _
                          Dr & "   " & InitChStyle & ChordComment
             End If
@@ -1285,8 +1284,8 @@ L1:
     ''' dot appears, so "song.v2.chd" passes.
     ''' </summary>
     Private Sub CmdSaveUsr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSaveUsr.Click
-        Dim TriKiem, TriKiem1, Vb6YesNo As String
-        Dim BngVar1, LenCh, confirm, MyVar1 As Short
+        Dim TriKiem, TriKiem1 As String
+        Dim BngVar1, LenCh, confirm As Short
         TriKiem = TxtUsrList.Text
         LenCh = Len(TriKiem)
         If LenCh = 0 Then
@@ -1315,15 +1314,13 @@ L1:
         confirm = 1
         ' FileLen raises an error for a missing file, which jumps to L0 and saves without asking.
         If FileLen(TriKiem) > 0 Then
-            Vb6YesNo = "Overwrite " & TriKiem & " ?"
-            confirm = MsgBox(Vb6YesNo, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question)
+            confirm = MsgBox("Overwrite " & TriKiem & " ?", MsgBoxStyle.OkCancel Or MsgBoxStyle.Question)
             MSFlexGrid1.Refresh()
         End If
         ' OK returns 1 and Cancel returns 2.
         If confirm <> 1 Then Exit Sub ' value = 2 = cancel
 L0:
-        MyVar1 = SaveUsrList(TriKiem)
-        If Not MyVar1 Then
+        If Not SaveUsrList(TriKiem) Then
             MsgBox("Cannot save chord data as " & TriKiem, MsgBoxStyle.Critical)
         End If
     End Sub
@@ -1678,10 +1675,7 @@ L2:
             ii = ii + 1
         End While
 L3:
-        Dim ENh, TraVe As String
-        ENh = BngYt1 & KtC2 & KtC3 & KtC4 & KtC5
-        TraVe = ENh
-        ToMyForm = TraVe
+        ToMyForm = BngYt1 & KtC2 & KtC3 & KtC4 & KtC5
     End Function
 	
     ''' <summary>
