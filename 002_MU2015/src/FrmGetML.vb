@@ -55,31 +55,26 @@ Friend Class FrmGetML
     End Sub
 
     Private Sub CmdKeyDetect_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdKeyDetect.Click
-        Dim shellTask As Integer
+        Dim KeyFindSum As Integer
         Dim KyFindr As String
         Dim IV As Integer
-        Dim QMsg As Integer
-        Dim H As IntPtr
 
         ' Marks the key detector as the pending helper, so an error reply updates LblKeyFindInfo
         ' rather than the main window.
         CmdClickedID = 5 ' CmdKeyDetect
 
-        H = CmdMess.Handle
-        IV = H.ToInt32
-        QMsg = 3438
-        ' This sum goes to KeyFindr.exe as its third argument. For example, a handle of 1000 gives
-        ' 19962005 + 1000 + 3438 = 19966443. The variable is reused below for Shell's return
-        ' value.
-        shellTask = 19962005 + IV + QMsg 'xu ly sau de nhan message
+        IV = CmdMess.Handle.ToInt32
+        ' This sum (KeyFndCtrlCode + handle + ThisVersion) goes to KeyFindr.exe as its third
+        ' argument. For example, a handle of 1000 gives 19962005 + 1000 + 3438 = 19966443.
+        KeyFindSum = KeyFndCtrlCode + IV + ThisVersion 'xu ly sau de nhan message
 
         On Error GoTo L0
-        KyFindr = "KeyFindr.exe " & Format$(CmdMess.Handle.ToInt32, "") & " " & 3438 & " " & shellTask & " 0"
+        KyFindr = KeyDetectEx & " " & Format$(CmdMess.Handle.ToInt32, "") & " " & ThisVersion & " " & KeyFindSum & " 0"
         LblKeyFindInfo.Text = "KeyFinder started..."
         Me.LblKeyFindInfo.Refresh()
         MlMessTimeOut = 0
 
-        shellTask = Shell(KyFindr, AppWinStyle.Hide)
+        Shell(KyFindr, AppWinStyle.Hide)
 
         On Error GoTo 0
         TimerMlMess.Enabled = True
