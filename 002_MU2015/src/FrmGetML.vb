@@ -95,7 +95,7 @@ L0:
     ''' matched whole, so any modifier bit prevents a match.
     ''' </summary>
     Private Sub CmdMess_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles CmdMess.KeyUp
-        Dim FLen As Short
+        Dim FNum As Short
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim KeyVal As Long
         Dim ChVal As Short
@@ -124,14 +124,14 @@ L0:
             Case 46
                 KeyDetectEr = 0
                 LblKeyFindInfo.Text = "Key detection completed."
-                FLen = FreeFile()
+                FNum = FreeFile()
                 ' If KeyCode.dat cannot be read or parsed, ChVal stays 0 and the first key is
                 ' picked. A value outside 0..27 makes the assignment fail, and that is skipped.
                 ' Setting SelectedIndex also refreshes LblKey through CmbKey_SelectedIndexChanged.
                 On Error Resume Next
-                FileOpen(FLen, "KeyCode.dat", OpenMode.Input)
-                ChStr = LineInput(FLen)
-                FileClose(FLen)
+                FileOpen(FNum, KqKeyCodeFn, OpenMode.Input)
+                ChStr = LineInput(FNum)
+                FileClose(FNum)
                 ChVal = CShort(ChStr)
                 CmbKey.SelectedIndex = ChVal
                 CmbKey.Focus()
