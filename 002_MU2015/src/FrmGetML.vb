@@ -151,14 +151,14 @@ L0:
     Private Sub CmdGo_Click()
         Dim SHsum As Integer
         Dim QMesSum As String
-        Dim PaMesSum As String, NhMesSum As String, FlMesSum As String
+        Dim VolN As String, NhMesSum As String, FlMesSum As String
         Dim QuMesSum As String
         Dim TrackN As String
-        Dim FnX As String
-        Dim TempoN As String
+        Dim BeatsN As String
+        Dim TonicN As String
         Dim KeyDelt As String
-        Dim TransN As String
-        Dim TimeSignN As String
+        Dim TempoN As String
+        Dim X2N As String
         Dim TrType As String
         Dim ShellTask As Integer
         Dim i_time As Short
@@ -216,18 +216,18 @@ L0:
         End If
         SHsum += Val(TrackN)
 
-        FnX = " 4"
+        BeatsN = " 4"
         i_time = CmbTime.SelectedIndex
-        ' FnX stays " 4" if the item matches none of the four.
+        ' BeatsN stays " 4" if the item matches none of the four.
         TrStr = Trim$(CmbTime.Items(i_time))
-        If TrStr = "2/4" Then FnX = " 2"
-        If TrStr = "3/4" Then FnX = " 3"
-        If TrStr = "4/4" Then FnX = " 4"
-        If TrStr = "6/8" Then FnX = " 6"
-        SHsum += Val(FnX)
+        If TrStr = "2/4" Then BeatsN = " 2"
+        If TrStr = "3/4" Then BeatsN = " 3"
+        If TrStr = "4/4" Then BeatsN = " 4"
+        If TrStr = "6/8" Then BeatsN = " 6"
+        SHsum += Val(BeatsN)
 
         KeyDelt = " 0"
-        TempoN = " 60" ' mac dinh.
+        TonicN = " 60" ' mac dinh.
         i_time = CmbKey.SelectedIndex
         TrStr = Trim$(CmbKey.Items(i_time))
         sAutoMusicType = ""
@@ -236,102 +236,102 @@ L0:
         ' BgKeySig.
         Select Case TrStr
             Case "C  Major"
-                TempoN = " 60"
+                TonicN = " 60"
                 KeyDelt = " 0"
             Case "A  Minor"
-                TempoN = " 69"
+                TonicN = " 69"
                 KeyDelt = " 0"
             Case "G  Major"
-                TempoN = " 67"
+                TonicN = " 67"
                 KeyDelt = " 1"
             Case "E  Minor"
-                TempoN = " 64"
+                TonicN = " 64"
                 KeyDelt = " 1"
             Case "D  Major"
-                TempoN = " 62"
+                TonicN = " 62"
                 KeyDelt = " 2"
             Case "B  Minor"
-                TempoN = " 71"
+                TonicN = " 71"
                 KeyDelt = " 2"
             Case "A  Major"
-                TempoN = " 69"
+                TonicN = " 69"
                 KeyDelt = " 3"
             Case "F# Minor"
-                TempoN = " 66"
+                TonicN = " 66"
                 KeyDelt = " 3"
             Case "E  Major"
-                TempoN = " 64"
+                TonicN = " 64"
                 KeyDelt = " 4"
             Case "C# Minor"
-                TempoN = " 61"
+                TonicN = " 61"
                 KeyDelt = " 4"
             Case "B  Major"
-                TempoN = " 71"
+                TonicN = " 71"
                 KeyDelt = " 5"
             Case "G# Minor"
-                TempoN = " 68"
+                TonicN = " 68"
                 KeyDelt = " 5"
             Case "F# Major"
-                TempoN = " 66"
+                TonicN = " 66"
                 KeyDelt = " 6"
             Case "D# Minor"
-                TempoN = " 63"
+                TonicN = " 63"
                 KeyDelt = " 6"
             Case "C# Major"
-                TempoN = " 61"
+                TonicN = " 61"
                 KeyDelt = " 7"
             Case "A# Minor"
-                TempoN = " 70"
+                TonicN = " 70"
                 KeyDelt = " 7"
             Case "F  Major"
-                TempoN = " 65"
+                TonicN = " 65"
                 KeyDelt = " -1"
             Case "D  Minor"
-                TempoN = " 62"
+                TonicN = " 62"
                 KeyDelt = " -1"
             Case "Bb Major"
-                TempoN = " 70"
+                TonicN = " 70"
                 KeyDelt = " -2"
             Case "G  Minor"
-                TempoN = " 67"
+                TonicN = " 67"
                 KeyDelt = " -2"
             Case "Eb Major"
-                TempoN = " 63"
+                TonicN = " 63"
                 KeyDelt = " -3"
             Case "C  Minor"
-                TempoN = " 60"
+                TonicN = " 60"
                 KeyDelt = " -3"
             Case "Ab Major"
-                TempoN = " 68"
+                TonicN = " 68"
                 KeyDelt = " -4"
             Case "F  Minor"
-                TempoN = " 65"
+                TonicN = " 65"
                 KeyDelt = " -4"
             Case "Db Major"
-                TempoN = " 61"
+                TonicN = " 61"
                 KeyDelt = " -5"
             Case "Bb Minor"
-                TempoN = " 70"
+                TonicN = " 70"
                 KeyDelt = " -5"
             Case "Gb Major"
-                TempoN = " 66"
+                TonicN = " 66"
                 KeyDelt = " -6"
             Case "Eb Minor"
-                TempoN = " 63"
+                TonicN = " 63"
                 KeyDelt = " -6"
         End Select
-        SHsum += Val(TempoN) + Val(KeyDelt)
+        SHsum += Val(TonicN) + Val(KeyDelt)
 
-        TransN = " " & Format$(Val(Trim$(TxtTempo.Text)), "0")
-        SHsum += Val(TransN)
+        TempoN = " " & Format$(Val(Trim$(TxtTempo.Text)), "0")
+        SHsum += Val(TempoN)
         ' Only the Checked state sends 2. Indeterminate sends 1.
         If ChkNhan2.CheckState = 1 Then
-            TimeSignN = " 2"
+            X2N = " 2"
         Else
-            TimeSignN = " 1"
+            X2N = " 1"
         End If
 
-        SHsum += Val(TimeSignN)
+        SHsum += Val(X2N)
         TrType = " 1"
         SHsum += Val(TrType)
         FlMesSum = " " & Format$(Val(Trim$(TxtIntro.Text)), "0")
@@ -340,9 +340,9 @@ L0:
         QuMesSum = " " & Format$(Val(Trim$(TxtEnding.Text)), "0")
 
         SHsum += Val(QuMesSum)
-        PaMesSum = " " & Format$(Val(Trim$(TxtScaleVol.Text)), "0")
+        VolN = " " & Format$(Val(Trim$(TxtScaleVol.Text)), "0")
 
-        SHsum += Val(PaMesSum)
+        SHsum += Val(VolN)
 
         NhMesSum = " " & Format$(CmdMess.Handle.ToInt32, "")
 
@@ -354,9 +354,9 @@ L0:
         ' changed must also be added to SHsum.
         QMesSum = " " & Format$(SHsum, "")
 
-        ' Arguments are read by position: track, beats, KeyDelt, TempoN, TransN (the Tempo box),
+        ' Arguments are read by position: track, beats, KeyDelt, TonicN, TempoN (the Tempo box),
         ' x2 flag, TrType, intro, ending, volume, sum, handle, then the flag appended below.
-        TrStr = "GetMelo.exe " + TrackN + FnX + KeyDelt + TempoN + TransN + TimeSignN + TrType + FlMesSum + QuMesSum + PaMesSum + QMesSum + NhMesSum
+        TrStr = "GetMelo.exe " + TrackN + BeatsN + KeyDelt + TonicN + TempoN + X2N + TrType + FlMesSum + QuMesSum + VolN + QMesSum + NhMesSum
 
         ' Tag "1" is set only by CmdAutoMusic, right before this call, and Activated resets it to
         ' "0" on every showing.
