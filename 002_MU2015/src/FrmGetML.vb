@@ -356,7 +356,7 @@ L0:
 
         ' Arguments are read by position: track, beats, KeyDelt, TonicN, TempoN (the Tempo box),
         ' x2 flag, TrType, intro, ending, volume, sum, handle, then the flag appended below.
-        TrStr = "GetMelo.exe " + TrackN + BeatsN + KeyDelt + TonicN + TempoN + X2N + TrType + FlMesSum + QuMesSum + VolN + QMesSum + NhMesSum
+        TrStr = MyProg4 + " " + TrackN + BeatsN + KeyDelt + TonicN + TempoN + X2N + TrType + FlMesSum + QuMesSum + VolN + QMesSum + NhMesSum
 
         ' Tag "1" is set only by CmdAutoMusic, right before this call, and Activated resets it to
         ' "0" on every showing.
@@ -596,14 +596,12 @@ L0:
     Private Sub GetMlErrMess()
         Dim InMess As String = Space(128)
         Dim hFile As Integer
-        Dim Fname As String
         Dim LLen As Integer
 
-        Fname = "Error4.msg"
         LLen = 0
         ' Shows up to 120 characters of Error4.msg. When nothing is read, a generic message is
         ' shown instead.
-        hFile = lopen(Fname, 0) ' open to read only.
+        hFile = lopen(ErrPathName4, 0) ' open to read only.
         LLen = lread(hFile, InMess, 120) ' read size.
         lclose(hFile)
         If LLen > 0 Then
