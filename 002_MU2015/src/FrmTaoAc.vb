@@ -69,42 +69,40 @@ Friend Class FrmTaoAc
         Dim iMaxIndex As Short
 
         Dim GID As String
-        Dim GIndex As String
         Dim GStr As String
 
-        Dim GIndex2 As Short
+        Dim MsRow As Short
 
         ' Tag is read from the default instance, not Me. Its first character picks the target
         ' column ("1" or "2"), the second is skipped, and the rest is the row index: "2,14" gives
-        ' GID "2" and GIndex2 14. A non-numeric remainder makes CShort throw.
+        ' GID "2" and MsRow 14. A non-numeric remainder makes CShort throw.
         GID = DefInstance.Tag
         GID = VB.Left(GID, 1)
 
-        GIndex = Mid(DefInstance.Tag, 3)
-        GIndex2 = CShort(GIndex)
+        MsRow = CShort(Mid(DefInstance.Tag, 3))
 
         iMaxIndex = CShort(FrmChord.DefInstance.MSFlexGrid1.Rows - 1)
 
         ' The grid's last row is never written. For such an index the dialog stays open.
-        If GIndex2 < iMaxIndex Then
+        If MsRow < iMaxIndex Then
             ' Rebuilt here so the written text matches the current options even if no change event
             ' has run since Load.
             Call CreateChStr()
 
             GStr = Trim(Me.LblChStr.Text)
             If GID = "1" Then
-                Call FrmChord.DefInstance.MSFlexGrid1.set_TextArray(FrmChord.DefInstance.faIndex(GIndex2, 2), GStr)
+                Call FrmChord.DefInstance.MSFlexGrid1.set_TextArray(FrmChord.DefInstance.faIndex(MsRow, 2), GStr)
                 ' FromOle reads &H80 in BGR order, giving dark red (128, 0, 0).
                 FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
                 FrmChord.DefInstance.CmdSaveUsr.Enabled = False
             ElseIf GID = "2" Then
-                FrmChord.DefInstance.MSFlexGrid1.set_TextArray(FrmChord.DefInstance.faIndex(GIndex2, 3), GStr)
+                FrmChord.DefInstance.MSFlexGrid1.set_TextArray(FrmChord.DefInstance.faIndex(MsRow, 3), GStr)
                 FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
                 FrmChord.DefInstance.CmdSaveUsr.Enabled = False
             End If 'If GID = "1" Then
             ' For any GID other than "1" or "2" nothing is written, but the dialog still hides.
             Me.Hide()
-        End If  'If GIndex2 < iMaxIndex Then
+        End If  'If MsRow < iMaxIndex Then
     End Sub
 
     ''' <summary>
@@ -135,8 +133,8 @@ Friend Class FrmTaoAc
     ''' </summary>
     Private Sub CreateChStr()
         Dim ChordStr As String
-        Dim TStr1 As String
-        Dim TStr2 As String
+        Dim Aug5Str As String
+        Dim Dim5Str As String
         Dim RootStr As String
         Dim SharpFlatStr As String
         Dim MajMinSusStr As String
@@ -185,19 +183,19 @@ Friend Class FrmTaoAc
             OptionStr = "9"
         End If
 
-        TStr1 = ""
+        Aug5Str = ""
         If Me.OptAug5.Checked Then
-            TStr1 = "+"
+            Aug5Str = "+"
         End If
 
-        TStr2 = ""
+        Dim5Str = ""
         If Me.OptDim5.Checked Then
-            TStr2 = "-"
+            Dim5Str = "-"
         End If
 
         ' C, Sharp, Minor, Add7 and Aug5 give "C#m7+". With every group on None only the root
         ' remains, e.g. "A".
-        ChordStr = RootStr & SharpFlatStr & MajMinSusStr & OptionStr & TStr1 & TStr2
+        ChordStr = RootStr & SharpFlatStr & MajMinSusStr & OptionStr & Aug5Str & Dim5Str
 
         Me.LblChStr.Text = ChordStr
     End Sub
