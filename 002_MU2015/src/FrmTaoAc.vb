@@ -91,13 +91,13 @@ Friend Class FrmTaoAc
 
             GStr = Trim(Me.LblChStr.Text)
             If GID = "1" Then
-                Call FrmChord.DefInstance.MSFlexGrid1.set_TextArray(FrmChord.DefInstance.faIndex(MsRow, 2), GStr)
+                Call FrmChord.DefInstance.MSFlexGrid1.set_TextArray(FrmChord.DefInstance.faIndex(MsRow, H1Col), GStr)
                 ' FromOle reads &H80 in BGR order, giving dark red (128, 0, 0).
-                FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+                FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
                 FrmChord.DefInstance.CmdSaveUsr.Enabled = False
             ElseIf GID = "2" Then
-                FrmChord.DefInstance.MSFlexGrid1.set_TextArray(FrmChord.DefInstance.faIndex(MsRow, 3), GStr)
-                FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+                FrmChord.DefInstance.MSFlexGrid1.set_TextArray(FrmChord.DefInstance.faIndex(MsRow, H2Col), GStr)
+                FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
                 FrmChord.DefInstance.CmdSaveUsr.Enabled = False
             End If 'If GID = "1" Then
             ' For any GID other than "1" or "2" nothing is written, but the dialog still hides.
