@@ -97,29 +97,29 @@ Friend Class FrmDrFill
 	
 	' Also on VisibleChanged: under Mono without a window manager a shown form is never activated.
 	Private Sub FrmDrFill_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated, MyBase.VisibleChanged
-		Dim CalledByCode As String
+		Dim TagStr As String
 		Dim sRow As String
 		Dim sCol As String
-		Dim MinSwRow As Short
+		Dim SwRowEnd As Short
 		
 		' Tag holds the row in characters 1-3 and the column in 5-6, e.g. "012,05" gives row 12,
 		' column 5.
-		CalledByCode = Trim(CStr(DefInstance.Tag))
+		TagStr = Trim(CStr(DefInstance.Tag))
 		
 		' An empty Tag keeps the row and column from the previous activation.
-		If CalledByCode = "" Then Exit Sub
+		If TagStr = "" Then Exit Sub
 		
-		MinSwRow = ListMsCnt - 1
+		SwRowEnd = ListMsCnt - 1
 		On Error GoTo L0
-		sRow = Microsoft.VisualBasic.Left(CalledByCode, 3)
-		sCol = Mid(CalledByCode, 5, 2)
+		sRow = Microsoft.VisualBasic.Left(TagStr, 3)
+		sCol = Mid(TagStr, 5, 2)
 
 		FillRow = CShort(sRow)
 		FillCol = CShort(sCol)
 		On Error GoTo 0
 
 		' Switch points are allowed only on rows 2 through ListMsCnt-2.
-		If (FillRow < 2) Or (FillRow >= MinSwRow) Then
+		If (FillRow < 2) Or (FillRow >= SwRowEnd) Then
 			CmdSetSwPoint.Enabled = False
 		Else
 			CmdSetSwPoint.Enabled = True
