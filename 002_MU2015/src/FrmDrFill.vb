@@ -26,7 +26,7 @@ Friend Class FrmDrFill
 		' Only rows 1 through Rows-1 are written.
 		If RoR > FrmChord.DefInstance.MSFlexGrid1.Rows - 1 Or RoR < 1 Then Exit Sub
 		
-		If FillCol <> 4 And FillCol <> 5 Then Exit Sub
+		If FillCol <> DrCol And FillCol <> InCol Then Exit Sub
 		
 		'change bottom band style boxes
 		NewVal1 = ""
@@ -72,7 +72,7 @@ Friend Class FrmDrFill
 		End If
 
 		' OLE colour &H80 is red 128, showing the grid as changed.
-		FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+		FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
 		FrmChord.DefInstance.CmdSaveUsr.Enabled = False
 		Me.Hide()
 	End Sub
@@ -89,8 +89,8 @@ Friend Class FrmDrFill
 		
 		' Index 0..4 gives style 1..5.
 		StyId = CmbStyIds.SelectedIndex + 1
-		FrmChord.DefInstance.MSFlexGrid1.set_TextArray(FrmChord.DefInstance.faIndex(RoR, 6), CStr(StyId))
-		FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80)
+		FrmChord.DefInstance.MSFlexGrid1.set_TextArray(FrmChord.DefInstance.faIndex(RoR, StCol), CStr(StyId))
+		FrmChord.DefInstance.MSFlexGrid1.ForeColor = System.Drawing.ColorTranslator.FromOle(ListChangedColor)
 		FrmChord.DefInstance.CmdSaveUsr.Enabled = False
 		Me.Hide()
 	End Sub
@@ -125,7 +125,7 @@ Friend Class FrmDrFill
 			CmdSetSwPoint.Enabled = True
 		End If
 
-		If (FillCol <> 4) And (FillCol <> 5) Then
+		If (FillCol <> DrCol) And (FillCol <> InCol) Then
 			CmdMakeDr.Enabled = False
 		Else
 			CmdMakeDr.Enabled = True
