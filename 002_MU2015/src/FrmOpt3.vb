@@ -41,42 +41,42 @@ Friend Class FrmOpt3
     End Sub
 
     Private Sub FrmOpt3_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
-        Dim Str1 As String
-        Dim Str2 As String
-        Dim Str3 As String
+        Dim PartStr As String
+        Dim ModeStr As String
+        Dim SusStr As String
         Dim tmpStr As String
         ' Tag layout is mode at character 1, part index at 3 and sustain flag at 5, e.g. "2 1 0"
         ' gives mode 2, part 1, not sustained. A short Tag leaves the missing fields at their
         ' defaults.
         tmpStr = DefInstance.Tag
         If Len(tmpStr) > 0 Then
-            Str2 = Microsoft.VisualBasic.Left(tmpStr, 1)
-            Str2 = Trim(Str2)
+            ModeStr = Microsoft.VisualBasic.Left(tmpStr, 1)
+            ModeStr = Trim(ModeStr)
         Else
-            Str2 = ""
+            ModeStr = ""
         End If
         If Len(tmpStr) > 2 Then
-            Str1 = Mid(tmpStr, 3, 1)
-            Str1 = Trim(Str1)
+            PartStr = Mid(tmpStr, 3, 1)
+            PartStr = Trim(PartStr)
         Else
-            Str1 = ""
+            PartStr = ""
         End If
         If Len(tmpStr) > 4 Then
-            Str3 = Mid(tmpStr, 5, 1)
-            Str3 = Trim(Str3)
+            SusStr = Mid(tmpStr, 5, 1)
+            SusStr = Trim(SusStr)
         Else
-            Str3 = ""
+            SusStr = ""
         End If
-        If Str1 <> "" Then
-            Idx_Para = CShort(Str1)
+        If PartStr <> "" Then
+            Idx_Para = CShort(PartStr)
         Else
             Idx_Para = 0
         End If
-        If Str2 <> "" Then
+        If ModeStr <> "" Then
             ' Errors are skipped until On Error GoTo 0, so a non-numeric mode character does not
             ' stop the dialog from opening.
             On Error Resume Next
-            ModePara = CShort(Str2)
+            ModePara = CShort(ModeStr)
             If ModePara = 0 Then
                 OptMode0.Checked = True
                 OptMode0.Focus()
@@ -98,7 +98,7 @@ Friend Class FrmOpt3
             ModePara = 0
         End If
         ' Only an exact "1" turns sustain on.
-        If Str3 = "1" Then
+        If SusStr = "1" Then
             ChkSustained.CheckState = System.Windows.Forms.CheckState.Checked
         Else
             ChkSustained.CheckState = System.Windows.Forms.CheckState.Unchecked
