@@ -45,15 +45,15 @@ Friend Class FrmOpt1
 	Private Sub FrmOpt1_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
 		
 		Dim ButtonPressed As Short
-		Dim Dummy As String
+		Dim TagStr As String
 		
 		'//Called from Menu
-		Dummy = DefInstance.Tag
+		TagStr = DefInstance.Tag
 		' A Tag that is Nothing compares equal to "", so the current selection is kept.
-		If Dummy <> "" Then
+		If TagStr <> "" Then
 			' If CShort fails on a non-numeric Tag, ButtonPressed stays 0 and Simple is selected.
 			On Error Resume Next
-			ButtonPressed = CShort(Dummy)
+			ButtonPressed = CShort(TagStr)
 			
 			If ButtonPressed = 0 Then
 				OptSimple.Checked = True
