@@ -152,7 +152,7 @@ L2:     MsgBox("Cannot start MakeAco.exe", MsgBoxStyle.Critical)
         Select Case KeyData
             ' The command named by CmdClickedID is reported as failed, and -1 is passed to its
             ' Tiep routine.
-            Case 191 'No error
+            Case 191 'Failed
                 If CmdClickedID = 1 Then
                     LblInName.Text = "<Load In> command error." : TiepGetNote(-1)
                 ElseIf CmdClickedID = 2 Then
